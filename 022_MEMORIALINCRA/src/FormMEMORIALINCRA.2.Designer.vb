@@ -1,0 +1,62 @@
+Partial Class FormMEMORIALINCRA
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents RB2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RB1 As System.Windows.Forms.RadioButton
+    Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Public WithEvents CMDIAG As System.Windows.Forms.Button
+    Public WithEvents CMDIMPORTARPONTOS As System.Windows.Forms.Button
+    Public WithEvents CMDCONFRONTANTES As System.Windows.Forms.Button
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Public WithEvents CMDEXPORTAXLS As System.Windows.Forms.Button
+    Public WithEvents CMDNOVOSDADOS As System.Windows.Forms.Button
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents CMDABRIRDADOS As System.Windows.Forms.Button
+    Public WithEvents CMDSELECIONARPOLILINHA As System.Windows.Forms.Button
+    Public WithEvents CMDSALVARDADOS As System.Windows.Forms.Button
+    Public WithEvents ComboBox5 As System.Windows.Forms.ComboBox
+    Public WithEvents ComboBox7 As System.Windows.Forms.ComboBox
+    Public WithEvents ComboBox4 As System.Windows.Forms.ComboBox
+    Public WithEvents TXTCOORDZ As System.Windows.Forms.TextBox
+    Public WithEvents TXTPONTO As System.Windows.Forms.TextBox
+    Public WithEvents TXTCONFRONTANTE As System.Windows.Forms.TextBox
+    Public WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Public WithEvents LBPONTOS As System.Windows.Forms.ListBox
+    Public WithEvents CMDSAIR As System.Windows.Forms.Button
+    Public WithEvents CMDVIDEOAULA As System.Windows.Forms.Button
+    Public WithEvents Label21 As System.Windows.Forms.Label
+    Public WithEvents CMDQUADROANALITICO As System.Windows.Forms.Button
+    Public WithEvents CMDINSERIRFORMATO As System.Windows.Forms.Button
+    Public WithEvents CMDGERARMEMORIALDOCLSP As System.Windows.Forms.Button
+    Public WithEvents CMDPLANILHAODS As System.Windows.Forms.Button
+    Public WithEvents CMDGERARMEMORIALRTFLSP As System.Windows.Forms.Button
+    Public WithEvents CMDPLANILHAXLS As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Public WithEvents ComboBox15 As System.Windows.Forms.ComboBox
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Public WithEvents ComboBox11 As System.Windows.Forms.ComboBox
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents ComboBox14 As System.Windows.Forms.ComboBox
+    Public WithEvents Label34 As System.Windows.Forms.Label
+    Public WithEvents ComboBox13 As System.Windows.Forms.ComboBox
+    Public WithEvents ComboBox12 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Public WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents ComboBox6 As System.Windows.Forms.ComboBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents ComboBox3 As System.Windows.Forms.ComboBox
+    Public WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Public WithEvents Label35 As System.Windows.Forms.Label
+    Public WithEvents TXTMUNICIPIO As System.Windows.Forms.TextBox
+    Public WithEvents Label32 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents Label36 As System.Windows.Forms.Label
+    Public WithEvents TXTCERTIFICA As System.Windows.Forms.TextBox
+
+End Class

@@ -1,0 +1,50 @@
+using Newtonsoft.Json;
+using System;
+using System.Linq;
+using System.Net;
+using System.Net.Http;
+using System.Threading.Tasks;
+
+namespace Incra3
+{
+    class Program
+    {
+        private const string _apiToken = "YOUR_API_TOKEN";
+        private const string _apiUrl = "https://api.infosimples.com/api/v2/consultas/";
+
+        static async Task Main(string[] args)
+        {
+            // Throws IndexOutOfRangeException when run without an argument.
+            var _numeroCertificacao = args[0];
+
+            using (var client = new HttpClient())
+            {
+                // Set before the first request so the HTTPS connection negotiates TLS 1.2.
+                ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
+
+                client.BaseAddress = new Uri(_apiUrl);
+
+                // The number is appended without URL encoding, so it must already be query-safe.
+                var response = await client.GetAsync("incra/coordenadas?token=" + _apiToken + "&timeout=600&numero_certificacao=" + _numeroCertificacao);
+
+                if (response.IsSuccessStatusCode)
+                {
+                    var jsonResponse = await response.Content.ReadAsStringAsync();
+
+                    var result = JsonConvert.DeserializeObject<ApiResponse>(jsonResponse);
+
+                    // An HTTP 200 can still carry a failure code, so both checks are needed.
+                    if (result.Code == 200)
+                    {
+                        using (var _webClient = new WebClient())
+                        {
+                            // An empty Data list makes FirstOrDefault null and throws; an existing
+                            // file with the same name is overwritten.
+                            _webClient.DownloadFile(result.Data.FirstOrDefault().CsvCoordenadas, AppDomain.CurrentDomain.BaseDirectory + _numeroCertificacao + ".csv");
+                        }
+                    }
+                }
+            }
+        }
+    }
+}
