@@ -1,0 +1,56 @@
+Imports System.Threading
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' What the tests share: the call of a LISP function as CadHost makes it, and the handling of a modal
+' dialog that a command opens (the test acts on the form while ShowDialog runs, then it closes).
+Public Module Host
+
+    ' Calls a LISP function with its arguments as CadHost does (String -> Text 5005, Short -> Int16 5003, Double 5001).
+    Public Function Lisp(Of TBuffer As New, TValue)(lispFunction As Func(Of TBuffer, Object), ParamArray args() As Object) As Object()
+        Dim buffer As Object = New TBuffer()
+        For Each arg In args
+            Dim code As Integer = If(TypeOf arg Is String, 5005, If(TypeOf arg Is Short, 5003, 5001))
+            buffer.Add(CType(Activator.CreateInstance(GetType(TValue), code, arg), TValue))
+        Next
+        Dim result = lispFunction(buffer)
+        If result Is Nothing Then Return Nothing
+        If TypeOf result Is String Then Return New Object() {result}
+        Return CType(result.AsArray(), IEnumerable).Cast(Of Object).Select(Function(v) v.Value).ToArray()
+    End Function
+
+    ' Runs start (which shows a modal form of type T) and, once the form is shown, act on it.
+    ' The form is closed afterwards if act left it open.
+    Public Sub WithDialog(Of T As Form)(start As Action, act As Action(Of T))
+        Dim failure As Exception = Nothing
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                Dim form = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                If form Is Nothing Then Return
+                timer.Stop()
+                Try
+                    act(form)
+                Catch e As Exception
+                    failure = e
+                End Try
+                If form.Visible Then form.Close()
+            End Sub
+        timer.Start()
+        Try
+            start()
+        Finally
+            timer.Dispose()
+        End Try
+        If failure IsNot Nothing Then Throw New Exception("in the dialog: " & failure.Message, failure)
+    End Sub
+
+    ' A scratch folder for one test's files.
+    Public Function Scratch() As String
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "cadtests", Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+End Module
