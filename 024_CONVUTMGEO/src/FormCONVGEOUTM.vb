@@ -96,8 +96,8 @@ Partial Public Class FormCONVGEOUTM
         '
         If XTIPO = 1 Or XTIPO = 2 Then
             ICONV = 1
-            ' Setting index 1 fires the handler, which hides this form and shows FormCONVUTMGEO
-            ' modally. The two assignments below run only after that handler returns.
+            ' Setting index 1 fires the handler, which fills sample coordinates. The two
+            ' assignments below run after that handler returns.
             ComboBox1.SelectedIndex = ICONV
             TXTUTMX.Text = XUTMX
             TXTUTMY.Text = XUTMY
@@ -120,14 +120,6 @@ Partial Public Class FormCONVGEOUTM
             TXTUTMX.Text = "762300.000"
             TXTUTMY.Text = "7468000.000"
             TXTUTMX.Focus()
-        End If
-        '
-        If ICONV = 1 Then
-            ' Setting TXTUTMX and TXTUTMY above has already cleared the geographic boxes through
-            ' their TextChanged handlers.
-            Me.Hide()
-            Dim TELA As New FormCONVUTMGEO
-            Bricscad.ApplicationServices.Application.ShowModalDialog(TELA)
         End If
     End Sub
     Private Sub CMDCALCULA_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CMDCALCULA.Click
@@ -303,9 +295,10 @@ Partial Public Class FormCONVGEOUTM
         VDEC = LONDEC
         ' Degrees, minutes and seconds are split from the absolute value, and the sign is carried
         ' by the E/W or N/S letter. For example, -46.5125 shows as 46, 30, 45.000.
-        TXTLOG.Text = Abs(Fix(VDEC))
-        TXTLOM.Text = Abs(Fix((VDEC - Fix(VDEC)) * 60))
-        TXTLOS.Text = Format(Abs(((VDEC - Fix(VDEC)) * 60 - Fix((VDEC - Fix(VDEC)) * 60)) * 60), "00.000")
+        Dim SMS As Long = CLng(Abs(VDEC) * 3600000)
+        TXTLOG.Text = SMS \ 3600000
+        TXTLOM.Text = (SMS \ 60000) Mod 60
+        TXTLOS.Text = Format((SMS Mod 60000) / 1000, "00.000")
         ' Copying the letters into the input combos lets the result be converted back without
         ' re-entering it.
         ComboBox5.Text = ComboBox3.Text
@@ -320,9 +313,10 @@ Partial Public Class FormCONVGEOUTM
         RTCONV.Text = RTCONV.Text & "................  = " & VVLONDEC.ToString("F10") & vbCrLf
         '
         VDEC = LATDEC
-        TXTLAG.Text = Abs(Fix(VDEC))
-        TXTLAM.Text = Abs(Fix((VDEC - Fix(VDEC)) * 60))
-        TXTLAS.Text = Format(Abs(((VDEC - Fix(VDEC)) * 60 - Fix((VDEC - Fix(VDEC)) * 60)) * 60), "00.000")
+        SMS = CLng(Abs(VDEC) * 3600000)
+        TXTLAG.Text = SMS \ 3600000
+        TXTLAM.Text = (SMS \ 60000) Mod 60
+        TXTLAS.Text = Format((SMS Mod 60000) / 1000, "00.000")
         ComboBox6.Text = ComboBox4.Text
         VVLATDEC = VDEC
         VVLATGMS1 = TXTLAG.Text & "°" & TXTLAM.Text & "'" & TXTLAS.Text & """ " & VVNS
@@ -374,8 +368,8 @@ Partial Public Class FormCONVGEOUTM
         VLAMIN = CInt(TXTLAM.Text)
         VLASEG = Val(TXTLAS.Text)
         '
-        LATDEC = (Abs(VLA) + (VLAMIN / 60 + VLASEG / 3600)) * Sign(VLA)
-        LONDEC = (Abs(VLG) + (VLGMIN / 60 + VLGSEG / 3600)) * Sign(VLG)
+        LATDEC = (Abs(VLA) + (VLAMIN / 60 + VLASEG / 3600)) * H
+        LONDEC = (Abs(VLG) + (VLGMIN / 60 + VLGSEG / 3600)) * J
         LAT1 = LATDEC
         LON1 = LONDEC
         LATABS = Abs(LAT1)
@@ -795,7 +789,7 @@ Partial Public Class FormCONVGEOUTM
         XLONGDECL = (XEWGRAU + XEWMIN / 60 + XEWSEG / 3600) * XEWSINAL
         '
         'meridiano central e fuso
-        MC = CInt(Fix(XLONGDECL / 6) * 6 + 3)
+        MC = CInt(Int(XLONGDECL / 6) * 6 + 3)
         ZONA = CInt(Fix(MC / 6) + 31)
         MC1 = MC
         ZONA1 = CInt(Fix(MC1 / 6) + 31)
