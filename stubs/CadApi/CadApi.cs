@@ -177,6 +177,7 @@ namespace Teigha.ApplicationServices.Core
     {
         public static object GetSystemVariable(string name) { return SystemVariables.Store[name]; }
         public static void SetSystemVariable(string name, object value) { SystemVariables.Store[name] = value; }
+        public static DialogResult ShowModalDialog(Form formToShow) { return formToShow.ShowDialog(); }
     }
 }
 #endif
