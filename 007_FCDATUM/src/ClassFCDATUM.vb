@@ -80,7 +80,7 @@ Public Class ClassFCDATUM
 
         Try
 
-            Dim requestUri As String = "https://maps.googleapis.com/maps/api/elevation/xml?locations=" + XLON + "," + XLAT + "&key=" + XCHAVE
+            Dim requestUri As String = My.Settings.URLALTITUDE + "?locations=" + XLON + "," + XLAT + "&key=" + XCHAVE
             Dim xmlDoc As XDocument = XDocument.Load(requestUri)
 
             XSTATUS = xmlDoc.<ElevationResponse>.<status>.Value
@@ -343,7 +343,7 @@ Public Class ClassFCDATUM
 
         End Try
 
-        FCGEOUTM3 = New ResultBuffer(New TypedValue(5001, VVUTMY), New TypedValue(5001, VVUTMX), New TypedValue(5003, RETCOD))
+        FCGEOUTM3 = New ResultBuffer(New TypedValue(5005, VVUTMY), New TypedValue(5005, VVUTMX), New TypedValue(5003, RETCOD))
 
     End Function
 
@@ -2197,6 +2197,7 @@ Public Class ClassFCDATUM
 
         WH4 = (400000 - WE4) * Math.Sign(400000 - WE4)
         WI4 = 5000000 - WF4
+        If XNS = "N" Then WI4 = WF4
 
         WS4 = 1 + 3 / 4 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 2 + 45 / 64 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 4 + 175 / 256 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 11025 / 16384 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 43659 / 65536 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
         WT4 = 3 / 4 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 2 + 15 / 16 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 4 + 525 / 512 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 2205 / 2048 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 72765 / 65536 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
@@ -2244,40 +2245,6 @@ Public Class ClassFCDATUM
             WR4 = MC4 - WQ4
         End If
 
-        MsgBox("E4 = " & WE4.ToString("F4"))
-        MsgBox("F4 = " & WF4.ToString("F4"))
-        MsgBox("G4 = " & WG4)
-        MsgBox("H4 = " & WH4.ToString("F4"))
-        MsgBox("I4 = " & WI4.ToString("F4"))
-        MsgBox("J4 = " & WJ4.ToString("F8"))
-        MsgBox("K4 = " & WK4.ToString("F8"))
-        MsgBox("L4 = " & WL4.ToString("F8"))
-        MsgBox("M4 = " & WM4.ToString("F8"))
-        MsgBox("N4 = " & WN4.ToString("F8"))
-        MsgBox("O4 = " & WO4.ToString("F8"))
-        MsgBox("P4 = " & WP4.ToString("F8"))
-        MsgBox("Q4 = " & WQ4.ToString("F9"))
-        MsgBox("R4 = " & WR4.ToString("F8"))
-        MsgBox("S4 = " & WS4.ToString("F9"))
-        MsgBox("T4 = " & WT4.ToString("F9"))
-        MsgBox("U4 = " & String.Format("{0,5:0.00000e+00}", WU4))
-        MsgBox("V4 = " & String.Format("{0,8:0.00000e+00}", WV4))
-        MsgBox("W4 = " & String.Format("{0,11:0.00000e+00}", WW4))
-        MsgBox("X4 = " & String.Format("{0,14:0.00000e+00}", WX4))
-        MsgBox("Y4 = " & WY4.ToString("F4"))
-        MsgBox("Z4 = " & WZ4.ToString("F5"))
-        MsgBox("AA4 = " & WAA4.ToString("F8"))
-        MsgBox("AB4 = " & WAB4.ToString("F9"))
-        MsgBox("AC4 = " & String.Format("{0,5:0.00000e+00}", WAC4))
-        MsgBox("AD4 = " & String.Format("{0,8:0.00000e+00}", WAD4))
-        MsgBox("AE4 = " & WAE4.ToString("F9"))
-        MsgBox("AF4 = " & WAF4.ToString("F9"))
-        MsgBox("AG4 = " & WAG4.ToString("F6"))
-        MsgBox("AH4 = " & WAH4.ToString("F5"))
-        MsgBox("AI4 = " & WAI4.ToString("F5"))
-        MsgBox("AJ4 = " & WAJ4.ToString("F7"))
-        MsgBox("AK4 = " & WAK4.ToString("F8"))
-
         If XNS = "N" Then WAL4 = WP4
         If XNS = "S" Then WAL4 = WP4 * (-1)
 
@@ -2290,18 +2257,8 @@ Public Class ClassFCDATUM
         WAR4 = Int((WAP4 * Math.Sign(WAP4) - Int(WAP4 * Math.Sign(WAP4))) * 60)
         WAS4 = ((WAP4 * Math.Sign(WAP4) - Int(WAP4 * Math.Sign(WAP4))) * 60 - Int((WAP4 * Math.Sign(WAP4) - Int(WAP4 * Math.Sign(WAP4))) * 60)) * 60
 
-        MsgBox("AL4 = " & WAL4.ToString("F8"))
-        MsgBox("AM4 = " & WAM4.ToString("F0"))
-        MsgBox("AN4 = " & WAN4.ToString("F0"))    'minutos
-        MsgBox("AO4 = " & WAO4.ToString("F4"))    'segundos
-
-        MsgBox("AP4 = " & WAP4.ToString("F8"))
-        MsgBox("AQ4 = " & WAQ4.ToString("F0"))    'longitude
-        MsgBox("AR4 = " & WAR4.ToString("F0"))    'minutos
-        MsgBox("AS4 = " & WAS4.ToString("F4"))    'segundos
-
-        VVLONDEC = 123456.789
-        VVLATDEC = 123456.789
+        VVLONDEC = WR4
+        VVLATDEC = WAL4
 
     End Sub
 
@@ -2372,6 +2329,7 @@ Public Class ClassFCDATUM
         If N3 = 8 Then
             DVS = Format(Math.Abs(dvseg), "00.00000000")
         End If
+        SEG60(dvd, DVM, DVS)
 
         Select Case WW
             Case "LAT"
@@ -2462,6 +2420,7 @@ Public Class ClassFCDATUM
         If N3 = 8 Then
             DVS = Format(Math.Abs(dvseg), "00.00000000")
         End If
+        SEG60(dvd, DVM, DVS)
 
         Select Case WW
             Case "LAT"
@@ -2480,6 +2439,16 @@ Public Class ClassFCDATUM
 
     End Function
 
+    Private Sub SEG60(ByRef dvd As String, ByRef DVM As String, ByRef DVS As String)
+        'SEGUNDOS ARREDONDADOS A 60: VAI UM PARA OS MINUTOS, E DESTES PARA OS GRAUS
+        If Val(DVS) < 60 Then Return
+        DVS = "00" & Mid(DVS, 3)
+        DVM = Val(DVM) + 1
+        If Val(DVM) < 60 Then Return
+        DVM = "0"
+        dvd = Val(dvd) + 1
+    End Sub
+
     Public Function GMSDEG(ByVal AngGMS As Double) As Double
         'DADOS EM ANGULO GRAUS, MINUTOS E SEGUNDOS, ESTA FUNCAO RETORNA O ANGULO EM DECIMAL DE GRAUS (DG)
         Dim PI As Double
@@ -2493,7 +2462,7 @@ Public Class ClassFCDATUM
         AngGMS = AngGMS * SinalG
         ang2 = AngGMS
         ag = Fix(ang2)
-        ang2 = Math.Round((ang2 - ag) * 100, 14)
+        ang2 = Math.Round((ang2 - ag) * 100, 10)
 
         am = Fix(ang2)
         AS0 = (ang2 - am) * 100
@@ -2528,9 +2497,9 @@ Public Class ClassFCDATUM
 
         aseg = (ang2 - AM) * 60
         If Math.Round(aseg, 5) >= 60 Then
-            aseg = 60 - Math.Round(aseg, 5)
+            aseg = Math.Round(aseg, 5) - 60
             AM = AM + 1
-            If AM + 1 >= 60 Then
+            If AM >= 60 Then
                 AM = AM - 60
                 ag = ag + 1
             End If
