@@ -36,8 +36,8 @@ Partial Public Class FormMEMORIALLOTES
         XARQD = VSXDRV & "MEMORIALLOTESCAD.VLX"
 
         ' When this file exists, the scale, identify-by-sides, neighbours, video and A4-scale
-        ' controls are hidden, and the remaining buttons are moved up. Each new position is
-        ' relative to that control's own group box.
+        ' controls are hidden, and the remaining controls of the left group box are moved up. Each
+        ' new position is relative to that control's own group box.
         If System.IO.File.Exists(XARQD) Then
             Label10.Visible = False
             ComboBox1.Visible = False
@@ -47,13 +47,10 @@ Partial Public Class FormMEMORIALLOTES
             CMDVIDEO.Visible = False
             Label3.Visible = False
             ComboBox3.Visible = False
-            CMDEDITALOTES.Location = New System.Drawing.Point(7, 30)
-            CMDLOCALIZALOTE.Location = New System.Drawing.Point(7, 80)
-            CMDCADASTRO.Location = New System.Drawing.Point(7, 130)
+            CMDEDITALOTES.Location = New System.Drawing.Point(5, 80)
             Label1.Location = New System.Drawing.Point(7, 180)
             ComboBox2.Location = New System.Drawing.Point(7, 200)
             CMDMEMORIAL.Location = New System.Drawing.Point(7, 240)
-            CMDSAIR.Location = New System.Drawing.Point(7, 300)
         End If
 
         'PREENCHE ESCALAS
@@ -98,10 +95,9 @@ Partial Public Class FormMEMORIALLOTES
         ComboBox2.Items.Add("MEMO-6 (.XLS-CADASTRO)")
         ComboBox2.Text = VSXMODMEM
 
-        ' Only these three names enable the A4 scale. "MEMO-4C(.DWG-A4)" is not among them, so it
-        ' leaves the scale disabled. The same test appears in both ComboBox2 handlers, and all
-        ' three must stay in step.
-        If VSXMODMEM = "MEMO-4 (.DWG-A4)" Or VSXMODMEM = "MEMO-4A(.DWG-A4)" Or VSXMODMEM = "MEMO-4B(.DWG-A4)" Then
+        ' Only the three A4 models enable the A4 scale. The same test appears in both ComboBox2
+        ' handlers, and all three must stay in step.
+        If VSXMODMEM = "MEMO-4C(.DWG-A4)" Or VSXMODMEM = "MEMO-4A(.DWG-A4)" Or VSXMODMEM = "MEMO-4B(.DWG-A4)" Then
             ComboBox3.Enabled = True
             Label3.Enabled = True
         Else
@@ -311,7 +307,7 @@ Partial Public Class FormMEMORIALLOTES
     End Sub
     Private Sub ComboBox2_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         VSXMODMEM = ComboBox2.SelectedItem.ToString
-        If VSXMODMEM = "MEMO-4 (.DWG-A4)" Or VSXMODMEM = "MEMO-4A(.DWG-A4)" Or VSXMODMEM = "MEMO-4B(.DWG-A4)" Then
+        If VSXMODMEM = "MEMO-4C(.DWG-A4)" Or VSXMODMEM = "MEMO-4A(.DWG-A4)" Or VSXMODMEM = "MEMO-4B(.DWG-A4)" Then
             ComboBox3.Enabled = True
             Label3.Enabled = True
         Else
@@ -321,7 +317,7 @@ Partial Public Class FormMEMORIALLOTES
     End Sub
     Private Sub ComboBox2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox2.TextChanged
         VSXMODMEM = ComboBox2.Text
-        If VSXMODMEM = "MEMO-4 (.DWG-A4)" Or VSXMODMEM = "MEMO-4A(.DWG-A4)" Or VSXMODMEM = "MEMO-4B(.DWG-A4)" Then
+        If VSXMODMEM = "MEMO-4C(.DWG-A4)" Or VSXMODMEM = "MEMO-4A(.DWG-A4)" Or VSXMODMEM = "MEMO-4B(.DWG-A4)" Then
             ComboBox3.Enabled = True
             Label3.Enabled = True
         Else

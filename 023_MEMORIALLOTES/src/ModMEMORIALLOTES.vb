@@ -8,7 +8,7 @@ Imports Microsoft.VisualBasic.FileIO
 ''' Module members are shared across the whole add-in, so these values persist between commands
 ''' until reassigned.
 ''' </summary>
-Module ModMEMORIALLOTES
+Public Module ModMEMORIALLOTES
 'VARIAVEIS UTILIZADAS PARA LEITURA DO XML
 '*******************************************************************************
 Public K_MICREG As Microsoft.Win32.RegistryKey
