@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Net
-Module Module1
+Public Module Module1
     Public RETCOD As Integer
 
     Public XIDS, XIVE, XVXX As String
@@ -74,7 +74,7 @@ Module Module1
         On Error GoTo XX
 
         ' XXNSERIE must be set before calling.
-        Dim URLXX As String = "https://registro.example/apiconregistrova/" & XXNSERIE
+        Dim URLXX As String = My.Settings.URLREGISTRO & "apiconregistrova/" & XXNSERIE
         Dim request As System.Net.HttpWebRequest
         request = TryCast(WebRequest.Create(URLXX), HttpWebRequest)
         ' 10000 ms, so GetResponse waits at most 10 seconds.

@@ -45,7 +45,7 @@ Public Class FormSOLICITA
             XEMAIL = TXTEMAIL.Text
             XUF = TXTUF.Text
 
-            JSURL = "https://chaves.example/apilisregistro/" & XCGC
+            JSURL = My.Settings.URLCHAVES & "apilisregistro/" & XCGC
 
             request = TryCast(System.Net.WebRequest.Create(JSURL), HttpWebRequest)
             ' Timeout is in milliseconds, so this is 10 seconds for GetResponse.

@@ -192,7 +192,7 @@ Public Class FormCHAVEVIRTUAL
         End If
         RETCOD = 0
         Try
-            JSURL = "https://licencas.example/apitotins/" & TXTNSE.Text & TXTTIPO.Text
+            JSURL = My.Settings.URLLICENCAS & "apitotins/" & TXTNSE.Text & TXTTIPO.Text
             Dim request As HttpWebRequest = TryCast(HttpWebRequest.Create(JSURL), HttpWebRequest)
             request.Timeout = 10000
             Dim response2 As HttpWebResponse = TryCast(request.GetResponse(), HttpWebResponse)
@@ -483,7 +483,7 @@ Public Class FormCHAVEVIRTUAL
 
     Private Sub SUB_JSON()
         Try
-            Dim webAddr As String = "https://licencas.example/apiconregistro/" & TXTNSE.Text
+            Dim webAddr As String = My.Settings.URLLICENCAS & "apiconregistro/" & TXTNSE.Text
             Dim jsonRequest As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create(webAddr)
             jsonRequest.Timeout = 15000
             Dim jsonResponse As System.Net.HttpWebResponse = jsonRequest.GetResponse()

@@ -40,7 +40,7 @@ Public Class FormGERINS
         Try
             ' The serial number is placed directly in the URL path, so the list is fetched only
             ' for the serial shown in LBLNSE.
-            JSURL = "https://licensing.example/apilisins/" + XNSERIE0
+            JSURL = My.Settings.URLLICENSING + "apilisins/" + XNSERIE0
             request = Net.WebRequest.Create(JSURL)
             ' Timeout is in milliseconds, so the wait is 10 seconds. A timeout lands in the Catch,
             ' which leaves the list empty.
@@ -119,6 +119,7 @@ Public Class FormGERINS
             VNSERIE0 = ARRAYITEM(0).Trim
             VUNAME = ARRAYITEM(1).Trim
             VCNAME = ARRAYITEM(2).Trim
+            If VCNAME.EndsWith("-X") Then VCNAME = VCNAME.Substring(0, VCNAME.Length - 2)
 
             Dim JSPARAM As String
             Dim JSRESPO As String
@@ -137,7 +138,7 @@ Public Class FormGERINS
                 BUFFER1 = System.Text.Encoding.UTF8.GetBytes(JSPARAM)
 
                 'Tenta a conexao com o servidor
-                Dim JSURL As String = "https://licensing.example/apidelins"
+                Dim JSURL As String = My.Settings.URLLICENSING + "apidelins"
                 Dim request As Net.HttpWebRequest
                 request = Net.WebRequest.Create(JSURL)
                 request.Timeout = 10000

@@ -115,13 +115,11 @@ Public Class SELMENO
                     IDVEX = ""
                 Else
                     nIDVE = lNumber.ToString
-                    ' Hex gives uppercase digits with no leading zeros, and one zero is added
-                    ' when it is shorter than eight. Example: serial 170605645 gives
-                    ' "A2B3C4D", padded to "0A2B3C4D" and split into "0A2B-3C4D".
+                    ' Hex gives uppercase digits with no leading zeros, padded with zeros to
+                    ' eight. Example: serial 170605645 gives "A2B3C4D", padded to "0A2B3C4D"
+                    ' and split into "0A2B-3C4D".
                     CLbl = Hex(lNumber.ToString)
-                    If Len(CLbl) < 8 Then
-                        CLbl = "0" + CLbl
-                    End If
+                    CLbl = Right("0000000" + CLbl, 8)
                     strLbl = Mid$(CLbl, 1, 4) & "-" & Mid$(CLbl, 5, 4)
                     ' Only the drive root is searched. With tipo0 "V5" the pattern is
                     ' "MEMORIALCADV5*.exe"; with any type not listed above it starts with
@@ -161,12 +159,10 @@ Public Class SELMENO
             MessageBox.Show("Erro, não foi possivel conseguir dados para a chave.", "Erro ao conseguir dados para a chave.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
         ' A failed query still falls through to the formatting. lNumber stays 0, so the result
-        ' is "00-" after the message.
+        ' is "0000-0000" after the message.
         nIDVE = lNumber.ToString
         CLbl = Hex(lNumber.ToString)
-        If Len(CLbl) < 8 Then
-            CLbl = "0" + CLbl
-        End If
+        CLbl = Right("0000000" + CLbl, 8)
         strLbl = Mid$(CLbl, 1, 4) & "-" & Mid$(CLbl, 5, 4)
         IDVEX = strLbl
         Return New ResultBuffer(New TypedValue(CType(CStr(5005), Integer), IDVEX))
@@ -283,7 +279,7 @@ Public Class SELMENO
 
         ' RETCOD is the only outcome. This command returns nothing to its caller.
         Try
-            JSURL = "https://licencas.example/apivalnero/" + LINHA
+            JSURL = My.Settings.URLLICENCAS + "apivalnero/" + LINHA
             Dim wclient As WebClient = New WebClient()
             Dim wretu As String = wclient.DownloadString(JSURL)
             wclient.Dispose()
@@ -318,7 +314,7 @@ Public Class SELMENO
         ' can be reached. The helper, the message and the firewall console run only when it
         ' fails; on success the function just returns "OK".
         Try
-            JSURL = "https://licencas.example/"
+            JSURL = My.Settings.URLLICENCAS
             Dim wclient As WebClient = New WebClient()
             Dim wretu As String = wclient.DownloadString(JSURL)
             wclient.Dispose()
@@ -464,7 +460,7 @@ Public Class SELMENO
         VPP = ""
 
         Try
-            Dim JSURL As String = "https://licencas.example/apiconregistro/" + XNSERIE
+            Dim JSURL As String = My.Settings.URLLICENCAS + "apiconregistro/" + XNSERIE
             Dim httprequest As HttpWebRequest = TryCast(WebRequest.Create(JSURL), HttpWebRequest)
             httprequest.Timeout = 10000
             Dim httpResponse As HttpWebResponse = TryCast(httprequest.GetResponse(), HttpWebResponse)
@@ -559,7 +555,7 @@ Public Class SELMENO
             ' Values go into the query string as they are, with no URL encoding. A value
             ' holding "&", "?", "#" or a space changes the request the server sees.
             LINHA = "?nserie0=" + XNSERIE0 + "&uname=" + XUNAME + "&cname=" + XCNAME
-            JSURL = "https://licencas.example/apivalnerousu" + LINHA
+            JSURL = My.Settings.URLLICENCAS + "apivalnerousu" + LINHA
             Dim httprequest As HttpWebRequest = TryCast(WebRequest.Create(JSURL), HttpWebRequest)
             httprequest.Timeout = 10000
             Dim httpResponse As HttpWebResponse = TryCast(httprequest.GetResponse(), HttpWebResponse)
@@ -618,7 +614,7 @@ Public Class SELMENO
             ' date and HHmmss time. A value holding "&" or "/" shifts the fields the server
             ' sees.
             LINHA = XNSERIE0 + "&" + XUNAME + "&" + XCNAME + "&" + XNDATA + "&" + XNHORA
-            JSURL = "https://licencas.example/apiupddth/" + LINHA
+            JSURL = My.Settings.URLLICENCAS + "apiupddth/" + LINHA
             Dim httprequest As HttpWebRequest = TryCast(WebRequest.Create(JSURL), HttpWebRequest)
             httprequest.Timeout = 10000
             Dim httpResponse As HttpWebResponse = TryCast(httprequest.GetResponse(), HttpWebResponse)
@@ -698,7 +694,7 @@ Public Class SELMENO
              + "}"
 
             Dim postBytes() As Byte = System.Text.Encoding.UTF8.GetBytes(JSON2)
-            Dim JSURL As String = "https://licencas.example/apiupdins"
+            Dim JSURL As String = My.Settings.URLLICENCAS + "apiupdins"
             Dim webRequest As HttpWebRequest = TryCast(WebRequest.Create(JSURL), HttpWebRequest)
             webRequest.Timeout = 10000
             ' ContentLength must equal the bytes written before GetResponse, which it does
@@ -766,7 +762,7 @@ Public Class SELMENO
 
         RETCOD = 0
         Try
-            JSURL = "https://licencas.example/apitotins/" + XT
+            JSURL = My.Settings.URLLICENCAS + "apitotins/" + XT
             Dim httprequest As HttpWebRequest = TryCast(WebRequest.Create(JSURL), HttpWebRequest)
             httprequest.Timeout = 10000
             Dim httpResponse As HttpWebResponse = TryCast(httprequest.GetResponse(), HttpWebResponse)
@@ -825,7 +821,7 @@ Public Class SELMENO
              + "}"
             Dim postBytes() As Byte = System.Text.Encoding.UTF8.GetBytes(JSON2)
 
-            Dim JSURL As String = "https://licencas.example/apiupdins000"
+            Dim JSURL As String = My.Settings.URLLICENCAS + "apiupdins000"
 
             ' No Timeout is set here, so HttpWebRequest's default of 100 seconds applies, and
             ' AutoCAD waits that long on an unreachable server.
@@ -908,7 +904,7 @@ Public Class SELMENO
             ' VNDATA.Substring(0, 2) is the two-digit year. The path becomes
             ' series&value&year.
             LINHA = XNSERIE0 + "&" + XXNVYY + "&" + VNDATA.Substring(0, 2)
-            JSURL = "https://licencas.example/apiupdtxt/" + LINHA
+            JSURL = My.Settings.URLLICENCAS + "apiupdtxt/" + LINHA
             Dim httprequest As HttpWebRequest = TryCast(WebRequest.Create(JSURL), HttpWebRequest)
             httprequest.Timeout = 10000
             Dim httpResponse As HttpWebResponse = TryCast(httprequest.GetResponse(), HttpWebResponse)
@@ -956,7 +952,7 @@ Public Class SELMENO
         Dim VNDATA As String = ""
         Dim VVXX As String = ""
         Try
-            JSURL = "https://licencas.example/apiconatu/" + XNSERIE0
+            JSURL = My.Settings.URLLICENCAS + "apiconatu/" + XNSERIE0
             Dim httprequest As HttpWebRequest = TryCast(WebRequest.Create(JSURL), HttpWebRequest)
             httprequest.Timeout = 10000
             Dim httpResponse As HttpWebResponse = TryCast(httprequest.GetResponse(), HttpWebResponse)
@@ -1028,7 +1024,7 @@ Public Class SELMENO
              + "}"
             Dim postBytes() As Byte = System.Text.Encoding.UTF8.GetBytes(JSON2)
 
-            Dim JSURL As String = "https://licencas.example/apiupdnreg"
+            Dim JSURL As String = My.Settings.URLLICENCAS + "apiupdnreg"
 
             Dim webRequest As HttpWebRequest = TryCast(WebRequest.Create(JSURL), HttpWebRequest)
             webRequest.Timeout = 10000
@@ -1100,7 +1096,7 @@ Public Class SELMENO
         RETCOD = 0
         Dim ResBuffer As New ResultBuffer
         Try
-            JSURL = "https://licencas.example/apilisins/" + XNSERIE0
+            JSURL = My.Settings.URLLICENCAS + "apilisins/" + XNSERIE0
             Dim httprequest As HttpWebRequest = TryCast(WebRequest.Create(JSURL), HttpWebRequest)
             httprequest.Timeout = 10000
             Dim httpResponse As HttpWebResponse = TryCast(httprequest.GetResponse(), HttpWebResponse)
@@ -1166,7 +1162,7 @@ Public Class SELMENO
          + "}"
         Dim postBytes() As Byte = System.Text.Encoding.UTF8.GetBytes(JSON2)
 
-        Dim JSURL As String = "https://licencas.example/apidelins"
+        Dim JSURL As String = My.Settings.URLLICENCAS + "apidelins"
 
         ' This function has no Try, so a network, HTTP or timeout error goes straight back to
         ' the Lisp caller.
@@ -1195,7 +1191,7 @@ Public Class SELMENO
 
         Return New ResultBuffer(
                          New TypedValue(5016),
-                         New TypedValue(5003, responseFromServer),
+                         New TypedValue(5003, CShort(responseFromServer)),
                          New TypedValue(CType(CStr(5005), Integer), VNSERIE0),                                '' VNSERIE0  
                          New TypedValue(CType(CStr(5005), Integer), VUNAME),                                  '' VUNAME                        
                          New TypedValue(CType(CStr(5005), Integer), VCNAME),                                  '' VCNAME   
@@ -1205,7 +1201,7 @@ Public Class SELMENO
 
     <CommandMethod("TESTEAPI")>
     Public Sub NewCmdATESTEAPI()
-        Dim webAddress00 As String = "https://licencas.example"
+        Dim webAddress00 As String = My.Settings.URLLICENCAS
         Dim WebRequest As HttpWebRequest
         WebRequest = CType(HttpWebRequest.Create(webAddress00), HttpWebRequest)
         ' The server gets five seconds. There is no handler, so a failure surfaces as an
@@ -1278,7 +1274,7 @@ Public Class SELMENO
         Return New ResultBuffer(
             New TypedValue(5016),
             New TypedValue(5003, vRetcod),                                                       '' retcod
-            New TypedValue(CType(CStr(5005), Integer), XVXX),                                    '' nvxx
+            New TypedValue(CType(CStr(5005), Integer), XIDVE),                                   '' nvxx
             New TypedValue(CType(CStr(5005), Integer), XUNAME),                                  '' uname
             New TypedValue(CType(CStr(5005), Integer), XCNAME),                                  '' cname
             New TypedValue(CType(CStr(5005), Integer), XNDATA),                                  '' ndata
