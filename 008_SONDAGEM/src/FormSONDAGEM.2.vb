@@ -291,7 +291,7 @@ Partial Friend Class FormSONDAGEM
         If (TXTPROF1S.Text <> "") Then
             ' Depths use "00.00" so that each one from 0 to 99.99 is five characters. The loop
             ' below and the text comparisons in CMDOKM_Click rely on this.
-            TXTPROF1S.Text = Format(Val(TXTPROF1S.Text), "00.00")
+            TXTPROF1S.Text = Format(Val(Replace(TXTPROF1S.Text, ",", ".")), "00.00")
             TXT = ""
             For I = 1 To 5
                 If (Mid(TXTPROF1S.Text, I, 1) = ",") Then
@@ -323,7 +323,7 @@ Partial Friend Class FormSONDAGEM
     End Sub
     Private Sub TXTPROF2S_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTPROF2S.LostFocus
         If (TXTPROF2S.Text <> "") Then
-            TXTPROF2S.Text = Format(Val(TXTPROF2S.Text), "00.00")
+            TXTPROF2S.Text = Format(Val(Replace(TXTPROF2S.Text, ",", ".")), "00.00")
             TXT = ""
             For I = 1 To 5
                 If (Mid(TXTPROF2S.Text, I, 1) = ",") Then
@@ -412,14 +412,12 @@ Partial Friend Class FormSONDAGEM
                 If (TXTPROFS.Text = GOLPES(I, 1)) Then
                     FLAGINS = False
                     GOLPES(I, 1) = TXTPROFS.Text
-                    ' On update each count is padded to two digits, so "7" becomes "07" and the
-                    ' list columns line up.
-                    GOLPES(I, 2) = TXTGO1S.Text.PadLeft(2, "0")
-                    GOLPES(I, 3) = TXTCA1S.Text.PadLeft(2, "0")
-                    GOLPES(I, 4) = TXTGO2S.Text.PadLeft(2, "0")
-                    GOLPES(I, 5) = TXTCA2S.Text.PadLeft(2, "0")
-                    GOLPES(I, 6) = TXTGO3S.Text.PadLeft(2, "0")
-                    GOLPES(I, 7) = TXTCA3S.Text.PadLeft(2, "0")
+                    GOLPES(I, 2) = TXTGO1S.Text
+                    GOLPES(I, 3) = TXTCA1S.Text
+                    GOLPES(I, 4) = TXTGO2S.Text
+                    GOLPES(I, 5) = TXTCA2S.Text
+                    GOLPES(I, 6) = TXTGO3S.Text
+                    GOLPES(I, 7) = TXTCA3S.Text
                     ILB = I - 1
                 End If
             Next I

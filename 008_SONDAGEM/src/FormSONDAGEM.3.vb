@@ -48,10 +48,10 @@ Partial Friend Class FormSONDAGEM
     Private Sub TXTPROFS_LostFocus(sender As Object, e As EventArgs) Handles TXTPROFS.LostFocus
         'VALIDAR ENTRADA DO DADO
         If TXTPROFS.Text <> "" Then
-            ' Val always treats "." as the decimal point and stops at the first comma, so
-            ' "3.5" becomes 03.50 but "3,5" becomes 03.00. Format then follows the current
-            ' culture, so the decimal mark it emits may be a comma.
-            TXTPROFS.Text = Format(Val(TXTPROFS.Text), "00.00")
+            ' A decimal comma is read as a period, so "3,5" and "3.5" both become 03.50.
+            ' Format then follows the current culture, so the decimal mark it emits may be a
+            ' comma.
+            TXTPROFS.Text = Format(Val(Replace(TXTPROFS.Text, ",", ".")), "00.00")
             TXT = ""
             ' Five characters are copied and any comma becomes a period, so the field always
             ' uses "."; five characters hold depths below 100.
@@ -231,6 +231,22 @@ Partial Friend Class FormSONDAGEM
         TXTCA2S.Text = GOLPES(I, 5)
         TXTGO3S.Text = GOLPES(I, 6)
         TXTCA3S.Text = GOLPES(I, 7)
+    End Sub
+
+    Private Sub LBMATERIAL_SelectedIndexChanged(eventSender As Object, eventArgs As EventArgs) Handles LBMATERIAL.SelectedIndexChanged
+        'ESTE PROCEDIMENTO ALTERA UMA CAMADA ESCOLHIDA
+        ILBM = LBMATERIAL.SelectedIndex
+        I = ILBM + 1
+        TXTPROF1S.Text = MATERIAL(I, 1)
+        TXTPROF2S.Text = MATERIAL(I, 2)
+        ComboBox1.SelectedIndex = SUBIMATERIAL(MATERIAL(I, 3))
+        ComboBox2.SelectedIndex = SUBIMATERIAL(MATERIAL(I, 4))
+        ComboBox3.SelectedIndex = SUBIMATERIAL(MATERIAL(I, 5))
+        ComboBox4.SelectedIndex = SUBIMATERIAL(MATERIAL(I, 6))
+        TXTTEXTO.Text = MATERIAL(I, 7)
+        TXTTEXTO1.Text = MATERIAL(I, 7)
+        TXTTEXTO2.Text = MATERIAL(I, 8)
+        TXTTEXTO3.Text = MATERIAL(I, 9)
     End Sub
 
     Private Sub SONDAGEM_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
@@ -472,10 +488,14 @@ Partial Friend Class FormSONDAGEM
                 F = MATERIAL(I, 5) & "  "
                 G = MATERIAL(I, 6)
                 H = MATERIAL(I, 7)
-                ' The seventh field goes on its own line, so each layer always takes two
-                ' lines.
+                ' The seventh field goes on its own line, so each layer takes two lines; in
+                ' BELSANEX mode the second and third description lines follow.
                 PrintLine(2, B & C & D & E & F & G)
                 PrintLine(2, H)
+                If FLAGGEO Then
+                    PrintLine(2, MATERIAL(I, 8))
+                    PrintLine(2, MATERIAL(I, 9))
+                End If
             Next I
             FileClose(2)
             MsgBox("ARQUIVO " & XARQTXT & " SALVO COM SUCESSO!")
@@ -485,6 +505,91 @@ Partial Friend Class FormSONDAGEM
         Else
             MsgBox("Nenhum arquivo foi escolhido ou o procedimento foi cancelado pelo usuário.", MsgBoxStyle.Information, "Arquivo não definido")
         End If
+    End Sub
+
+    Private Sub CMDABRIRDADOS_Click(eventSender As Object, eventArgs As EventArgs) Handles CMDABRIRDADOS.Click
+        'ESTE PROCEDIMENTO LE DO DISCO OS DADOS SALVOS POR CMDSALVARDADOS
+        Dim W() As String
+        OpenFileDialog1.Title = "Selecione Arquivo de Sondagem..."
+        OpenFileDialog1.Filter = "Arquivo de Sondagem (*.txt) |*.txt"
+        OpenFileDialog1.FileName = XARQTXT
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        XARQTXT = OpenFileDialog1.FileName
+        FRMSONDAGEM.Text = XARQTXT
+        FileOpen(2, XARQTXT, OpenMode.Input)
+        ' Each header value follows its 24-character label.
+        For I = 1 To 20
+            LINHA(I) = Mid(LineInput(2), 25)
+        Next I
+        TXTREFE.Text = LINHA(1)
+        TXTCLIE.Text = LINHA(2)
+        TXTENDR.Text = LINHA(3)
+        TXTBCES.Text = LINHA(4)
+        ComboBox0.Text = LINHA(5)
+        TXTNFUR.Text = LINHA(6)
+        K = InStr(LINHA(7), "-")
+        TXTDIMA.Text = Mid(LINHA(7), 1, K - 1)
+        TXTDTMA.Text = Mid(LINHA(7), K + 1)
+        TXTCOT1.Text = LINHA(8)
+        TXTENGE.Text = LINHA(9)
+        TXTNAIN.Text = Trim(Mid(LINHA(10), 1, 10))
+        TXTNAINDH.Text = Trim(Mid(LINHA(10), 11))
+        TXTNAFI.Text = Trim(Mid(LINHA(11), 1, 10))
+        TXTNAFIDH.Text = Trim(Mid(LINHA(11), 11))
+        TXTDENU.Text = LINHA(12)
+        TXTDEST.Text = LINHA(13)
+        TXTELC1.Text = Trim(Mid(LINHA(14), 1, 5))
+        TXTELC2.Text = Trim(Mid(LINHA(14), 6, 5))
+        TXTELC3.Text = Trim(Mid(LINHA(14), 11, 5))
+        TXTDATAFS.Text = LINHA(15)
+        TXTHOFS1.Text = Trim(Mid(LINHA(16), 1, 5))
+        TXTNAFS1.Text = Trim(Mid(LINHA(16), 6, 5))
+        TXTHOFS2.Text = Trim(Mid(LINHA(17), 1, 5))
+        TXTNAFS2.Text = Trim(Mid(LINHA(17), 6, 5))
+        TXTHOFS3.Text = Trim(Mid(LINHA(18), 1, 5))
+        TXTNAFS3.Text = Trim(Mid(LINHA(18), 6, 5))
+        TXTHOFS4.Text = Trim(Mid(LINHA(19), 1, 5))
+        TXTNAFS4.Text = Trim(Mid(LINHA(19), 6, 5))
+        TXTCOMEN.Text = LINHA(20)
+        ' A blow row is the depth and up to three "blows/penetration" pairs apart by spaces.
+        NG = Val(LineInput(2))
+        For I = 1 To NG
+            W = LineInput(2).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            GOLPES(I, 1) = W(0)
+            For J = 1 To 3
+                GOLPES(I, 2 * J) = ""
+                GOLPES(I, 2 * J + 1) = ""
+                If J <= UBound(W) Then
+                    GOLPES(I, 2 * J) = Split(W(J), "/")(0)
+                    GOLPES(I, 2 * J + 1) = Split(W(J), "/")(1)
+                End If
+            Next J
+        Next I
+        LBGOLPES.Items.Clear()
+        For I = 1 To NG
+            LBGOLPES.Items.Add(GOLPES(I, 1) & "    " & GOLPES(I, 2) & "    " & GOLPES(I, 3) & "       " & GOLPES(I, 4) & "    " & GOLPES(I, 5) & "        " & GOLPES(I, 6) & "    " & GOLPES(I, 7))
+        Next I
+        ' A layer is its two depths and four short material names, then its description lines.
+        NM = Val(LineInput(2))
+        For I = 1 To NM
+            W = LineInput(2).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            MATERIAL(I, 1) = W(0)
+            MATERIAL(I, 2) = W(1)
+            For J = 3 To 6
+                MATERIAL(I, J) = W(J - 1)
+                MATERIAL(I, J + 10) = SUBMATERIAL(W(J - 1))
+            Next J
+            MATERIAL(I, 7) = LineInput(2)
+            If FLAGGEO Then
+                MATERIAL(I, 8) = LineInput(2)
+                MATERIAL(I, 9) = LineInput(2)
+            End If
+        Next I
+        FileClose(2)
+        Call SUBLBMATERIAL()
+        ILB = -1
+        ILBM = -1
+        FLAGSALVAR = False
     End Sub
 
     Private Sub CMDDESENHAR_Click(eventSender As Object, eventArgs As EventArgs) Handles CMDDESENHAR.Click

@@ -29,25 +29,25 @@ Partial Friend Class FormSONDAGEM
 
 		XFLAGVERIFICA = False
 
-        If IsNothing(TXTCLIE.Text) Then
+        If TXTCLIE.Text = "" Then
 			TXTCLIE.Focus()
 			MsgBox("*** Informe o Nome do Cliente. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTREFE.Text) Then
+        If TXTREFE.Text = "" Then
 			TXTREFE.Focus()
 			MsgBox("*** Informe o Numero do Relatorio. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTENDR.Text) Then
+        If TXTENDR.Text = "" Then
 			TXTENDR.Focus()
 			MsgBox("*** Informe o Endereço. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTBCES.Text) Then
+        If TXTBCES.Text = "" Then
 			TXTBCES.Focus()
 
             MsgBox("*** Informe o Bairro / Cidade / Estado. ***")
@@ -55,61 +55,61 @@ Partial Friend Class FormSONDAGEM
             Exit Sub
 		End If
 
-        If IsNothing(TXTNFUR.Text) Then
+        If TXTNFUR.Text = "" Then
 			TXTNFUR.Focus()
             MsgBox("*** Informe o Numero do furo. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTDIMA.Text) Then
+        If TXTDIMA.Text = "" Then
 			TXTDIMA.Focus()
             MsgBox("*** Informe a Data de Inicio. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTCOT1.Text) Then
+        If TXTCOT1.Text = "" Then
 			TXTCOT1.Focus()
             MsgBox("*** Informe a Cota do Furo. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTENGE.Text) Then
+        If TXTENGE.Text = "" Then
 			TXTENGE.Focus()
             MsgBox("*** Informe o revestimento. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTDENU.Text) Then
+        If TXTDENU.Text = "" Then
 			TXTDENU.Focus()
             MsgBox("*** Informe o Numero do Desenho. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTDEST.Text) Then
+        If TXTDEST.Text = "" Then
 			TXTDEST.Focus()
             MsgBox("*** Informe o Nome do Desenhista. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTNAIN.Text) Then
+        If TXTNAIN.Text = "" Then
 			TXTNAIN.Focus()
             MsgBox("*** Informe o Nivel Inicial. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTNAINDH.Text) Then
+        If TXTNAINDH.Text = "" Then
 			TXTNAINDH.Focus()
             MsgBox("*** Informe a Data e Hora do Nivel Inicial. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTNAFI.Text) Then
+        If TXTNAFI.Text = "" Then
 			TXTNAFI.Focus()
             MsgBox("*** Informe o Nivel Final. ***")
 			Exit Sub
 		End If
 
-        If IsNothing(TXTNAFIDH.Text) Then
+        If TXTNAFIDH.Text = "" Then
 			TXTNAFIDH.Focus()
             MsgBox("*** Informe a Data e Hora do Nivel Final. ***")
 			Exit Sub
