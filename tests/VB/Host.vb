@@ -20,16 +20,22 @@ Public Module Host
         Return CType(result.AsArray(), IEnumerable).Cast(Of Object).Select(Function(v) v.Value).ToArray()
     End Function
 
+    ' Texts of the message boxes answered during the last WithDialog or Answering.
+    Public Messages As New List(Of String)
+
     ' Runs start (which shows a modal form of type T) and, once the form is shown, act on it.
-    ' The form is closed afterwards if act left it open.
-    Public Sub WithDialog(Of T As Form)(start As Action, act As Action(Of T))
+    ' The form is closed afterwards if act left it open. Message boxes are answered as in Answering.
+    Public Sub WithDialog(Of T As Form)(start As Action, act As Action(Of T), Optional answer As DialogResult = DialogResult.None)
         Dim failure As Exception = Nothing
+        Dim done = False
+        Messages.Clear()
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
+                AnswerMessageBoxes(answer)
                 Dim form = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-                If form Is Nothing Then Return
-                timer.Stop()
+                If done OrElse form Is Nothing Then Return
+                done = True
                 Try
                     act(form)
                 Catch e As Exception
@@ -44,6 +50,33 @@ Public Module Host
             timer.Dispose()
         End Try
         If failure IsNot Nothing Then Throw New Exception("in the dialog: " & failure.Message, failure)
+    End Sub
+
+    ' Runs start, answering each message box it shows (its first button, or answer) and keeping its text in Messages.
+    Public Function Answering(start As Action, Optional answer As DialogResult = DialogResult.None) As List(Of String)
+        Messages.Clear()
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub() AnswerMessageBoxes(answer)
+        timer.Start()
+        Try
+            start()
+        Finally
+            timer.Dispose()
+        End Try
+        Return Messages
+    End Function
+
+    Private Sub AnswerMessageBoxes(answer As DialogResult)
+        Dim boxType = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic)
+        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType() Is boxType AndAlso f.Visible).ToList()
+            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Messages.Add(CStr(boxType.GetField("msgbox_text", flags).GetValue(box)))
+            If answer = DialogResult.None Then
+                CType(boxType.GetField("buttons", flags).GetValue(box), Button())(0).PerformClick()
+            Else
+                box.DialogResult = answer
+            End If
+        Next
     End Sub
 
     ' A scratch folder for one test's files.
