@@ -388,9 +388,7 @@ Partial Public Class FormMEMORIALGERAL
                 Else
                     AZM = 450 - GRAUS(Math.Atan((YC - YC1) / (XC - XC1)))
                 End If
-                ' Only values above 360 are reduced, so due north (dx = 0, dy > 0, atan of
-                ' +Infinity) comes out as 360, not 0.
-                If AZM > 360 Then AZM = AZM - 360
+                If AZM >= 360 Then AZM = AZM - 360
             End If
             ComputeAzimuth = FormatDegreesMinutesSeconds(AZM, _codeA, "")
         Catch
@@ -447,10 +445,9 @@ Partial Public Class FormMEMORIALGERAL
         If NCD = 2 Then SEG = Format(Math.Abs(ANGS), "00.00")
         If NCD = 3 Then SEG = Format(Math.Abs(ANGS), "00.000")
         If NCD = 4 Then SEG = Format(Math.Abs(ANGS), "00.0000")
-        ' Only the whole-second format can round to exactly "60", so only NCD = 0 carries into
-        ' minutes and degrees: 10.9999999 gives 11°00'00".
-        If SEG = "60" Then
-            SEG = "00"
+        ' Seconds that round to 60 carry into minutes and degrees: 10.9999999 gives 11°00'00".
+        If Mid(SEG, 1, 2) = "60" Then
+            SEG = "00" & Mid(SEG, 3)
             MIN = Format(Math.Abs(AMIN + 1), "00")
             If MIN = "60" Then
                 MIN = "00"

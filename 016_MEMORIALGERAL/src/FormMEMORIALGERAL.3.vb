@@ -14,12 +14,9 @@ Partial Public Class FormMEMORIALGERAL
 #Region "Windows Form Designer generated code "
 #End Region
 
-	Public Declare Function SetForegroundWindow Lib "user32" (ByVal hwnd As IntPtr) As Integer
-
 	''' <summary>
 	''' Fills every option list and default, then restores saved settings, and only then records the
-	''' layout. The arrays filled here are declared without bounds, so they must already be sized to
-	''' hold at least the indices assigned below.
+	''' layout.
 	''' </summary>
 	Private Sub FormMEMORIALGERAL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		XFLAGVERIFICA = True

@@ -84,7 +84,7 @@ Partial Public Class FormMEMORIALGERAL
                 ' the value to that width.
                 XDISTANCIA(CurrentIndex) = Mid(Text23, 4, 17)
                 XRAIO(CurrentIndex) = Mid(Text23, 21, 20)
-                XCOMP(CurrentIndex) = Mid(Text23, 36)
+                XCOMP(CurrentIndex) = Mid(Text23, 41)
                 XAZIMUTE(CurrentIndex) = Mid(Text24, 4)
                 XCOORDX(CurrentIndex) = Mid(Text25, 4)
                 XCOORDY(CurrentIndex) = Mid(Text26, 4)
@@ -157,7 +157,7 @@ Partial Public Class FormMEMORIALGERAL
         _codeC = Text63
         _codeG = Text64
 
-        ComboBox11.Text = NumDecimalsAOptions(_codeA)
+        ComboBox11.Text = NumDecimalsAOptions(_codeA + 1)
         ComboBox8.Text = NumDecimalsDOptions(_codeD)
         ComboBox9.Text = NumDecimalsCOptions(_codeC)
         ComboBox14.Text = NumDecimalsGOptions(_codeG)
@@ -178,10 +178,10 @@ Partial Public Class FormMEMORIALGERAL
         TXTCREA.Text = Text73
         TXT74.Text = Text74
         '------------------------------------------------------------------------------------- OBSERVACOES
-        Text75 = LineInput(2)
-        Text76 = LineInput(2)
-        Text77 = LineInput(2)
-        Text78 = LineInput(2)
+        Text75 = Mid(LineInput(2), 4)
+        Text76 = Mid(LineInput(2), 4)
+        Text77 = Mid(LineInput(2), 4)
+        Text78 = Mid(LineInput(2), 4)
         TXT81.Text = Text75
         TXT82.Text = Text76
         TXT83.Text = Text77

@@ -10,10 +10,8 @@ Partial Public Class FormMEMORIALGERAL
     Private Sub LER_DADOSX_VELHO()
         Dim ID As String
         Dim LINHA As String
-        ' The first line is read here and each later one at the end of the loop body, so every
-        ' pass works on a line read beforehand.
-        LINHA = LineInput(2)
         Do Until EOF(2) 'loop until end of file
+            LINHA = LineInput(2)
 
             ID = Mid(LINHA, 1, 2)
 
@@ -81,10 +79,10 @@ Partial Public Class FormMEMORIALGERAL
                             XVERTICE(CurrentIndex) = Mid(Text21, 4)
                             XPONTO(CurrentIndex) = Mid(Text22, 4)
                             ' The distance is columns 4–20 (17 characters). The arc radius starts
-                            ' at column 21 and the arc length at column 36 of the same line.
+                            ' at column 21 and the arc length at column 41 of the same line.
                             XDISTANCIA(CurrentIndex) = Mid(Text23, 4, 17)
                             XRAIO(CurrentIndex) = Mid(Text23, 21, 20)    ' 05.06.2021 TRATAR CAMPOS DE ÂNGULO E COMPRIMENTO DE ARCO CONFORME XML
-                            XCOMP(CurrentIndex) = Mid(Text23, 36)        ' 05.06.2021 TRATAR CAMPOS DE ÂNGULO E COMPRIMENTO DE ARCO CONFORME XML
+                            XCOMP(CurrentIndex) = Mid(Text23, 41)        ' 05.06.2021 TRATAR CAMPOS DE ÂNGULO E COMPRIMENTO DE ARCO CONFORME XML
                             XAZIMUTE(CurrentIndex) = Mid(Text24, 4)
                             XCOORDX(CurrentIndex) = Mid(Text25, 4)
                             XCOORDY(CurrentIndex) = Mid(Text26, 4)
@@ -159,8 +157,6 @@ Partial Public Class FormMEMORIALGERAL
                     ' Unknown IDs are only logged and otherwise ignored.
                     Console.WriteLine("***NADA ***")
             End Select
-
-            LINHA = LineInput(2)
         Loop
 
         TXT02.Text = Text02
@@ -176,7 +172,7 @@ Partial Public Class FormMEMORIALGERAL
         ComboBox4.Text = CentralMeridian
         ComboBox5.Text = Text12
         ComboBox6.Text = Text13
-        ComboBox11.Text = NumDecimalsAOptions(_codeA)
+        ComboBox11.Text = NumDecimalsAOptions(_codeA + 1)
         ComboBox8.Text = NumDecimalsDOptions(_codeD)
         ComboBox9.Text = NumDecimalsCOptions(_codeC)
         ComboBox14.Text = NumDecimalsGOptions(_codeG)

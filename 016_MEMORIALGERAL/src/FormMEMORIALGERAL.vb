@@ -56,8 +56,6 @@ Partial Public Class FormMEMORIALGERAL
   Dim Longitude As Double
   Dim ResultCoordinate As String
   Dim VFATORESCALA As String
-  Dim XLPONTO() As String, _listSituations() As String, XLCONFRO() As String, SituationTexts() As String, XLCONFROX() As String, MeridianCodes() As String,
-        XLESC() As String, _listHe() As String, PaperFormats() As String
   Dim XDATA As String
   Dim XAREAM2 As String, XAREAHA As String, XPERIMETRO As String, XPONTOX As String, XLONGIT As String, XLATITU As String, XFATORK As String, XCONVER As String, XDATUM As String
 
