@@ -1855,7 +1855,7 @@ Public Class ClassFCDATUM
 
         Dim LinhasExcluir, ColunasExcluir As Integer
 
-        destinoTempJpg = System.IO.Path.GetDirectoryName(origemPng) + "\myimg.jpg"
+        destinoTempJpg = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(origemPng), "myimg.jpg")
 
         Dim bmp As System.Drawing.Image = New System.Drawing.Bitmap(origemPng)
 
