@@ -29,14 +29,31 @@ Public Class ClassMEMORIALINCRA
     ''' </summary>
     <CommandMethod("5MEMORIALINCRA")> _
   Public Sub NewCmd1()
+        INSTALACAO()
         Dim F As New FormMEMORIALINCRA
         Application.ShowModalDialog(F)
     End Sub
 
     <CommandMethod("TESTVBNET")> _
     Public Sub NewCmd2()
+        INSTALACAO()
         Dim F As New FormMEMORIALINCRA
         Application.ShowModalDialog(F)
+    End Sub
+
+    ' The values an installation writes (edition, CAD version, install folder), written once as the installer does.
+    Private Sub INSTALACAO()
+        Using k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(MICREG)
+            If k.GetValue("IDEV") Is Nothing Then k.SetValue("IDEV", "BRICSCAD")
+            If k.GetValue("CADV") Is Nothing Then k.SetValue("CADV", "BRICSCAD")
+        End Using
+        Using k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(MEMREG)
+            If k.GetValue("VXDRV") Is Nothing Then
+                Dim drv As String = IO.Path.GetDirectoryName(GetType(FormMEMORIALINCRA).Assembly.Location) & IO.Path.DirectorySeparatorChar
+                k.SetValue("VXDRV", drv)
+                k.SetValue("VXDRVT", drv)
+            End If
+        End Using
     End Sub
 
 

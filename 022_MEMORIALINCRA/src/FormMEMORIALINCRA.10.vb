@@ -114,23 +114,23 @@ Partial Public Class FormMEMORIALINCRA
             If Mid(X61, 6, 1) = "" Then NCDA = 0 Else NCDA = Mid(X61, 6, 1)
             TXTRESPONSAVEL.Text = Mid(X71, 4)
             TXTTITULO.Text = Mid(X72, 4)
+            X73 = Mid(X73, 4)
             If Mid(X73, 1, 4) = "CFTA" Then
-                X73 = Mid(X73, 5)
                 ComboBox2.Text = Mid(X73, 1, 4)
+                X73 = Mid(X73, 5)
             ElseIf Mid(X73, 1, 3) = "CFT" Then
-                X73 = Mid(X73, 4)
                 ComboBox2.Text = Mid(X73, 1, 3)
+                X73 = Mid(X73, 4)
             ElseIf Mid(X73, 1, 3) = "CRT" Then
-                X73 = Mid(X73, 4)
                 ComboBox2.Text = Mid(X73, 1, 3)
+                X73 = Mid(X73, 4)
             ElseIf Mid(X73, 1, 3) = "CAU" Then
-                X73 = Mid(X73, 4)
                 ComboBox2.Text = Mid(X73, 1, 3)
+                X73 = Mid(X73, 4)
             ElseIf Mid(X73, 1, 3) = "RRT" Then
-                X73 = Mid(X73, 4)
                 ComboBox2.Text = Mid(X73, 1, 3)
-            Else
                 X73 = Mid(X73, 4)
+            Else
                 ComboBox2.Text = "CREA"
             End If
             TXTCREA.Text = X73

@@ -230,6 +230,29 @@ Partial Public Class FormMEMORIALINCRA
         VCM = Mid(VCM, 1, 3) + "°" + Mid(VCM, 5, 2) + "'" + Format((W2 * 10000), "00.00") + """ "
     End Sub
     ''' <summary>
+    ''' Scale factor VFATORESCALA and meridian convergence VCM of the vertex CONVERTE_UTMGEO has just
+    ''' converted (VLAD, VLOD), on the central meridian of ComboBox4 and the ellipsoid of IDATUM.
+    ''' </summary>
+    Private Sub CALCULA_CONVERGENCIA_FATORDEESCALA()
+        Dim A As Double = 6378137, B As Double = 6356752.31414036
+        If IDATUM = 0 Then A = 6378160 : B = 6356774.71919531
+        If IDATUM = 1 Then A = 6378388 : B = 6356911.94612795
+        If IDATUM = 2 Then B = 6356752.31424518
+        Dim DL As Double = RADIANOS(VLOD + Val(ComboBox4.Text))
+        Dim C2 As Double = Cos(RADIANOS(VLAD)) ^ 2, N2 As Double = (A ^ 2 - B ^ 2) / B ^ 2 * C2
+        Dim G As Double = DL * Sin(RADIANOS(VLAD)) * (1 + (DL ^ 2 * C2) / 3 * (1 + 3 * N2 + 2 * N2 ^ 2) + (DL ^ 2 * C2) ^ 2 / 15 * (2 - Tan(RADIANOS(VLAD)) ^ 2))
+        VFATORESCALA = Format(FATOR_ESCALA(VLAD, VLOD + Val(ComboBox4.Text), A, B), "#0.00000000")
+        VCM = FCDEGGMS(GRAUS(G), NCDA, "")
+    End Sub
+    ''' <summary>
+    ''' UTM point scale factor at latitude FI, DL degrees from the central meridian, ellipsoid A/B.
+    ''' </summary>
+    Private Function FATOR_ESCALA(ByVal FI As Double, ByVal DL As Double, ByVal A As Double, ByVal B As Double) As Double
+        Dim W As Double = (RADIANOS(DL) * Cos(RADIANOS(FI))) ^ 2, T As Double = Tan(RADIANOS(FI)) ^ 2
+        Dim EL2 As Double = (A ^ 2 - B ^ 2) / B ^ 2, C As Double = EL2 * Cos(RADIANOS(FI)) ^ 2
+        Return 0.9996 * (1 + (1 + C) * W / 2 + (5 - 4 * T + 42 * C + 13 * C ^ 2 - 28 * EL2) * W ^ 2 / 24 + (61 - 148 * T + 16 * T ^ 2) * W ^ 3 / 720)
+    End Function
+    ''' <summary>
     ''' Builds local-plane coordinates, UTM and local distances and azimuths, the perimeter, and the
     ''' area for the boundary in XCOORDX and XCOORDY. The output arrays need at least XNCO + 1
     ''' entries.
@@ -346,7 +369,7 @@ Partial Public Class FormMEMORIALINCRA
             Else
                 Z_rumoBY = 450 - GRAUS(Atan((X3TLY3 - X3TLY1) / (X3TLX3 - X3TLX1)))
             End If
-            If Z_rumoBY > 360 Then Z_rumoBY = Z_rumoBY - 360
+            If Z_rumoBY >= 360 Then Z_rumoBY = Z_rumoBY - 360
             ' On a single-line If, the Else belongs to the inner If.
             If OPCAO = 1 Then If Z_rumoBY + XJC109 < 0 Then Z_rumoTL = Z_rumoBY + XJC109 + 360 Else Z_rumoTL = Z_rumoBY + XJC109
             ' This is the distance from the centroid to the vertex, not the segment length; it is

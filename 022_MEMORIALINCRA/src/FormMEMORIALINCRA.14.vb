@@ -99,6 +99,16 @@ Partial Public Class FormMEMORIALINCRA
         PA_AN8 = PCU8
     End Sub
     ''' <summary>
+    ''' Local-plane factor XJC109Y of the point PCA10Y/PCD10Y: its UTM scale factor times R/(R+h), with
+    ''' R the mean radius at the base latitude PCL8 and h the base height PCE16 (PCT8 above).
+    ''' </summary>
+    Private Sub CALCULA_LOCAL_AUXILIAR_COORD(ByVal PCA2 As String, ByVal PCA5 As Double, ByVal PCD5 As Double, ByVal PCD6 As Integer, ByVal PCA7 As String, ByVal PCA10 As Double, ByVal PCD10 As Double, ByVal PCE16 As Double, ByVal PCL8 As Double, ByVal PCN8 As Double, ByVal PCA7Y As String, ByVal PCA10Y As Double, ByVal PCD10Y As Double, ByRef XJC109Y As Double)
+        Dim PCL8Y, PCN8Y, PA_AN8Y As Double
+        CALCULA_LOCAL_AUXILIAR_BASE(PCA2, PCA5, PCD5, PCD6, PCA7Y, PCA10Y, PCD10Y, PCE16, PCL8Y, PCN8Y, PA_AN8Y)
+        Dim PCS8 As Double = PCA5 * Sqrt(1 - (PCA5 ^ 2 - PCD5 ^ 2) / PCA5 ^ 2) / (1 - (PCA5 ^ 2 - PCD5 ^ 2) / PCA5 ^ 2 * Sin(RADIANOS(PCL8)) ^ 2)
+        XJC109Y = PCS8 / (PCS8 + PCE16) * FATOR_ESCALA(PCL8Y, PCN8Y - PCD6 * Sign(PCD6), PCA5, PCD5)
+    End Sub
+    ''' <summary>
     ''' 4 * Atan(1) is pi. ByRef still accepts expressions, which are passed as temporaries.
     ''' </summary>
     Private Function RADIANOS(ByRef ANGG As Double) As Double
@@ -210,7 +220,7 @@ Partial Public Class FormMEMORIALINCRA
             Else
                 AZIMTr = 450 - GRAUS(Atan((VNO - VNOA) / (VRE - VREA)))
             End If
-            If AZIMTr > 360 Then
+            If AZIMTr >= 360 Then
                 AZIMTr = AZIMTr - 360
             End If
         End If

@@ -217,8 +217,16 @@ Partial Public Class FormMEMORIALINCRA
 
     Private Sub ComboBox7_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox7.SelectedIndexChanged
         Dim I As Integer = ComboBox7.SelectedIndex
-        XDATUM = XLDATUM(IDATUM)
         IDATUM = I
+        XDATUM = XLDATUM(IDATUM)
+    End Sub
+
+    Private Sub ComboBox8_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox8.SelectedIndexChanged
+        VSXNFONTE = ComboBox8.SelectedItem.ToString()
+    End Sub
+
+    Private Sub ComboBox8_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox8.TextChanged
+        VSXNFONTE = ComboBox8.Text
     End Sub
 
     Private Sub ComboBox11_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox11.SelectedIndexChanged

@@ -33,17 +33,17 @@ Partial Public Class FormMEMORIALINCRA
         ' readers below use the same number.
         FileOpen(2, XARQM, OpenMode.Input)
         X00 = LineInput(2)
-        ' "00**INCRA" must be tested before the shorter "00**" prefix, which it also matches.
+        ' "00**INCRA" and "00**GERAL" must be tested before the shorter "00**" prefix, which they also match.
         If Mid(X00, 1, 9) = "00**INCRA" Then
             LER_DADOSX00()
+        ElseIf Mid(X00, 1, 9) = "00**GERAL" Then
+            MsgBox("*** ESTE ARQUIVO É DO MEMORIAL GERAL, NÃO PODE SER ABERTO AQUI. ***")
         ElseIf Mid(X00, 1, 4) = "00-*" Then
             LER_DADOSX00()
         ElseIf Mid(X00, 1, 4) = "00**" Then
             LER_DADOSXXX()
         ElseIf Mid(X00, 1, 3) = "01-" Then
             LER_DADOSXVV()
-        ElseIf Mid(X00, 1, 3) = "00**GERAL" Then
-            MsgBox("*** ESTE ARQUIVO É DO MEMORIAL GERAL, NÃO PODE SER ABERTO AQUI. ***")
         Else
             MsgBox("*** FORMATO DE ARQUIVO INVALIDO, NÃO PODE SER ABERTO. ***")
         End If
@@ -267,27 +267,25 @@ Partial Public Class FormMEMORIALINCRA
 
         TXTRESPONSAVEL.Text = Mid(X71, 4)
         TXTTITULO.Text = Mid(X72, 4)
-        ' "CFTA" must be tested before "CFT", which it also matches. Each branch drops the code
-        ' prefix, puts the next 3 or 4 characters in ComboBox2, and leaves the whole remainder in
-        ' X73 for TXTCREA.
+        ' After the "73-" tag, "CFTA" must be tested before "CFT", which it also matches. Each branch
+        ' puts the council code in ComboBox2 and leaves the number in X73 for TXTCREA.
+        X73 = Mid(X73, 4)
         If Mid(X73, 1, 4) = "CFTA" Then
-            X73 = Mid(X73, 5)
             ComboBox2.Text = Mid(X73, 1, 4)
+            X73 = Mid(X73, 5)
         ElseIf Mid(X73, 1, 3) = "CFT" Then
-            X73 = Mid(X73, 4)
             ComboBox2.Text = Mid(X73, 1, 3)
+            X73 = Mid(X73, 4)
         ElseIf Mid(X73, 1, 3) = "CRT" Then
-            X73 = Mid(X73, 4)
             ComboBox2.Text = Mid(X73, 1, 3)
+            X73 = Mid(X73, 4)
         ElseIf Mid(X73, 1, 3) = "CAU" Then
-            X73 = Mid(X73, 4)
             ComboBox2.Text = Mid(X73, 1, 3)
+            X73 = Mid(X73, 4)
         ElseIf Mid(X73, 1, 3) = "RRT" Then
-            X73 = Mid(X73, 4)
             ComboBox2.Text = Mid(X73, 1, 3)
-        Else
-            ' Any other prefix is taken as 3 characters and shown as CREA.
             X73 = Mid(X73, 4)
+        Else
             ComboBox2.Text = "CREA"
         End If
 

@@ -239,33 +239,31 @@ Partial Public Class FormMEMORIALINCRA
         TXTRESPONSAVEL.Text = Mid(X71, 4)
         TXTTITULO.Text = Mid(X72, 4)
 
-        ' If the raw line starts with one of these codes, that code is removed. The next
-        ' characters of the same length go to ComboBox2, and TXTCREA receives the text after the
-        ' code, those characters included. Any other line loses its 3-character prefix, and
-        ' ComboBox2 is set to CREA.
+        ' After the 3-character tag, a leading council code goes to ComboBox2 and the number after it
+        ' to TXTCREA. Any other text is a CREA number.
+        X73 = Mid(X73, 4)
         If Mid(X73, 1, 4) = "CFTA" Then
-            X73 = Mid(X73, 5)
             ComboBox2.Text = Mid(X73, 1, 4)
+            X73 = Mid(X73, 5)
         Else
             If Mid(X73, 1, 3) = "CFT" Then
-                X73 = Mid(X73, 4)
                 ComboBox2.Text = Mid(X73, 1, 3)
+                X73 = Mid(X73, 4)
             Else
                 If Mid(X73, 1, 3) = "CRT" Then
-                    X73 = Mid(X73, 4)
                     ComboBox2.Text = Mid(X73, 1, 3)
+                    X73 = Mid(X73, 4)
                 Else
                     If Mid(X73, 1, 3) = "CAU" Then
-                        X73 = Mid(X73, 4)
                         ComboBox2.Text = Mid(X73, 1, 3)
+                        X73 = Mid(X73, 4)
                     Else
                         If Mid(X73, 1, 3) = "RRT" Then
-                            X73 = Mid(X73, 4)
-
-
                             ComboBox2.Text = Mid(X73, 1, 3)
-                        Else
+
+
                             X73 = Mid(X73, 4)
+                        Else
                             ComboBox2.Text = "CREA"
                         End If
                     End If

@@ -81,7 +81,6 @@ Partial Public Class FormMEMORIALINCRA
     Dim NCDS As Integer
     Dim FLAGNOVO As Boolean
     Dim VSXNFONTE As String
-    Dim XFLAGNORMAS As Integer 'INCRA
     ' Variavel da aplicacao acadstartup para as de UTM
 
     Private CtrlPos() As ControlPlaces
