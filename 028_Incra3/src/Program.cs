@@ -1,5 +1,6 @@
 using Newtonsoft.Json;
 using System;
+using System.Configuration;
 using System.Linq;
 using System.Net;
 using System.Net.Http;
@@ -9,8 +10,8 @@ namespace Incra3
 {
     class Program
     {
-        private const string _apiToken = "YOUR_API_TOKEN";
-        private const string _apiUrl = "https://api.infosimples.com/api/v2/consultas/";
+        private static readonly string _apiToken = ConfigurationManager.AppSettings["apiToken"] ?? "YOUR_API_TOKEN";
+        private static readonly string _apiUrl = ConfigurationManager.AppSettings["apiUrl"] ?? "https://api.infosimples.com/api/v2/consultas/";
 
         static async Task Main(string[] args)
         {
