@@ -164,10 +164,9 @@ Public Class ClassFARQSHP
         shapesour.ShapeFields(2).Value = 1.23
         shapesour.ShapeFields(3).Value = Now
 
-        linha = LineInput(3)
-
         While Not EOF(3)
 
+            linha = LineInput(3)
             ' Fixed columns: name in 1-10, X in 11-30, Y in 31-50; Val always reads a period as
             ' the decimal point and gives 0 for blank text.
             oSNome = Mid(linha, 1, 10)
@@ -175,7 +174,6 @@ Public Class ClassFARQSHP
             newy = Val(Mid(linha, 31, 20))
 
             Dim ver As ArcShapeFileDLL.Vertice = shapesour.Vertices.AddVertice(newx, newy)
-            linha = LineInput(3)
         End While
 
         ' All vertices read so far become one record.
@@ -252,8 +250,8 @@ Public Class ClassFARQSHP
                 newy = CDbl(Mid(linha, 31, 20))
 
                 If byteType = "shpPointZ" Then
-                    newz = CDbl(Mid(linha, 41, 20))
-                    Dim verZ As ArcShapeFileDLL.Vertice = shape.Vertices.AddVertice(newx, newy, CShort(newz))
+                    newz = CDbl(Mid(linha, 51, 20))
+                    Dim verZ As ArcShapeFileDLL.Vertice = shape.Vertices.AddVertice(newx, newy, newz)
                 Else
                     Dim ver As ArcShapeFileDLL.Vertice = shape.Vertices.AddVertice(newx, newy)
                 End If
@@ -262,10 +260,6 @@ Public Class ClassFARQSHP
             End While
 
             shape.CreateShape()
-            ' LineInput raises an error at end of file, so it only reads when data remains.
-            If Not EOF(3) Then
-                linha = LineInput(3)
-            End If
         End While
 
         shape = Nothing
