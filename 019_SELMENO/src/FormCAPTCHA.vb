@@ -2,9 +2,9 @@
 Public Class FormCAPTCHA
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents LBLIMG As New Label With {.Location = New Point(12, 12), .AutoSize = True, .Font = New Font(FontFamily.GenericMonospace, 16.0!, FontStyle.Bold)}
-    Friend WithEvents TXTTXT As New TextBox With {.Location = New Point(12, 52), .Width = 200}
-    Friend WithEvents BTOK As New Button With {.Location = New Point(12, 84), .Text = "OK"}
+    Friend WithEvents LBLIMG As New Label With {.Name = "LBLIMG", .Location = New Point(12, 12), .AutoSize = True, .Font = New Font(FontFamily.GenericMonospace, 16.0!, FontStyle.Bold)}
+    Friend WithEvents TXTTXT As New TextBox With {.Name = "TXTTXT", .Location = New Point(12, 52), .Width = 200}
+    Friend WithEvents BTOK As New Button With {.Name = "BTOK", .Location = New Point(12, 84), .Text = "OK"}
 
     Public Sub New()
         Me.Text = "CAPTCHA"

@@ -3,10 +3,10 @@
 Public Class FormCHAVEX
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Label1 As New Label With {.Location = New Point(12, 12), .AutoSize = True, .Text = "NÚMERO DE SERIE"}
-    Friend WithEvents TXTNSE As New TextBox With {.Location = New Point(12, 32), .Width = 200, .CharacterCasing = CharacterCasing.Upper}
-    Friend WithEvents BTVERIFICAR As New Button With {.Location = New Point(12, 64), .Width = 95, .Text = "VERIFICAR"}
-    Friend WithEvents BTSAIR As New Button With {.Location = New Point(117, 64), .Width = 95, .Text = "SAIR"}
+    Friend WithEvents Label1 As New Label With {.Name = "Label1", .Location = New Point(12, 12), .AutoSize = True, .Text = "NÚMERO DE SERIE"}
+    Friend WithEvents TXTNSE As New TextBox With {.Name = "TXTNSE", .Location = New Point(12, 32), .Width = 200, .CharacterCasing = CharacterCasing.Upper}
+    Friend WithEvents BTVERIFICAR As New Button With {.Name = "BTVERIFICAR", .Location = New Point(12, 64), .Width = 95, .Text = "VERIFICAR"}
+    Friend WithEvents BTSAIR As New Button With {.Name = "BTSAIR", .Location = New Point(117, 64), .Width = 95, .Text = "SAIR"}
 
     Public Sub New()
         Me.Text = "CHAVE"

@@ -3,9 +3,9 @@
 Public Class FormFireWall
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents LBLID As New Label With {.Location = New Point(12, 12), .AutoSize = True}
-    Friend WithEvents BTTESTAR As New Button With {.Location = New Point(12, 44), .Width = 120, .Text = "TESTAR CONEXÃO"}
-    Friend WithEvents BTSAIR As New Button With {.Location = New Point(142, 44), .Width = 120, .Text = "SAIR"}
+    Friend WithEvents LBLID As New Label With {.Name = "LBLID", .Location = New Point(12, 12), .AutoSize = True}
+    Friend WithEvents BTTESTAR As New Button With {.Name = "BTTESTAR", .Location = New Point(12, 44), .Width = 120, .Text = "TESTAR CONEXÃO"}
+    Friend WithEvents BTSAIR As New Button With {.Name = "BTSAIR", .Location = New Point(142, 44), .Width = 120, .Text = "SAIR"}
 
     Public Sub New()
         Me.Text = "FIREWALL"
