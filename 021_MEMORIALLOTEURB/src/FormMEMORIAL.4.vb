@@ -5,8 +5,8 @@ Partial Public Class FormMEMORIAL
 		Dim IDX As Short
 
 		IDX = ComboBox7.SelectedIndex
-		XDATUM = XLDATUM(IDATUM)
 		IDATUM = IDX
+		XDATUM = XLDATUM(IDATUM)
 
 	End Sub
 
@@ -424,7 +424,7 @@ Partial Public Class FormMEMORIAL
 
 	End Sub
 
-	Private Sub CMDVIDEOA_Click(sender As Object, e As EventArgs) Handles CMDVIDEOA.Click
+	Private Sub CMDVIDEOA_Click(sender As Object, e As EventArgs) Handles ViewAButton.Click
 		VIXTIPO = 7
 
 		SUB_MEMORIAL_GR_VAR()
@@ -451,7 +451,7 @@ Partial Public Class FormMEMORIAL
 
 	End Sub
 
-	Private Sub CMDSAIR_Click(eventSender As Object, eventArgs As EventArgs) Handles CMDSAIR.Click
+	Private Sub CMDSAIR_Click(eventSender As Object, eventArgs As EventArgs) Handles ExitButton.Click
 		VIXTIPO = 0
 
 		' When FLAGOK is false the data is not saved. Only the exit code 0 is written, so the host

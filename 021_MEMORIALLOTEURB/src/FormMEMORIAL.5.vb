@@ -223,8 +223,6 @@ Partial Public Class FormMEMORIAL
         ComboBox4.Text = _mcText   'COMBOBOX DE MUNICIPIO
         ComboBox5.Text = XL12
         ComboBox6.Text = XL13
-        ComboBox8.Text = _ddCodeList(_ddCodeIndex)
-        ComboBox9.Text = _dcCodeList(_coordinateDecimals)
         ' An empty model falls back to the first entry of _memorialModels.
         If XL14 = "" Then
             ComboBox10.Text = _memorialModels(0)
@@ -247,6 +245,8 @@ Partial Public Class FormMEMORIAL
         _flagV = XL59
         _ddCodeIndex = Val(XL60)
         _coordinateDecimals = Val(XL61)
+        ComboBox8.Text = _ddCodeList(_ddCodeIndex)
+        ComboBox9.Text = _dcCodeList(_coordinateDecimals)
         TXTRESPONSAVEL.Text = XL71
         TXTTITULO.Text = XL72
         TXTCREA.Text = XL73

@@ -55,7 +55,7 @@ Partial Public Class FormMEMORIAL
         ' Each distance is formatted to _ddCodeIndex decimals before it is added. The total is
         ' therefore built from the distances as formatted, not at full precision.
         For Index = 0 To _pointCount - 1
-            xTOTPERIMETRO = xTOTPERIMETRO + Val(FormatNumber(XDISTANCIA(Index), _ddCodeIndex))
+            xTOTPERIMETRO = xTOTPERIMETRO + Math.Round(Val(XDISTANCIA(Index)), _ddCodeIndex, MidpointRounding.AwayFromZero)
         Next
         XPERIMETRO = FormatNumber(xTOTPERIMETRO, _ddCodeIndex)
         TXT44.Text = XPERIMETRO
@@ -76,6 +76,7 @@ Partial Public Class FormMEMORIAL
         End If
         VSXARQD = K_MLUREG.GetValue("VSXARQD", "").ToString
         VSXMEARQ = K_MLUREG.GetValue("VSXMEARQ", "").ToString
+        NOMEARQ = VSXMEARQ
         Me.Text = NOMEARQ
         VIXTIPO = K_MLUREG.GetValue("VIXTIPO")
         TXT02.Text = K_MLUREG.GetValue("VSXIMOVEL", "").ToString
