@@ -80,7 +80,7 @@ Module Module1
         Next
         Dim allstrings As String = ""
         For p = 2 To iRowCount - 2
-            If p >= replaceCount(p) Then
+            If p >= replaceCount(0) Then
                 Dim Everystrings As String = DetailString
                 For m = 0 To iColumCount - 1
                     ' Each copy of the section takes this column's next row, and the counter moves
@@ -99,8 +99,8 @@ Module Module1
         Next
 
         doc.Range.Replace(SplitString, "")
-        ' Removes the last four characters, so "book.xls" is saved as "book.doc".
-        Dim FileName As String = TxtXlsPath.Substring(0, TxtXlsPath.Length - 4)
+        ' Drops the extension, so "book.xls" or "book.xlsx" is saved as "book.doc".
+        Dim FileName As String = Path.ChangeExtension(TxtXlsPath, Nothing)
         doc.Save(FileName + ".doc")
     End Sub
 
