@@ -14,7 +14,7 @@ Public Class FormTESTEHTTP
 
     Sub TESTEHTTP()
 
-        Dim url As String = "https://testserver.example"
+        Dim url As String = My.Settings.URLTESTE
 
         ' Process-wide, and it replaces every other protocol, so all later connections, including
         ' the other buttons', offer only TLS 1.2.
@@ -38,7 +38,7 @@ Public Class FormTESTEHTTP
 
     Private Sub BTTESTEHTTP1_Click(sender As Object, e As EventArgs) Handles BTTESTEHTTP1.Click
 
-        Dim url As String = "https://testserver.example"
+        Dim url As String = My.Settings.URLTESTE
 
         System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls12
         Dim request As System.Net.HttpWebRequest = System.Net.WebRequest.Create(url)
@@ -66,7 +66,7 @@ Public Class FormTESTEHTTP
 
     Private Sub BTTESTEHTTP2_Click(sender As Object, e As EventArgs) Handles BTTESTEHTTP2.Click
 
-        Dim uri As New Uri("https://testserver.example")
+        Dim uri As New Uri(My.Settings.URLTESTE)
         Dim request As WebRequest
         System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls12
         request = WebRequest.Create(uri)
@@ -90,7 +90,7 @@ Public Class FormTESTEHTTP
 
     Private Sub BTTESTEWEB_Click(sender As Object, e As EventArgs) Handles BTTESTEWEB.Click
 
-        Dim url As String = "https://testserver.example"
+        Dim url As String = My.Settings.URLTESTE
         System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls12
         Dim wClient As New WebClient()
 
@@ -106,7 +106,7 @@ Public Class FormTESTEHTTP
     Private Async Sub BTTESTEHTTP3_Click(sender As Object, e As EventArgs) Handles BTTESTEHTTP3.Click
 
         Dim client As New System.Net.Http.HttpClient()
-        Dim site As New Uri("https://testserver.example")
+        Dim site As New Uri(My.Settings.URLTESTE)
 
         Dim response As String = Await client.GetStringAsync(site)
         MsgBox(response)
