@@ -119,7 +119,7 @@ Public Class SELMENO
                     ' eight. Example: serial 170605645 gives "A2B3C4D", padded to "0A2B3C4D"
                     ' and split into "0A2B-3C4D".
                     CLbl = Hex(lNumber.ToString)
-                    CLbl = Right("0000000" + CLbl, 8)
+                    CLbl = CLbl.PadLeft(8, "0"c)
                     strLbl = Mid$(CLbl, 1, 4) & "-" & Mid$(CLbl, 5, 4)
                     ' Only the drive root is searched. With tipo0 "V5" the pattern is
                     ' "MEMORIALCADV5*.exe"; with any type not listed above it starts with
@@ -162,7 +162,7 @@ Public Class SELMENO
         ' is "0000-0000" after the message.
         nIDVE = lNumber.ToString
         CLbl = Hex(lNumber.ToString)
-        CLbl = Right("0000000" + CLbl, 8)
+        CLbl = CLbl.PadLeft(8, "0"c)
         strLbl = Mid$(CLbl, 1, 4) & "-" & Mid$(CLbl, 5, 4)
         IDVEX = strLbl
         Return New ResultBuffer(New TypedValue(CType(CStr(5005), Integer), IDVEX))
