@@ -8,7 +8,7 @@ Imports Xunit
 Public Class FCDATUMTests
 
     Private ReadOnly fc As New ClassFCDATUM()
-    Private Const Elevation As String = "http://127.0.0.1:8642/maps/api/elevation/xml?locations=-46.6,-23.5&key=K"
+    Private Shared Elevation, Servers As String
 
     ' Mono's settings provider reads the entry program's .config, not the tests': take FCDATUM's settings from ours.
     Shared Sub New()
@@ -17,6 +17,8 @@ Public Class FCDATUMTests
         For Each setting As SettingElement In mine.Settings
             settings(setting.Name) = setting.Value.ValueXml.InnerText
         Next
+        Elevation = settings("URLALTITUDE") & "?locations=-46.6,-23.5&key=K"
+        Servers = New Uri(Elevation).GetLeftPart(UriPartial.Authority)
     End Sub
 
     Private Function Run(f As Func(Of ResultBuffer, Object), ParamArray args() As Object) As Object()
@@ -104,12 +106,12 @@ Public Class FCDATUMTests
     <Fact>
     Public Sub IMPALTGH_reads_the_elevation_once_paid()
         Dim web As New WebClient()
-        web.UploadString("http://127.0.0.1:8642/_test/paid/elevation", "")
+        web.UploadString(Servers & "/_test/paid/elevation", "")
         Try
-            web.UploadString("http://127.0.0.1:8642/_test/elevation?locations=-46.6,-23.5", "812.4")
+            web.UploadString(Servers & "/_test/elevation?locations=-46.6,-23.5", "812.4")
             Assert.Equal({"OK", "812.4"}, Run(AddressOf fc.IMPALTGH, "-46.6", "-23.5", "KEY").Take(2))
         Finally
-            web.UploadString("http://127.0.0.1:8642/_test/paid/elevation", "DELETE", "")
+            web.UploadString(Servers & "/_test/paid/elevation", "DELETE", "")
         End Try
     End Sub
 
