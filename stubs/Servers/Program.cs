@@ -36,7 +36,8 @@ namespace Servers
                 }
                 catch (Exception e)
                 {
-                    Reply(context, 500, "text/plain", e.ToString());
+                    try { Reply(context, 500, "text/plain", e.ToString()); }
+                    catch (Exception) { context.Response.Abort(); }
                 }
             }
         }
