@@ -70,7 +70,7 @@ Partial Public Class FORMBD
     ''' contents.
     ''' </summary>
     Private Sub ObterImoveis()
-        Dim apiUrl As String = [String].Format("https://api.example/api/imoveis/{0}", XCPJ)
+        Dim apiUrl As String = [String].Format(My.Settings.URLBD & "imoveis/{0}", XCPJ)
         Dim responseData As String
 
         ' Make HTTP GET request
@@ -90,7 +90,7 @@ Partial Public Class FORMBD
     End Sub
 
     Private Sub ObterProprietarios()
-        Dim apiUrl As String = [String].Format("https://api.example/api/proprietarios/{0}", XCPJ)
+        Dim apiUrl As String = [String].Format(My.Settings.URLBD & "proprietarios/{0}", XCPJ)
         Dim responseData As String
 
         ' Make HTTP GET request
@@ -108,7 +108,7 @@ Partial Public Class FORMBD
     End Sub
 
     Private Sub ObterResponsaveisTecnicos()
-        Dim apiUrl As String = [String].Format("https://api.example/api/resptecs/{0}", XCPJ)
+        Dim apiUrl As String = [String].Format(My.Settings.URLBD & "resptecs/{0}", XCPJ)
         Dim responseData As String
 
         ' Make HTTP GET request
@@ -296,7 +296,7 @@ Partial Public Class FORMBD
     Public Sub UpsertImovel(imovel As Imovel)
         ' With _imovelId at 0 after Incluir, the PUT goes to .../imoveis/0; after a pick or a save
         ' it goes to that record's Id.
-        Dim apiUrl As String = [String].Format("https://api.example/api/imoveis/{0}", _imovelId)
+        Dim apiUrl As String = [String].Format(My.Settings.URLBD & "imoveis/{0}", _imovelId)
         Dim responseData As String
 
         ' Make HTTP PUT request
@@ -330,7 +330,7 @@ Partial Public Class FORMBD
 
     ' Se já existir o registro no banco de dados, ele vai atualizar o registro existente com os campos alterados 
     Public Sub UpsertProprietario(proprietario As Proprietario)
-        Dim apiUrl As String = [String].Format("https://api.example/api/proprietarios/{0}", _proprietarioId)
+        Dim apiUrl As String = [String].Format(My.Settings.URLBD & "proprietarios/{0}", _proprietarioId)
         Dim responseData As String
 
         ' Make HTTP PUT request
@@ -356,7 +356,7 @@ Partial Public Class FORMBD
     End Sub
 
     Public Sub UpsertResponsavelTecnico(responsavelTecnico As ResponsavelTecnico)
-        Dim apiUrl As String = [String].Format("https://api.example/api/resptecs/{0}", _responsavelTecnicoId)
+        Dim apiUrl As String = [String].Format(My.Settings.URLBD & "resptecs/{0}", _responsavelTecnicoId)
         Dim responseData As String
 
         ' Make HTTP PUT request
@@ -641,7 +641,7 @@ Partial Public Class FORMBD
 
     ' Excluir Imovel
     Private Sub DeleteImovel()
-        Dim apiUrl As String = [String].Format("https://api.example/api/imoveis/{0}", _imovelId)
+        Dim apiUrl As String = [String].Format(My.Settings.URLBD & "imoveis/{0}", _imovelId)
         Dim responseData As String
 
         Using wc As New WebClient()
@@ -655,7 +655,7 @@ Partial Public Class FORMBD
 
     ' Excluir Proprietario
     Private Sub DeleteProprietario()
-        Dim apiUrl As String = [String].Format("https://api.example/api/proprietarios/{0}", _proprietarioId)
+        Dim apiUrl As String = [String].Format(My.Settings.URLBD & "proprietarios/{0}", _proprietarioId)
         Dim responseData As String
 
         Using wc As New WebClient()
@@ -667,7 +667,7 @@ Partial Public Class FORMBD
 
     ' Excluir Responsável Técnico 
     Private Sub DeleteResponsavelTecnico()
-        Dim apiUrl As String = [String].Format("https://api.example/api/resptecs/{0}", _responsavelTecnicoId)
+        Dim apiUrl As String = [String].Format(My.Settings.URLBD & "resptecs/{0}", _responsavelTecnicoId)
         MsgBox(apiUrl)
         Dim responseData As String
 

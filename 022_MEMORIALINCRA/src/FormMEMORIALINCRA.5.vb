@@ -37,6 +37,7 @@ Partial Public Class FormMEMORIALINCRA
         End If
         ' FORMBDABA tells FORMBD which record set to open. Value 0 is followed by copying the
         ' property fields back.
+        FLAGBDEXP = False
         FORMBDABA = 0
         Dim frm As New FORMBD
         Application.ShowModalDialog(frm)
@@ -73,6 +74,7 @@ Partial Public Class FormMEMORIALINCRA
             XCPJ = "00000000000"
         End If
         ' Value 1 is followed by copying back only the owner name and CPF/CNPJ.
+        FLAGBDEXP = False
         FORMBDABA = 1
         Dim frm As New FORMBD
         Application.ShowModalDialog(frm)
