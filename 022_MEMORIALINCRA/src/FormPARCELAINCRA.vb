@@ -52,12 +52,12 @@ Public Class FormPARCELAINCRA
         TXTCODIGO.Text = Clipboard.GetText().Trim
     End Sub
     Private Sub BTCONSULTAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTCONSULTAR.Click
+        XCODIGOI = TXTCODIGO.Text.Trim
         K_MICREG = Registry.CurrentUser.CreateSubKey(MICREG, RegistryKeyPermissionCheck.ReadWriteSubTree)
         K_MICREG.SetValue("XCODIGOI", XCODIGOI, RegistryValueKind.String)
         K_MICREG.Close()
-        XCODIGOI = TXTCODIGO.Text.Trim
         XRETCOD = 1
-        Dim XARQ As String = XDRV & "INCRA\CONSULTAINCRA.EXE"
+        Dim XARQ As String = IO.Path.Combine(XDRV, "INCRA", "CONSULTAINCRA.EXE")
         Dim PH As New ProcessStartInfo
         PH.FileName = XARQ
         PH.Arguments = XCODIGOI

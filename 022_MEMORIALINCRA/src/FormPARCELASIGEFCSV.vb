@@ -10,6 +10,7 @@ Public Class FormPARCELASIGEFCSV
     ''' </summary>
     Private Sub BTIMPORTAR_Click(sender As System.Object, e As System.EventArgs) Handles BTIMPORTAR.Click
 
+        XCODIGO = TXTCODIGO.Text.Trim
         Try
 
             Dim XFLAQ1 As String = XDRV & "SIGEF\CONSULTASIGEF.EXE"

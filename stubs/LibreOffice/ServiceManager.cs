@@ -27,7 +27,8 @@ namespace LibreOffice
         private readonly SpreadsheetDocument doc;
         public Document(string path) { doc = SpreadsheetDocument.Open(path, true); }
         public Sheets getSheets() => new Sheets(doc.WorkbookPart);
-        public void store() => doc.Save();
+        // Writes the file and lets it go (nothing is called on the document after store).
+        public void store() => doc.Dispose();
     }
 
     public class Sheets
