@@ -188,7 +188,7 @@ Public Class ClassMEMORIALINCRA
         Dim xrbf2 As TypedValue = Args(2)
         XMODXLS = xrbf2.Value
         Try
-            Dim filename As String = XDRV + "\5MEMORIAL-MODELO.EXE"
+            Dim filename As String = IO.Path.Combine(XDRV, "5MEMORIAL-MODELO.EXE")
             Dim psi As New ProcessStartInfo
             psi.FileName = filename
             ' Each path is wrapped in quotes so that paths with spaces reach the helper as two
