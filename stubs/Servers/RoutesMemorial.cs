@@ -46,6 +46,7 @@ namespace Servers
             XElement record;
             using (var reader = JsonReaderWriterFactory.CreateJsonReader(Encoding.UTF8.GetBytes(Body(c)), XmlDictionaryReaderQuotas.Max))
                 record = XElement.Load(reader);
+            record.Elements().Where(e => (string)e.Attribute("type") == "null").Remove();
             if (id != 0 && found == null) return Reply(c, 404, "text/plain", "not found");
             if (records.Any(r => r != found && (string)r.Element("cpj") == (string)record.Element("cpj") && (string)r.Element(name) == (string)record.Element(name)))
                 return Reply(c, 200, "application/json", "{}");
