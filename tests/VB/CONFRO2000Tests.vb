@@ -42,16 +42,15 @@ Public Class CONFRO2000Tests
         Assert.Equal({"***MAPA NÃO PODE SER ABERTO***"}, Messages)
     End Sub
 
-    <Fact(Skip:="Mono 6.8 finds xdg-open for a URL but never runs it (mono/mono#19836)")>
+    <Fact>
     Public Sub Map_functions_open_the_url_built_from_the_arguments()
         Dim log = Environment.GetEnvironmentVariable("BROWSER_LOG")
         Assert.Equal(1S, Run(AddressOf cf.FCCONFROSICARMICROWMS, "1", "2", "9")(0))
         Assert.Equal(1S, Run(AddressOf cf.FCCONFROGEOSERVER, 1S)(0))
         Assert.Equal(1S, Run(AddressOf cf.FCCONFROUMAP, "-47.9", "-15.8")(0))
-        Dim urls = IO.File.ReadAllLines(log).Reverse().Take(3).ToArray()
-        Assert.EndsWith("&marker=-47.9;-15.8;;Ponto%20Indicado;;TOPOCAD2000", urls(0))
-        Assert.StartsWith("https://geoserver.example/", urls(1))
-        Assert.Equal("https://mapas-wms-sicar.example/", urls(2))
+        For Each url In {"https://mapas-wms-sicar.example/" & vbLf, "https://geoserver.example/", "&marker=-47.9;-15.8;;Ponto%20Indicado;;TOPOCAD2000" & vbLf}
+            Assert.True(Threading.SpinWait.SpinUntil(Function() IO.File.Exists(log) AndAlso IO.File.ReadAllText(log).Contains(url), 5000), url)
+        Next
     End Sub
 
 End Class

@@ -115,12 +115,11 @@ Public Class FCDATUMTests
         End Try
     End Sub
 
-    ' Mono 6.8 finds xdg-open for a URL but never runs it, so here the map can't open: 0 after the message.
     <Fact>
-    Public Sub FCUMAP_reports_a_map_it_cannot_open()
-        Dim r As Object() = Nothing
-        WithDialog(Of Form)(Sub() r = Run(AddressOf fc.FCUMAP, -23.5, -46.6), Sub(f) f.Close())
-        Assert.Equal(0S, r(0))
+    Public Sub FCUMAP_opens_the_map_with_the_marker()
+        Dim log = Environment.GetEnvironmentVariable("BROWSER_LOG")
+        Assert.Equal(1S, Run(AddressOf fc.FCUMAP, -23.5, -46.6)(0))
+        Assert.True(Threading.SpinWait.SpinUntil(Function() IO.File.Exists(log) AndAlso IO.File.ReadAllText(log).Contains("&marker=-23.5;-46.6;;Ponto%20Indicado;;TOPOCAD2000" & vbLf), 5000))
     End Sub
 
     <Fact>
