@@ -36,12 +36,15 @@ Public Module Host
                 Dim form = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
                 If done OrElse form Is Nothing Then Return
                 done = True
-                Try
-                    act(form)
-                Catch e As Exception
-                    failure = e
-                End Try
-                If form.Visible Then form.Close()
+                ' act runs outside Tick, so that the timer goes on answering the message boxes act shows.
+                form.BeginInvoke(Sub()
+                                     Try
+                                         act(form)
+                                     Catch e As Exception
+                                         failure = e
+                                     End Try
+                                     If form.Visible Then form.Close()
+                                 End Sub)
             End Sub
         timer.Start()
         Try
