@@ -5,6 +5,13 @@ Imports Xunit
 Public Class MEMORIALINCRATests
     Const KEY = "Software\Valnero\MEMORIALINCRA"
 
+    ' Mono's settings provider reads the entry program's .config, not the tests': take URLBD from ours.
+    Shared Sub New()
+        Dim mine = CType(Configuration.ConfigurationManager.GetSection("applicationSettings/MEMORIALINCRA.My.MySettings"), Configuration.ClientSettingsSection)
+        Dim settings = CType(GetType(FORMBD).Assembly.GetType("MEMORIALINCRA.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        settings("URLBD") = mine.Settings.Get("URLBD").Value.ValueXml.InnerText
+    End Sub
+
     ' A triangle P1 -> P2 (due north) -> P3 -> P1 on MC 45 S, near 23°30'S 46°36'W.
     Private Shared ReadOnly PTS(,) As String = {{"INCRM0001", "336625.13", "7400218.86"}, {"INCRM0002", "336625.13", "7400318.86"},
                                                 {"INCRM0003", "336725.13", "7400218.86"}, {"INCRM0001", "336625.13", "7400218.86"}}
@@ -245,6 +252,158 @@ Public Class MEMORIALINCRATests
         Assert.Equal("100.01", Field(0, 25))
         Assert.Equal("0°00'00""", Field(0, 26))
         Assert.InRange(Val(Reg("X86")), 0.50006, 0.50008)
+    End Sub
+
+    ' --- FORMBD (the cloud data dialog), behind the licence read: no ITIPOPROT here, so the trial tenant.
+
+    ' Clicks a database button of the memorial form and acts on the FORMBD it opens.
+    Private Shared Sub BD(button As Button, act As Action(Of Form))
+        WithDialog(Of FORMBD)(Sub() button.PerformClick(), act)
+    End Sub
+
+    ' A click makes the dialog the active form (EXPORTAR and VOLTAR close Form.ActiveForm). Xvfb has no window
+    ' manager to do it, so the test sets the root window's _NET_ACTIVE_WINDOW, which Mono reads, as one would.
+    Private Shared Sub Activated(f As Form)
+        Dim d = XOpenDisplay(IntPtr.Zero), w = f.Handle
+        XChangeProperty(d, XDefaultRootWindow(d), XInternAtom(d, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, w, 1)
+        XCloseDisplay(d)
+    End Sub
+    Private Declare Function XOpenDisplay Lib "libX11" (name As IntPtr) As IntPtr
+    Private Declare Function XDefaultRootWindow Lib "libX11" (d As IntPtr) As IntPtr
+    Private Declare Function XInternAtom Lib "libX11" (d As IntPtr, name As String, onlyIfExists As Boolean) As IntPtr
+    Private Declare Function XChangeProperty Lib "libX11" (d As IntPtr, w As IntPtr, prop As IntPtr, type As IntPtr, format As Integer, mode As Integer, ByRef data As IntPtr, n As Integer) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11" (d As IntPtr) As Integer
+
+    Private Shared Function C(Of T As Control)(f As Form, name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    ' INCLUIR, the name (and owner), SALVAR on the imoveis tab.
+    Private Shared Sub Include(bd As Form, name As String)
+        C(Of Button)(bd, "BTNINCLUIR").PerformClick()
+        C(Of TextBox)(bd, "TXTImovel").Text = name
+        C(Of TextBox)(bd, "TXTProprietario").Text = "Dono"
+        C(Of Button)(bd, "BTNSALVAR").PerformClick()
+    End Sub
+
+    Private Shared Function Listed(bd As Form, name As String) As Boolean
+        Return C(Of ListBox)(bd, "LBXIM").Items.Contains(name)
+    End Function
+
+    <Fact>
+    Public Sub Imovel_button_shows_the_trial_notice_once_and_opens_the_imoveis_tab()
+        Seed()
+        GetType(FORMBD).Assembly.GetType("MEMORIALINCRA.ModMEMORIALINCRA").GetField("FLAGMSG").SetValue(Nothing, False)
+        Dim tabs As String = Nothing, notices = 0
+        Run(Sub(f)
+                For i = 1 To 2
+                    BD(f.CMDBDIM, Sub(bd) tabs = String.Join(",", C(Of TabControl)(bd, "TabControl1").TabPages.Cast(Of TabPage).Select(Function(t) t.Name)))
+                    notices += Messages.Where(Function(m) m.Contains("30 DIAS") OrElse m.Contains("PARA LICENÇA ADQUIRIDA")).Count
+                Next
+            End Sub)
+        Assert.Equal("TabImoveis", tabs)
+        Assert.Equal(2, notices)
+    End Sub
+
+    <Fact>
+    Public Sub Included_imovel_is_listed_again_after_reopening_and_shows_when_picked()
+        Seed()
+        Dim name = "Sitio " & Guid.NewGuid().ToString("N")
+        Run(Sub(f)
+                BD(f.CMDBDIM, Sub(bd) Include(bd, name))
+                Assert.Contains(Messages, Function(m) m.Contains("salvo com sucesso"))
+                BD(f.CMDBDIM, Sub(bd)
+                                  Assert.True(Listed(bd, name))
+                                  C(Of ListBox)(bd, "LBXIM").SelectedItem = name
+                                  Assert.Equal("Dono", C(Of TextBox)(bd, "TXTProprietario").Text)
+                              End Sub)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Same_name_twice_is_refused()
+        Seed()
+        Dim name = "Sitio " & Guid.NewGuid().ToString("N")
+        Run(Sub(f) BD(f.CMDBDIM, Sub(bd)
+                                     Include(bd, name)
+                                     Include(bd, name)
+                                     Assert.Equal(1, C(Of ListBox)(bd, "LBXIM").Items.Cast(Of String).Count(Function(n) n = name))
+                                 End Sub))
+        Assert.Contains(Messages, Function(m) m.Contains("já existe"))
+    End Sub
+
+    <Fact>
+    Public Sub Edited_imovel_is_saved_under_its_id_and_excluir_removes_it()
+        Seed()
+        Dim name = "Sitio " & Guid.NewGuid().ToString("N")
+        Run(Sub(f) BD(f.CMDBDIM, Sub(bd)
+                                     Include(bd, name)
+                                     C(Of ListBox)(bd, "LBXIM").SelectedItem = name
+                                     C(Of Button)(bd, "BTNEDITAR").PerformClick()
+                                     C(Of TextBox)(bd, "TXTImovel").Text = name & "B"
+                                     C(Of Button)(bd, "BTNSALVAR").PerformClick()
+                                     Assert.False(Listed(bd, name))
+                                     Assert.True(Listed(bd, name & "B"))
+                                     C(Of ListBox)(bd, "LBXIM").SelectedItem = name & "B"
+                                     C(Of Button)(bd, "BTNEXCLUIR").PerformClick()
+                                     Assert.False(Listed(bd, name & "B"))
+                                 End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub Importar_copies_the_memorial_form_values_in()
+        Seed()
+        Run(Sub(f)
+                f.TXTRESPONSAVEL.Text = "Rui Alves"
+                BD(f.CMDBDRT, Sub(bd)
+                                  C(Of Button)(bd, "BTNIMP").PerformClick()
+                                  Assert.Equal("Rui Alves", C(Of TextBox)(bd, "TXTResptec").Text)
+                                  Assert.Equal("CAU12345", C(Of TextBox)(bd, "TXTCR").Text)
+                              End Sub)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Exportar_fills_the_memorial_form_and_a_later_voltar_leaves_it()
+        Seed()
+        Dim name = "Sitio " & Guid.NewGuid().ToString("N")
+        Run(Sub(f)
+                BD(f.CMDBDIM, Sub(bd)
+                                  Include(bd, name)
+                                  C(Of ListBox)(bd, "LBXIM").SelectedItem = name
+                                  Activated(bd)
+                                  C(Of Button)(bd, "BTNEXP").PerformClick()
+                              End Sub)
+                Assert.Equal(name, f.TXTIMOVEL.Text)
+                Assert.Equal("Dono", f.TXTPROPRIETARIO.Text)
+                f.TXTIMOVEL.Text = "Outro"
+                For Each b In {f.CMDBDPR, f.CMDBDIM}
+                    BD(b, Sub(bd)
+                              Activated(bd)
+                              C(Of Button)(bd, "BTNVOLTAR").PerformClick()
+                              Assert.False(bd.Visible)
+                          End Sub)
+                Next
+                Assert.Equal("Outro", f.TXTIMOVEL.Text)
+                Assert.Equal("Dono", f.TXTPROPRIETARIO.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Vertices_tab_opens_empty()
+        Seed()
+        Run(Sub(f) BD(f.CMDBDVT, Sub(bd)
+                                     Assert.Equal("TabVertices", C(Of TabControl)(bd, "TabControl1").SelectedTab.Name)
+                                     Assert.Equal(0, C(Of ListBox)(bd, "LBXVT").Items.Count)
+                                 End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub Video_opens_the_tutorial_in_the_browser()
+        Seed()
+        Run(Sub(f) BD(f.CMDBDIM, Sub(bd) C(Of Button)(bd, "BTNVIDEO").PerformClick()))
+        Dim log = If(Environment.GetEnvironmentVariable("BROWSER_LOG"), "browser.log")
+        Assert.True(Threading.SpinWait.SpinUntil(Function() IO.File.Exists(log) AndAlso IO.File.ReadAllText(log).Contains("https://video.example/tutorial-memorial"), 5000))
     End Sub
 
 End Class
