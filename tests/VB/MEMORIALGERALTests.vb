@@ -9,7 +9,7 @@ Public Class MEMORIALGERALTests
         Registry.CurrentUser.DeleteSubKeyTree(KEY, False)
     End Sub
 
-    ' Seeds the key (name, value pairs), with three vertices: due north, then east, then back.
+    ' Seeds the key (name, value pairs), with three vertices: sides due north, then due east.
     Private Shared Sub Seed(ParamArray values() As Object)
         Dim all = New Object() {"VSXNPT", 3, "VSXCOORDX0", "500000", "VSXCOORDY0", "7400000", "VSXCOORDX1", "500000",
             "VSXCOORDY1", "7400100", "VSXCOORDX2", "500100", "VSXCOORDY2", "7400100", "VSXDISTANCIA1", "100",
