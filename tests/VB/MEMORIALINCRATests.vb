@@ -297,8 +297,9 @@ Public Class MEMORIALINCRATests
         Dim tabs As String = Nothing, notices = 0
         Run(Sub(f)
                 For i = 1 To 2
+                    Messages.Clear()
                     BD(f.CMDBDIM, Sub(bd) tabs = String.Join(",", C(Of TabControl)(bd, "TabControl1").TabPages.Cast(Of TabPage).Select(Function(t) t.Name)))
-                    notices += Messages.Where(Function(m) m.Contains("30 DIAS") OrElse m.Contains("PARA LICENÇA ADQUIRIDA")).Count
+                    notices += Messages.Distinct().Count(Function(m) m.Contains("30 DIAS") OrElse m.Contains("PARA LICENÇA ADQUIRIDA"))
                 Next
             End Sub)
         Assert.Equal("TabImoveis", tabs)
