@@ -20,15 +20,22 @@ Public Module Host
         Return CType(result.AsArray(), IEnumerable).Cast(Of Object).Select(Function(v) v.Value).ToArray()
     End Function
 
-    ' Texts of the message boxes answered during the last WithDialog or Answering.
+    ' Texts of the message boxes answered during the last WithDialog or Answering (nested calls add to it).
     Public Messages As New List(Of String)
+    Private ReadOnly Answered As New HashSet(Of Form)
+    Private Depth As Integer
+
+    Private Sub Enter()
+        If Depth = 0 Then Messages.Clear() : Answered.Clear()
+        Depth += 1
+    End Sub
 
     ' Runs start (which shows a modal form of type T) and, once the form is shown, act on it.
     ' The form is closed afterwards if act left it open. Message boxes are answered as in Answering.
     Public Sub WithDialog(Of T As Form)(start As Action, act As Action(Of T), Optional answer As DialogResult = DialogResult.None)
         Dim failure As Exception = Nothing
         Dim done = False
-        Messages.Clear()
+        Enter()
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
@@ -51,13 +58,14 @@ Public Module Host
             start()
         Finally
             timer.Dispose()
+            Depth -= 1
         End Try
         If failure IsNot Nothing Then Throw New Exception("in the dialog: " & failure.Message, failure)
     End Sub
 
     ' Runs start, answering each message box it shows (its first button, or answer) and keeping its text in Messages.
     Public Function Answering(start As Action, Optional answer As DialogResult = DialogResult.None) As List(Of String)
-        Messages.Clear()
+        Enter()
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub() AnswerMessageBoxes(answer)
         timer.Start()
@@ -65,13 +73,14 @@ Public Module Host
             start()
         Finally
             timer.Dispose()
+            Depth -= 1
         End Try
         Return Messages
     End Function
 
     Private Sub AnswerMessageBoxes(answer As DialogResult)
         Dim boxType = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic)
-        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType() Is boxType AndAlso f.Visible).ToList()
+        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType() Is boxType AndAlso f.Visible AndAlso Answered.Add(f)).ToList()
             Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
             Messages.Add(CStr(boxType.GetField("msgbox_text", flags).GetValue(box)))
             If answer = DialogResult.None Then

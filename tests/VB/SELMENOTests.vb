@@ -21,29 +21,9 @@ Public Class SELMENOTests
     End Sub
 
     Private ReadOnly S As New SELMENO.SELMENO
-    Private ReadOnly Msgs As New List(Of String)
-
-    ' Runs act, answering every message box it shows (Yes) and keeping their texts in Msgs.
-    Private Sub Boxes(act As Action)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick,
-            Sub()
-                For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType.Name = "MessageBoxForm").ToList()
-                    Msgs.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                    f.DialogResult = DialogResult.Yes
-                Next
-            End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
-
     Private Function L(f As Func(Of ResultBuffer, Object), ParamArray args() As Object) As Object()
         Dim r As Object() = Nothing
-        Boxes(Sub() r = Lisp(Of ResultBuffer, TypedValue)(f, args))
+        Answering(Sub() r = Lisp(Of ResultBuffer, TypedValue)(f, args), DialogResult.Yes)
         Return r
     End Function
 
@@ -63,9 +43,9 @@ Public Class SELMENOTests
         WithDialog(Of SELMENO.FormCHAVEX)(AddressOf S.NewCmdMCX,
             Sub(f)
                 C(f, "TXTNSE").Text = "T123456"
-                Boxes(AddressOf CType(C(f, "BTVERIFICAR"), Button).PerformClick)
+                CType(C(f, "BTVERIFICAR"), Button).PerformClick()
             End Sub)
-        Assert.Equal({"NÃO ENCONTRADOXX", "NUMERO DE SERIE NÃO ENCONTRADO!"}, Msgs)
+        Assert.Equal({"NÃO ENCONTRADOXX", "NUMERO DE SERIE NÃO ENCONTRADO!"}, Messages)
     End Sub
 
     <Fact>
@@ -84,9 +64,9 @@ Public Class SELMENOTests
         WithDialog(Of SOLICITACHAVE.FormSOLICITA)(AddressOf S.NewCmdAPISOLICITA,
             Sub(f)
                 C(f, "TXTCGC").Text = "12.345.678/0001-95"
-                Boxes(AddressOf CType(C(f, "BTSOLICITAR"), Button).PerformClick)
+                CType(C(f, "BTSOLICITAR"), Button).PerformClick()
             End Sub)
-        Assert.Equal({"NÃO ENCONTRADO NENHUM REGISTRO"}, Msgs)
+        Assert.Equal({"NÃO ENCONTRADO NENHUM REGISTRO"}, Messages)
     End Sub
 
     <Fact>
@@ -115,17 +95,17 @@ Public Class SELMENOTests
                 lst.SelectedIndex = 0
                 GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lst, {EventArgs.Empty})
                 C(f, "BTREMOVE").Enabled = True
-                Boxes(AddressOf CType(C(f, "BTREMOVE"), Button).PerformClick)
+                CType(C(f, "BTREMOVE"), Button).PerformClick()
             End Sub)
         Assert.Equal("PC1", VCNAME)
         Assert.Equal({"OKX"}, r)
-        Assert.Equal("T123456A * NÃO ENCONTRADO E NÃO DELETADO *", Msgs.Last())
+        Assert.Equal("T123456A * NÃO ENCONTRADO E NÃO DELETADO *", Messages.Last())
     End Sub
 
     <Fact>
     Public Sub TESTEAPI_shows_the_server_reply()
-        Boxes(AddressOf S.NewCmdATESTEAPI)
-        Assert.Equal({"{}"}, Msgs)
+        Answering(AddressOf S.NewCmdATESTEAPI)
+        Assert.Equal({"{}"}, Messages)
     End Sub
 
     <Fact>
@@ -134,9 +114,9 @@ Public Class SELMENOTests
         WithDialog(Of SELMENO.FormFireWall)(AddressOf S.NewfirewallAPI,
             Sub(f)
                 Assert.Equal("T123456A * ana * PC1", C(f, "LBLID").Text)
-                Boxes(AddressOf CType(C(f, "BTTESTAR"), Button).PerformClick)
+                CType(C(f, "BTTESTAR"), Button).PerformClick()
             End Sub)
-        Assert.Equal({"CONECTADO AO SERVIDOR." & vbNewLine & "NÃO REGISTRADO."}, Msgs)
+        Assert.Equal({"CONECTADO AO SERVIDOR." & vbNewLine & "NÃO REGISTRADO."}, Messages)
     End Sub
 
     <Fact>
@@ -144,7 +124,7 @@ Public Class SELMENOTests
         Registro()
         Assert.Equal({"OKX"}, L(AddressOf S.VALNERODESABILITA))
         Assert.Null(Registry.CurrentUser.OpenSubKey("Software\Valnero"))
-        Assert.Equal({"TOPOCAD2000 DESABILITADO COM SUCESSO!"}, Msgs)
+        Assert.Equal({"TOPOCAD2000 DESABILITADO COM SUCESSO!"}, Messages)
     End Sub
 
     <Fact>
@@ -168,7 +148,7 @@ Public Class SELMENOTests
     <Fact>
     Public Sub SELMENOEXE_reaches_the_server()
         Assert.Equal({"OK"}, L(AddressOf S.SELMENOEXE, "V6"))
-        Assert.Empty(Msgs)
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>
@@ -179,9 +159,9 @@ Public Class SELMENOTests
             Sub(f)
                 C(f, "TXTNSE").Text = "T123456" : C(f, "TXTTIPO").Text = "A"
                 C(f, "TXTEMAIL").Text = "ana@x.example" : C(f, "TXTCGC").Text = "123456789"
-                Boxes(AddressOf CType(C(f, "BTHABILITAR"), Button).PerformClick)
+                CType(C(f, "BTHABILITAR"), Button).PerformClick()
             End Sub)
-        Assert.Equal({"NUMERO DE SERIE NÃO ENCONTRADO!", "NÃO ENCONTRADOXX"}, Msgs)
+        Assert.Equal({"NUMERO DE SERIE NÃO ENCONTRADO!", "NÃO ENCONTRADOXX"}, Messages)
         Assert.Equal({Nothing, "", "", "", "", "", "", "", Nothing}, r)
     End Sub
 
@@ -193,7 +173,7 @@ Public Class SELMENOTests
                 Dim Try1 = Sub(nse As String, tipo As String, email As String, cgc As String)
                                C(f, "TXTNSE").Text = nse : C(f, "TXTTIPO").Text = tipo
                                C(f, "TXTEMAIL").Text = email : C(f, "TXTCGC").Text = cgc
-                               Boxes(AddressOf CType(C(f, "BTHABILITAR"), Button).PerformClick)
+                               CType(C(f, "BTHABILITAR"), Button).PerformClick()
                            End Sub
                 Try1("T120000", "A", "", "")
                 Try1("T12", "A", "", "")
@@ -204,14 +184,14 @@ Public Class SELMENOTests
             End Sub)
         Assert.Equal({"NUMERO DE SERIE INVALIDO!", "Informe o Numero de Serie!*****",
                       "Licença TIPO = D não pode ser ativada por Chave Virtual, somente Pendrivelock!",
-                      "Informe o Tipo!", "Informe o Email!", "Informe o CPF ou CNPJ ou NIF!"}, Msgs)
+                      "Informe o Tipo!", "Informe o Email!", "Informe o CPF ou CNPJ ou NIF!"}, Messages)
     End Sub
 
     <Fact>
     Public Sub SELMENOVERINSE_finds_no_record()
         Dim r = L(AddressOf S.SELMENOVERINSE, "T123456")
         Assert.Equal(2, r(1))
-        Assert.Equal({"NÃO ENCONTRADOXX"}, Msgs)
+        Assert.Equal({"NÃO ENCONTRADOXX"}, Messages)
     End Sub
 
     <Fact>
@@ -263,7 +243,7 @@ Public Class SELMENOTests
     Public Sub SELMENODELINS_returns_the_reply_as_an_Int16()
         Dim r = L(AddressOf S.SELMENODELINS, "T123456A", "ana", "PC1")
         Assert.Equal(CObj(0S), r(1))
-        Assert.Equal({"T123456A", "0"}, Msgs)
+        Assert.Equal({"T123456A", "0"}, Messages)
     End Sub
 
 End Class
