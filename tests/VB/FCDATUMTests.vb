@@ -1,4 +1,3 @@
-Imports System.Configuration
 Imports System.IO
 Imports System.Net
 Imports FCDATUM
@@ -10,14 +9,8 @@ Public Class FCDATUMTests
     Private ReadOnly fc As New ClassFCDATUM()
     Private Shared Elevation, Servers As String
 
-    ' Mono's settings provider reads the entry program's .config, not the tests': take FCDATUM's settings from ours.
     Shared Sub New()
-        Dim mine = CType(ConfigurationManager.GetSection("applicationSettings/FCDATUM.My.MySettings"), ClientSettingsSection)
-        Dim settings = CType(GetType(ClassFCDATUM).Assembly.GetType("FCDATUM.My.MySettings").GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
-        For Each setting As SettingElement In mine.Settings
-            settings(setting.Name) = setting.Value.ValueXml.InnerText
-        Next
-        Elevation = settings("URLALTITUDE") & "?locations=-46.6,-23.5&key=K"
+        Elevation = UseTestSettings(GetType(ClassFCDATUM))("URLALTITUDE") & "?locations=-46.6,-23.5&key=K"
         Servers = New Uri(Elevation).GetLeftPart(UriPartial.Authority)
     End Sub
 

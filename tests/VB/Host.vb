@@ -25,9 +25,19 @@ Public Module Host
     Private ReadOnly Answered As New HashSet(Of Form)
     Private Depth As Integer
 
-    Private Sub Enter()
+    ' Runs start while a timer calls tick every 100 ms; nested runs add to the same Messages.
+    Private Sub Running(start As Action, tick As Action)
         If Depth = 0 Then Messages.Clear() : Answered.Clear()
         Depth += 1
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub() tick()
+        timer.Start()
+        Try
+            start()
+        Finally
+            timer.Dispose()
+            Depth -= 1
+        End Try
     End Sub
 
     ' Runs start (which shows a modal form of type T) and, once the form is shown, act on it.
@@ -35,9 +45,7 @@ Public Module Host
     Public Sub WithDialog(Of T As Form)(start As Action, act As Action(Of T), Optional answer As DialogResult = DialogResult.None)
         Dim failure As Exception = Nothing
         Dim done = False
-        Enter()
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler timer.Tick,
+        Running(start,
             Sub()
                 AnswerMessageBoxes(answer)
                 Dim form = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
@@ -52,29 +60,13 @@ Public Module Host
                                      End Try
                                      If form.Visible Then form.Close()
                                  End Sub)
-            End Sub
-        timer.Start()
-        Try
-            start()
-        Finally
-            timer.Dispose()
-            Depth -= 1
-        End Try
+            End Sub)
         If failure IsNot Nothing Then Throw New Exception("in the dialog: " & failure.Message, failure)
     End Sub
 
     ' Runs start, answering each message box it shows (its first button, or answer) and keeping its text in Messages.
     Public Function Answering(start As Action, Optional answer As DialogResult = DialogResult.None) As List(Of String)
-        Enter()
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub() AnswerMessageBoxes(answer)
-        timer.Start()
-        Try
-            start()
-        Finally
-            timer.Dispose()
-            Depth -= 1
-        End Try
+        Running(start, Sub() AnswerMessageBoxes(answer))
         Return Messages
     End Function
 
@@ -90,6 +82,18 @@ Public Module Host
             End If
         Next
     End Sub
+
+    ' Mono's settings provider reads the entry program's .config, not the tests': copies the part's section of
+    ' the tests' config (its server URLs at the stand-in) into the part's My.Settings, and returns them.
+    Public Function UseTestSettings(part As Type) As Configuration.ApplicationSettingsBase
+        Dim type = part.Assembly.GetTypes().First(Function(t) t.FullName.EndsWith(".My.MySettings"))
+        Dim settings = CType(type.GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        Dim section = CType(Configuration.ConfigurationManager.GetSection("applicationSettings/" & type.FullName), Configuration.ClientSettingsSection)
+        For Each setting As Configuration.SettingElement In section.Settings
+            settings(setting.Name) = setting.Value.ValueXml.InnerText
+        Next
+        Return settings
+    End Function
 
     ' A scratch folder for one test's files.
     Public Function Scratch() As String

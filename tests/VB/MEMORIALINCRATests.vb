@@ -5,11 +5,8 @@ Imports Xunit
 Public Class MEMORIALINCRATests
     Const KEY = "Software\Valnero\MEMORIALINCRA"
 
-    ' Mono's settings provider reads the entry program's .config, not the tests': take URLBD from ours.
     Shared Sub New()
-        Dim mine = CType(Configuration.ConfigurationManager.GetSection("applicationSettings/MEMORIALINCRA.My.MySettings"), Configuration.ClientSettingsSection)
-        Dim settings = CType(GetType(FORMBD).Assembly.GetType("MEMORIALINCRA.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
-        settings("URLBD") = mine.Settings.Get("URLBD").Value.ValueXml.InnerText
+        UseTestSettings(GetType(FORMBD))
     End Sub
 
     ' A triangle P1 -> P2 (due north) -> P3 -> P1 on MC 45 S, near 23°30'S 46°36'W.

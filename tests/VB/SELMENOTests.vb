@@ -1,4 +1,3 @@
-Imports System.Configuration
 Imports System.Reflection
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports CHAVEVIRTUAL
@@ -9,14 +8,9 @@ Imports Xunit
 ' job ends in its refusal path. Registration values are the test's own, written before the call.
 Public Class SELMENOTests
 
-    ' Mono's settings provider reads the entry program's .config: take the three parts' URLs from ours.
     Shared Sub New()
-        For Each t In {GetType(SELMENO.SELMENO), GetType(Module1), GetType(SOLICITACHAVE.FormSOLICITA)}
-            Dim name = t.Assembly.GetName().Name & ".My.MySettings"
-            Dim settings = CType(t.Assembly.GetType(name).GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
-            For Each e As SettingElement In CType(ConfigurationManager.GetSection("applicationSettings/" & name), ClientSettingsSection).Settings
-                settings(e.Name) = e.Value.ValueXml.InnerText
-            Next
+        For Each part In {GetType(SELMENO.SELMENO), GetType(Module1), GetType(SOLICITACHAVE.FormSOLICITA)}
+            UseTestSettings(part)
         Next
     End Sub
 

@@ -3,11 +3,8 @@ Imports Xunit
 
 Public Class TESTEHTTPTests
 
-    ' Mono's settings provider reads the entry program's .config, not the tests': take URLTESTE from ours.
     Shared Sub New()
-        Dim mine = CType(Configuration.ConfigurationManager.GetSection("applicationSettings/TESTEHTTP.My.MySettings"), Configuration.ClientSettingsSection)
-        Dim settings = CType(GetType(FormTESTEHTTP).Assembly.GetType("TESTEHTTP.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
-        settings("URLTESTE") = mine.Settings.Get("URLTESTE").Value.ValueXml.InnerText
+        UseTestSettings(GetType(FormTESTEHTTP))
     End Sub
 
     <Fact>
