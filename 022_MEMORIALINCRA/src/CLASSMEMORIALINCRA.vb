@@ -41,10 +41,9 @@ Public Class ClassMEMORIALINCRA
         Application.ShowModalDialog(F)
     End Sub
 
-    ' The values an installation writes (edition, CAD version, install folder), written once as the installer does.
+    ' The values an installation writes (CAD version, install folder), written once as the installer does.
     Private Sub INSTALACAO()
         Using k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(MICREG)
-            If k.GetValue("IDEV") Is Nothing Then k.SetValue("IDEV", "BRICSCAD")
             If k.GetValue("CADV") Is Nothing Then k.SetValue("CADV", "BRICSCAD")
         End Using
         Using k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(MEMREG)

@@ -88,7 +88,7 @@ Public Class MEMORIALINCRATests
                 Assert.Equal("12345", f.TXTCREA.Text)
                 Assert.Equal(4, f.LBPONTOS.Items.Count)
             End Sub)
-        Assert.NotNull(Registry.CurrentUser.OpenSubKey("Software\Valnero").GetValue("IDEV"))
+        Assert.NotNull(Registry.CurrentUser.OpenSubKey("Software\Valnero").GetValue("CADV"))
         Assert.EndsWith(IO.Path.DirectorySeparatorChar, CStr(Reg("VXDRV")))
     End Sub
 
@@ -255,6 +255,9 @@ Public Class MEMORIALINCRATests
 
     ' Clicks a database button of the memorial form and acts on the FORMBD it opens.
     Private Shared Sub BD(button As Button, act As Action(Of Form))
+        Using k = Registry.CurrentUser.CreateSubKey("Software\Valnero")
+            k.SetValue("IDEV", "T6") ' the licence client's registration, the test's own value
+        End Using
         WithDialog(Of FORMBD)(Sub() button.PerformClick(), act)
     End Sub
 
