@@ -149,17 +149,18 @@ namespace CadHost
             }
             if (value is IEnumerable)
             {
-                var text = new StringBuilder("(");
-                var first = true;
+                // Lists nest by ListBegin/ListEnd; as in the CAD program, one element alone is returned as it is.
+                var levels = new Stack<List<string>>();
+                levels.Push(new List<string>());
                 foreach (var item in (IEnumerable)value)
                 {
                     var code = item.GetType().Name == "TypedValue" ? Convert.ToInt32(item.GetType().GetProperty("TypeCode").GetValue(item)) : 0;
-                    if (code == 5017) { text.Append(")"); first = false; continue; }
-                    if (!first) text.Append(" ");
-                    first = code == 5016;
-                    text.Append(code == 5016 ? "(" : Format(item));
+                    if (code == 5016) levels.Push(new List<string>());
+                    else if (code == 5017 && levels.Count > 1) { var inner = levels.Pop(); levels.Peek().Add("(" + string.Join(" ", inner) + ")"); }
+                    else levels.Peek().Add(Format(item));
                 }
-                return text.Append(")").ToString();
+                var top = levels.Last();
+                return top.Count == 1 ? top[0] : "(" + string.Join(" ", top) + ")";
             }
             return Convert.ToString(value, CultureInfo.InvariantCulture);
         }
