@@ -1751,14 +1751,14 @@ Public Class ClassFCDATUM
         DSINALLAT = Math.Sign(DLATGMS)
         DLATABS = DLATGMS * DSINALLAT
         DLATG = Int(DLATABS)
-        DLATMINX = (DLATABS - DLATG) * 100
+        DLATMINX = Math.Round((DLATABS - DLATG) * 100, 10)
         DLATMIN = Int(DLATMINX)
         DLATSEG = (DLATMINX - DLATMIN) * 100
 
         DSINALLON = Math.Sign(DLONGMS)
         DLONABS = DLONGMS * DSINALLON
         DLONG = Int(DLONABS)
-        DLONMINX = (DLONABS - DLONG) * 100
+        DLONMINX = Math.Round((DLONABS - DLONG) * 100, 10)
         DLONMIN = Int(DLONMINX)
         DLONSEG = (DLONMINX - DLONMIN) * 100
 

@@ -134,6 +134,8 @@ Partial Public Class FormCONVGEOUTM
             ' easting, matching the parameter order.
             Call CALCULA_UTMGEO(IDATUM, Val(TXTUTMY.Text), Val(TXTUTMX.Text), CInt(Fix(Val(ComboBox7.Text))), VVNS, VVEW)
             Call CALCULA_CONVERGENCIA_FATORDEESCALA(VVLATDEC, VVLONDEC, VVNS, VVEW)
+            XUTMX = TXTUTMX.Text
+            XUTMY = TXTUTMY.Text
         End If
     End Sub
     Private Sub CALCULA_UTMGEO(ByVal XIDATUM As Integer, ByVal XUTMN As Double, ByVal XUTME As Double, ByVal XMC As Integer, ByVal XNS As String, ByVal XEW As String)

@@ -62,6 +62,21 @@ Public Class CONVUTMGEOTests
     End Sub
 
     <Fact>
+    Public Sub Marking_after_utm_to_geographic_stores_the_typed_point()
+        Run(Sub(f)
+                Geo(f, "0")
+                f.ComboBox1.SelectedIndex = 1
+                f.ComboBox7.Text = "51"
+                f.TXTUTMX.Text = "673978.127" : f.TXTUTMY.Text = "7186309.486"
+                f.CMDCALCULA.PerformClick()
+                f.BTMARCAPT.PerformClick()
+            End Sub)
+        Dim k = Registry.CurrentUser.OpenSubKey("Software\Valnero")
+        Assert.Equal(3, k.GetValue("VXTIPO"))
+        Assert.Equal("673978.127 7186309.486", k.GetValue("VXUTMX") & " " & k.GetValue("VXUTMY"))
+    End Sub
+
+    <Fact>
     Public Sub Stored_point_reopens_in_utm_mode_and_exit_clears_it()
         Run(Sub(f)
                 Assert.Equal(1, f.ComboBox1.SelectedIndex)

@@ -49,6 +49,13 @@ Public Class FCDATUMTests
     End Sub
 
     <Fact>
+    Public Sub FCUTMGEO2_convergence_and_scale_factor_of_a_whole_minute_point()
+        Dim r = Run(AddressOf fc.FCUTMGEO2, 3S, 684623.673264708, 7466421.40074764, 45S, "S", "W")
+        Assert.Equal(-0.7004, CDbl(r(2)), 4)
+        Assert.Equal(1.0000187, CDbl(r(3)), 7)
+    End Sub
+
+    <Fact>
     Public Sub FCGEORTM_converts_geographic_to_rtm()
         Dim r = Run(AddressOf fc.FCGEORTM, 3S, -23.5, -45.5, 45S, "S", "W")
         Assert.Equal(2400012.802, CDbl(r(0)), 2)
