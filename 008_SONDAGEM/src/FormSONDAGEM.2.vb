@@ -19,7 +19,7 @@ Partial Friend Class FormSONDAGEM
     Private Sub TXTNFUR_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TXTNFUR.TextChanged
         If (TXTNFUR.Text <> "") Then FLAGSALVAR = True
     End Sub
-    Private Sub TXTNFUR_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTNFUR_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTNFUR.Leave
         If (TXTNFUR.Text <> "") Then
             ' SUBLERREF is called only while TXTENDR is empty and the bore number is not SP-01.
             If (TXTENDR.Text = "" And TXTNFUR.Text <> "SP-01") Then Call SUBLERREF()
@@ -34,7 +34,7 @@ Partial Friend Class FormSONDAGEM
     Private Sub TXTCOT1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TXTCOT1.TextChanged
         If (TXTCOT1.Text <> "") Then FLAGSALVAR = True
     End Sub
-    Private Sub TXTCOT1_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTCOT1_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTCOT1.Leave
         If (TXTCOT1.Text <> "") Then
             ' Val reads only a period as the decimal point, so "3,5" gives 3 and becomes "3.00".
             ' Format then uses the culture's separator, and the loop turns it back into a period.
@@ -55,7 +55,7 @@ Partial Friend Class FormSONDAGEM
     Private Sub TXTENGE_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TXTENGE.TextChanged
         If (TXTENGE.Text <> "") Then FLAGSALVAR = True
     End Sub
-    Private Sub TXTENGE_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTENGE_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTENGE.Leave
         If (TXTENGE.Text <> "") Then
             TXTENGE.Text = Format(Val(TXTENGE.Text), "0.00")
             TXT = ""
@@ -75,7 +75,7 @@ Partial Friend Class FormSONDAGEM
     Private Sub TXTNAIN_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TXTNAIN.TextChanged
         If (TXTNAIN.Text <> "") Then FLAGSALVAR = True
     End Sub
-    Private Sub TXTNAIN_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTNAIN_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTNAIN.Leave
         If (TXTNAIN.Text <> "") Then
             TXTNAIN.Text = StrConv(TXTNAIN.Text, vbUpperCase)
             ' The words SECO and NFE are kept as text, upper-cased first so that "seco" is
@@ -100,7 +100,7 @@ Partial Friend Class FormSONDAGEM
     Private Sub TXTNAFI_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TXTNAFI.TextChanged
         If (TXTNAFI.Text <> "") Then FLAGSALVAR = True
     End Sub
-    Private Sub TXTNAFI_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTNAFI_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTNAFI.Leave
         If (TXTNAFI.Text <> "") Then
             TXTNAFI.Text = StrConv(TXTNAFI.Text, vbUpperCase)
             If (TXTNAFI.Text <> "SECO" And TXTNAFI.Text <> "NFE") Then
@@ -123,7 +123,7 @@ Partial Friend Class FormSONDAGEM
     Private Sub TXTDENU_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TXTDENU.TextChanged
         If (TXTDENU.Text <> "") Then FLAGSALVAR = True
     End Sub
-    Private Sub TXTDENU_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTDENU_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTDENU.Leave
 
         If (TXTDENU.Text <> "") Then
             ' A one-digit entry is padded, so "5" becomes "05".
@@ -142,7 +142,7 @@ Partial Friend Class FormSONDAGEM
     Private Sub TXTELC3_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TXTELC3.TextChanged
         If (TXTELC3.Text <> "") Then FLAGSALVAR = True
     End Sub
-    Private Sub TXTREFE_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTREFE_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTREFE.Leave
         ' This runs even on an empty field: Val("") is 0, giving "0000", while "12" gives "0012".
         TXTREFE.Text = Format(Val(TXTREFE.Text), "0000")
     End Sub
@@ -379,7 +379,7 @@ Partial Friend Class FormSONDAGEM
         ILM1 = ComboBox1.SelectedIndex
         If (ILM1 > -1) Then TXTHT1 = LMN(ILM1)
     End Sub
-    Private Sub COMBOBOX1_Exit(ByVal Cancel As Boolean)
+    Private Sub COMBOBOX1_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COMBOBOX1.Leave
         ' Leaving each material box defaults the next empty one to the first item, so the four
         ' slots fill in order.
         If (ComboBox2.Text = "") Then ComboBox2.SelectedIndex = 0
@@ -388,14 +388,14 @@ Partial Friend Class FormSONDAGEM
         ILM2 = ComboBox2.SelectedIndex
         If (ILM2 > -1) Then TXTHT2 = LMN(ILM2)
     End Sub
-    Private Sub COMBOBOX2_Exit(ByVal Cancel As Boolean)
+    Private Sub COMBOBOX2_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COMBOBOX2.Leave
         If (ComboBox3.Text = "") Then ComboBox3.SelectedIndex = 0
     End Sub
     Private Sub ComboBox3_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox3.TextChanged
         ILM3 = ComboBox3.SelectedIndex
         If (ILM3 > -1) Then TXTHT3 = LMN(ILM3)
     End Sub
-    Private Sub COMBOBOX3_Exit(ByVal Cancel As Boolean)
+    Private Sub COMBOBOX3_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COMBOBOX3.Leave
         If (ComboBox4.Text = "") Then ComboBox4.SelectedIndex = 0
     End Sub
     Private Sub ComboBox4_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox4.TextChanged

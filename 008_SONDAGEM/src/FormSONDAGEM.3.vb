@@ -83,7 +83,7 @@ Partial Friend Class FormSONDAGEM
         End If
     End Sub
 
-    Private Sub TXTGO1S_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTGO1S_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTGO1S.Leave
         'VALIDAR ENTRADA DO DADO
         If TXTGO1S.Text = "" Then
             TXTGO1S.Text = "  "
@@ -99,7 +99,7 @@ Partial Friend Class FormSONDAGEM
         End If
     End Sub
 
-    Private Sub TXTGO2S_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTGO2S_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTGO2S.Leave
         'VALIDAR ENTRADA DO DADO
         If TXTGO2S.Text = "" Then
             TXTGO2S.Text = "  "
@@ -110,7 +110,7 @@ Partial Friend Class FormSONDAGEM
         End If
     End Sub
 
-    Private Sub TXTGO3S_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTGO3S_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTGO3S.Leave
         'VALIDAR ENTRADA DO DADO
         If TXTGO3S.Text = "" Then
             TXTGO3S.Text = "  "
@@ -121,7 +121,7 @@ Partial Friend Class FormSONDAGEM
         End If
     End Sub
 
-    Private Sub TXTCA1S_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTCA1S_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTCA1S.Leave
         'VALIDAR ENTRADA DO DADO
         If TXTCA1S.Text = "" Then
             TXTCA1S.Text = "  "
@@ -129,7 +129,7 @@ Partial Friend Class FormSONDAGEM
         TXTCA1S.Text = TXTCA1S.Text.PadLeft(2, "0")
     End Sub
 
-    Private Sub TXTCA2S_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTCA2S_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTCA2S.Leave
         'VALIDAR ENTRADA DO DADO
         If TXTCA2S.Text = "" Then
             TXTCA2S.Text = "  "
@@ -137,7 +137,7 @@ Partial Friend Class FormSONDAGEM
         TXTCA2S.Text = TXTCA2S.Text.PadLeft(2, "0")
     End Sub
 
-    Private Sub TXTCA3S_Exit(ByVal Cancel As Boolean)
+    Private Sub TXTCA3S_Exit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTCA3S.Leave
         'VALIDAR ENTRADA DO DADO
         If TXTCA3S.Text = "" Then
             TXTCA3S.Text = "  "

@@ -9,7 +9,7 @@ Public Class SONDAGEMTests
     ' (line 1 the name, line 2 the action digit and the report path).
     Private Sub Run(act As Action(Of FormSONDAGEM), Optional nome As String = "EMPRESA")
         IO.File.WriteAllLines(Pasta & "/troca.dat", {nome, "0" & Pasta & "/rel.txt"})
-        IO.File.WriteAllText(Pasta & "/ref.txt", "")
+        If Not IO.File.Exists(Pasta & "/ref.txt") Then IO.File.WriteAllText(Pasta & "/ref.txt", "")
         Teigha.ApplicationServices.Core.Application.SetSystemVariable("USERS2", Pasta & "/ref.txt")
         Teigha.ApplicationServices.Core.Application.SetSystemVariable("USERS4", Pasta & "/troca.dat")
         WithDialog(Of FormSONDAGEM)(AddressOf New ClassSONDAGEM().NewCmd, act)
@@ -108,6 +108,34 @@ Public Class SONDAGEMTests
                      {rel(1), rel(20), rel(21), rel(23), rel(24), rel(25)})
         Assert.Equal({"0012", "CLI", "END", "BCE"}, IO.File.ReadAllLines(Pasta & "/ref.txt"))
         Assert.Equal(0S, Teigha.ApplicationServices.Core.Application.GetSystemVariable("USERI5"))
+    End Sub
+
+    <Fact>
+    Public Sub Another_bore_of_a_saved_reference_takes_its_client_address_and_district()
+        Run(Sub(f)
+                Preenche(f)
+                Click(f.CMDSALVARDADOS)
+            End Sub)
+        Run(Sub(f)
+                f.TXTREFE.Focus() : f.TXTREFE.Text = "12"
+                f.TXTNFUR.Focus() : f.TXTNFUR.Text = "SP-02"
+                f.TXTCLIE.Focus()
+                Assert.Equal("0012 CLI END BCE", String.Join(" ", f.TXTREFE.Text, f.TXTCLIE.Text, f.TXTENDR.Text, f.TXTBCES.Text))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Leaving_the_first_material_box_empties_the_next_to_its_first_item()
+        Run(Sub(f)
+                f.CMDFR3.PerformClick()
+                f.TXTPROF1S.Text = "00.00" : f.TXTPROF2S.Text = "01.50"
+                f.ComboBox1.SelectedIndex = 5 : f.ComboBox2.SelectedIndex = 2
+                f.CMDOKM.PerformClick()
+                f.TXTPROF1S.Text = "01.50" : f.TXTPROF2S.Text = "02.00"
+                f.ComboBox1.Focus() : f.ComboBox1.SelectedIndex = 5
+                f.CMDOKM.Focus() : f.CMDOKM.PerformClick()
+                Assert.Equal({"SILTE", "NENHUM"}, f.LBMATERIAL.Items(1).ToString().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(2).Take(2))
+            End Sub)
     End Sub
 
     <Fact>
