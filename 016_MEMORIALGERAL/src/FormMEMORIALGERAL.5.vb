@@ -116,6 +116,7 @@ Partial Public Class FormMEMORIALGERAL
 		K_MGEREG.SetValue("VSXIDEV", IdeVersion, RegistryValueKind.String)
 		K_MGEREG.SetValue("VSXDRV", DriverName, RegistryValueKind.String)
 		K_MGEREG.Close()
+		SelectedPointIndex = 0
 		SUB_MEMORIAL_LE_VAR()
 
 		MsgBox("NOVOS DADOS COM SUCESSO!")

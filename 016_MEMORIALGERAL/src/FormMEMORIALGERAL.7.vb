@@ -172,10 +172,6 @@ Partial Public Class FormMEMORIALGERAL
         ComboBox4.Text = CentralMeridian
         ComboBox5.Text = Text12
         ComboBox6.Text = Text13
-        ComboBox11.Text = NumDecimalsAOptions(_codeA + 1)
-        ComboBox8.Text = NumDecimalsDOptions(_codeD)
-        ComboBox9.Text = NumDecimalsCOptions(_codeC)
-        ComboBox14.Text = NumDecimalsGOptions(_codeG)
         ' A missing or empty "14" line falls back to "GERAL".
         If Text14 = "" Then
             ComboBox10.Text = ("GERAL")
@@ -204,6 +200,10 @@ Partial Public Class FormMEMORIALGERAL
         _codeD = Text62
         _codeC = Text63
         _codeG = Text64
+        ComboBox11.Text = NumDecimalsAOptions(_codeA + 1)
+        ComboBox8.Text = NumDecimalsDOptions(_codeD)
+        ComboBox9.Text = NumDecimalsCOptions(_codeC)
+        ComboBox14.Text = NumDecimalsGOptions(_codeG)
 
         TXTRESPONSAVEL.Text = Text71
         TXTTITULO.Text = Text72

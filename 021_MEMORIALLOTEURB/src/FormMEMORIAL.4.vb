@@ -338,6 +338,7 @@ Partial Public Class FormMEMORIAL
 		K_MLUREG.SetValue("VSXDRV", VSXDRV, Microsoft.Win32.RegistryValueKind.String)
 		K_MLUREG.SetValue("VSXDRVT", VSXDRVT, Microsoft.Win32.RegistryValueKind.String)
 		K_MLUREG.Close()
+		_listIndex = 0
 		SUB_MEMORIAL_LE_VAR()
 
 		MsgBox("NOVOS DADOS COM SUCESSO!")

@@ -134,27 +134,30 @@ Public Class MEMORIALGERALTests
     End Sub
 
     <Fact>
-    Public Sub Abrir_reads_the_old_layout_to_its_last_line()
+    Public Sub Abrir_reads_the_old_layout_to_its_last_line_and_its_decimals()
         Dim mem = IO.Path.Combine(Scratch(), "V.MEM")
         IO.File.WriteAllLines(mem, {"00*", "02-Chacara", "20-1", "21-V1", "22-P1", "23-" & "100".PadRight(17) & "30".PadRight(20) & "15.5",
             "24-", "25-500000", "26-7400000", "27-", "28-", "29-", "30-", "31-"}.Concat(
-            Enumerable.Range(51, 33).Where(Function(n) n <> 60 AndAlso (n < 65 OrElse n > 70) AndAlso (n < 75 OrElse n > 80)).Select(Function(n) n & If(n = 57 OrElse n > 60 AndAlso n < 65, "-3", "-"))).Concat({"84-Fim"}))
+            Enumerable.Range(51, 33).Where(Function(n) n <> 60 AndAlso (n < 65 OrElse n > 70) AndAlso (n < 75 OrElse n > 80)).Select(Function(n) n & If(n = 61, "-1", If(n = 57 OrElse n > 61 AndAlso n < 65, "-3", "-")))).Concat({"84-Fim"}))
         Seed("VSXMEARQ", mem, "VSXNCDA", 3)
         Run(Sub(f)
                 Click(f, "CMDABRIRDADOS")
                 Assert.Equal("Chacara", f.TXT02.Text)
-                Assert.Equal("3", f.ComboBox11.Text)
+                Assert.Equal("1", f.ComboBox11.Text)
                 Assert.Equal("Fim", f.TXT84.Text)
                 Click(f, "CMDSAIR")
             End Sub)
         Assert.Equal("15.5", Reg("VSXCOMP0"))
+        Assert.Equal(1, Reg("VSXNCDA"))
     End Sub
 
     <Fact>
-    Public Sub Novos_dados_clears_the_key_and_keeps_the_install_values()
-        Seed("VSXIMOVEL", "Sitio")
+    Public Sub Novos_dados_with_a_vertex_selected_clears_the_key_and_keeps_the_install_values()
+        Seed("VSXIMOVEL", "Sitio", "VSXNCDA", 3)
         Run(Sub(f)
+                f.LBPONTOS.SelectedIndex = 2
                 Click(f, "CMDNOVODADOS")
+                Assert.True(f.Visible)
                 Assert.Equal("", f.TXT02.Text)
                 Assert.Equal(0, f.LBPONTOS.Items.Count)
             End Sub)

@@ -41,8 +41,11 @@ Public Class MEMORIALLOTEURBTests
                 d.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
             End Sub
         t.Start()
-        click.PerformClick()
-        t.Dispose()
+        Try
+            click.PerformClick()
+        Finally
+            t.Dispose()
+        End Try
     End Sub
 
     <Fact>
@@ -100,10 +103,12 @@ Public Class MEMORIALLOTEURBTests
     End Sub
 
     <Fact>
-    Public Sub New_data_keeps_only_the_install_values()
-        Prepare("VSXIMOVEL", "12")
+    Public Sub New_data_with_a_vertex_selected_keeps_only_the_install_values()
+        Prepare("VSXIMOVEL", "12", "VSXNCDD", "3")
         Open(Sub(f)
+                 f.LBPONTOS.SelectedIndex = 2
                  Press(f.CMDNOVODADOS, "OK")
+                 Assert.True(f.Visible)
                  Assert.Equal("", f.TXT02.Text)
              End Sub)
         Assert.Null(Saved("VSXIMOVEL"))
