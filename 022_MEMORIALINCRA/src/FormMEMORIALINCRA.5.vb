@@ -11,6 +11,7 @@ Partial Public Class FormMEMORIALINCRA
     Inherits System.Windows.Forms.Form
 
     Private Sub CMDBDIM_Click(sender As Object, e As EventArgs) Handles CMDBDIM.Click
+        COPIA_CAMPOS()
         Dim K1 As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\\VALNERO")
         ' IDEV must already exist under this key. It names the subkey that holds this device's
         ' licence values.
@@ -55,6 +56,7 @@ Partial Public Class FormMEMORIALINCRA
         End If
     End Sub
     Private Sub CMDBDPR_Click(sender As Object, e As EventArgs) Handles CMDBDPR.Click
+        COPIA_CAMPOS()
         Dim K1 As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\\VALNERO")
         XIDEV = K1.GetValue("IDEV").ToString
         K1.Close()
@@ -83,8 +85,8 @@ Partial Public Class FormMEMORIALINCRA
             TXTCPFCNPJ.Text = X09
         End If
     End Sub
-    Private Sub CMDBDRT_Click(sender As Object, e As EventArgs) Handles CMDBDRT.Click
-        ' Every field is copied into the shared X variables before FORMBD opens, so the technician
+    Private Sub COPIA_CAMPOS()
+        ' Every field is copied into the shared X variables before FORMBD opens, so each database
         ' dialog works with what is currently on screen.
         X01 = TXTCODIGO.Text
         X02 = TXTIMOVEL.Text
@@ -119,6 +121,9 @@ Partial Public Class FormMEMORIALINCRA
                 X73 = TXTCREA.Text
         End Select
         X74 = TXTART.Text
+    End Sub
+    Private Sub CMDBDRT_Click(sender As Object, e As EventArgs) Handles CMDBDRT.Click
+        COPIA_CAMPOS()
         ' This is cleared so the fields below change only if FORMBD sets it again.
         FLAGBDEXP = False
 

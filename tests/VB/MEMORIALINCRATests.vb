@@ -355,7 +355,16 @@ Public Class MEMORIALINCRATests
     Public Sub Importar_copies_the_memorial_form_values_in()
         Seed()
         Run(Sub(f)
+                f.TXTIMOVEL.Text = "Sitio Alegre" : f.TXTPROPRIETARIO.Text = "Ana Lima" : f.TXTCPFCNPJ.Text = "12345678900"
                 f.TXTRESPONSAVEL.Text = "Rui Alves"
+                BD(f.CMDBDIM, Sub(bd)
+                                  C(Of Button)(bd, "BTNIMP").PerformClick()
+                                  Assert.Equal("Sitio Alegre Ana Lima", C(Of TextBox)(bd, "TXTImovel").Text & " " & C(Of TextBox)(bd, "TXTProprietario").Text)
+                              End Sub)
+                BD(f.CMDBDPR, Sub(bd)
+                                  C(Of Button)(bd, "BTNIMP").PerformClick()
+                                  Assert.Equal("Ana Lima 12345678900", C(Of TextBox)(bd, "TXTProprieta").Text & " " & C(Of TextBox)(bd, "TXTCpfcpj").Text)
+                              End Sub)
                 BD(f.CMDBDRT, Sub(bd)
                                   C(Of Button)(bd, "BTNIMP").PerformClick()
                                   Assert.Equal("Rui Alves", C(Of TextBox)(bd, "TXTResptec").Text)
