@@ -7,7 +7,7 @@ using Xunit;
 namespace Tests.CS
 {
     // CONSULTAINCRA run as 022 runs it (its Program.Main in a process of its own), against the servers stand-in
-    // that its App.config points apiUrl at.
+    // that its config (the host's App.config, copied by the test project) points apiUrl at.
     public class Incra3Tests
     {
         private const string Servers = "http://127.0.0.1:8642/";

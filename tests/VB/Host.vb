@@ -40,7 +40,7 @@ Public Module Host
         End Try
     End Sub
 
-    ' Runs start (which shows a modal form of type T) and, once the form is shown, act on it.
+    ' Runs start (which shows a modal form of type T) and, once the form is shown, act on it; fails if it is never shown.
     ' The form is closed afterwards if act left it open. Message boxes are answered as in Answering.
     Public Sub WithDialog(Of T As Form)(start As Action, act As Action(Of T), Optional answer As DialogResult = DialogResult.None)
         Dim failure As Exception = Nothing
@@ -62,6 +62,7 @@ Public Module Host
                                  End Sub)
             End Sub)
         If failure IsNot Nothing Then Throw New Exception("in the dialog: " & failure.Message, failure)
+        If Not done Then Throw New Exception(GetType(T).Name & " was not shown")
     End Sub
 
     ' Runs start, answering each message box it shows (its first button, or answer) and keeping its text in Messages.

@@ -39,11 +39,11 @@ Public Class MEMORIALINCRATests
         Return CStr(Reg("X20" & i)).Split(";"c)(n)
     End Function
 
-    ' Runs the command and acts on the form; message boxes shown while act runs are answered too.
-    Private Shared Sub Run(act As Action(Of FormMEMORIALINCRA))
+    ' Runs the command (5MEMORIALINCRA unless start names another) and acts on the form; message boxes shown while act runs are answered too.
+    Private Shared Sub Run(act As Action(Of FormMEMORIALINCRA), Optional start As Action = Nothing)
         Dim shown As Form = Nothing
         Try
-            Answering(Sub() WithDialog(Of FormMEMORIALINCRA)(AddressOf New ClassMEMORIALINCRA().NewCmd1,
+            Answering(Sub() WithDialog(Of FormMEMORIALINCRA)(If(start, New Action(AddressOf New ClassMEMORIALINCRA().NewCmd1)),
                 Sub(f)
                     shown = f
                     act(f)
@@ -78,8 +78,9 @@ Public Class MEMORIALINCRATests
         t.Start()
     End Sub
 
-    <Fact>
-    Public Sub Command_opens_the_form_with_lists_and_saved_data()
+    <Theory>
+    <InlineData("NewCmd1"), InlineData("NewCmd2")> ' 5MEMORIALINCRA, TESTVBNET
+    Public Sub Command_opens_the_form_with_lists_and_saved_data(command As String)
         Seed()
         Run(Sub(f)
                 Assert.Equal(8, f.ComboBox4.Items.Count)
@@ -87,7 +88,7 @@ Public Class MEMORIALINCRATests
                 Assert.Equal("CAU", f.ComboBox2.Text)
                 Assert.Equal("12345", f.TXTCREA.Text)
                 Assert.Equal(4, f.LBPONTOS.Items.Count)
-            End Sub)
+            End Sub, Sub() CallByName(New ClassMEMORIALINCRA(), command, CallType.Method))
         Assert.NotNull(Registry.CurrentUser.OpenSubKey("Software\Valnero").GetValue("CADV"))
         Assert.EndsWith(IO.Path.DirectorySeparatorChar, CStr(Reg("VXDRV")))
     End Sub

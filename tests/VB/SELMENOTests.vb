@@ -42,14 +42,19 @@ Public Class SELMENOTests
         Assert.Equal({"NÃO ENCONTRADOXX", "NUMERO DE SERIE NÃO ENCONTRADO!"}, Messages)
     End Sub
 
+    ' GRHKEYLM.EXE is an outside program; a script of that name on PATH stands in for it here.
     <Fact>
-    Public Sub Helper_programs_and_drive_serial_reads_are_outside()
-        Assert.ThrowsAny(Of ComponentModel.Win32Exception)(AddressOf S.NewCmdAPIGRHKEYLM)
-        Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Function() L(AddressOf S.VALNEROEXEINS000, "0A2B-3C4D", "ana", "PC1"))
-        Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Function() L(AddressOf S.VALNEROEXEDTH, "T123456A", "ana", "PC1"))
-        Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Function() L(AddressOf S.VALNEROEXEINS, "T123456A", "ana", "PC1", "A"))
-        Assert.Throws(Of DllNotFoundException)(Function() L(AddressOf S.VALNEROINFOCHAVEX, "E"))
-        Assert.Throws(Of DllNotFoundException)(Function() L(AddressOf S.VALNEROINFONCHAVEX, "V6"))
+    Public Sub APIGRHKEYLM_runs_the_key_program_and_waits_for_it()
+        Dim dir = Scratch(), path = Environment.GetEnvironmentVariable("PATH")
+        IO.File.WriteAllText(dir & "/GRHKEYLM.EXE", "#!/bin/sh" & vbLf & "sleep 1; touch '" & dir & "/ran'" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & dir & "/GRHKEYLM.EXE").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", dir & ":" & path)
+        Try
+            S.NewCmdAPIGRHKEYLM()
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+        Assert.True(IO.File.Exists(dir & "/ran"))
     End Sub
 
     <Fact>
