@@ -40,7 +40,7 @@ namespace MEMORIALINCRA
 			{
 				LER_DADOSX00();
 			}
-			else if (Operators.CompareString(Strings.Mid(X00, 1, 4), "00**", true) == 0)
+			else if (Operators.CompareString(Strings.Mid(X00, 1, 4), "00**", true) == 0 && Operators.CompareString(Strings.Mid(X00, 1, 9), "00**GERAL", true) != 0)
 			{
 				LER_DADOSXXX();
 			}
@@ -48,7 +48,7 @@ namespace MEMORIALINCRA
 			{
 				LER_DADOSXVV();
 			}
-			else if (Operators.CompareString(Strings.Mid(X00, 1, 3), "00**GERAL", true) == 0)
+			else if (Operators.CompareString(Strings.Mid(X00, 1, 9), "00**GERAL", true) == 0)
 			{
 				Interaction.MsgBox("*** ESTE ARQUIVO É DO MEMORIAL GERAL, NÃO PODE SER ABERTO AQUI. ***");
 			}
@@ -298,35 +298,35 @@ namespace MEMORIALINCRA
 			TXTRESPONSAVEL.Text = Strings.Mid(X71, 4);
 			TXTTITULO.Text = Strings.Mid(X72, 4);
 			// RECUPERA CREA E ART DO RESPONSAVEL
-			if (Operators.CompareString(Strings.Mid(X73, 1, 4), "CFTA", true) == 0)
+			if (Operators.CompareString(Strings.Mid(X73, 4, 4), "CFTA", true) == 0)
 			{
 				// CFTA PARA ART
-				X73 = Strings.Mid(X73, 5);
-				ComboBox2.Text = Strings.Mid(X73, 1, 4);
+				ComboBox2.Text = Strings.Mid(X73, 4, 4);
+				X73 = Strings.Mid(X73, 8);
 			}
-			else if (Operators.CompareString(Strings.Mid(X73, 1, 3), "CFT", true) == 0)
+			else if (Operators.CompareString(Strings.Mid(X73, 4, 3), "CFT", true) == 0)
 			{
 				// CFT PARA ART
-				X73 = Strings.Mid(X73, 4);
-				ComboBox2.Text = Strings.Mid(X73, 1, 3);
+				ComboBox2.Text = Strings.Mid(X73, 4, 3);
+				X73 = Strings.Mid(X73, 7);
 			}
-			else if (Operators.CompareString(Strings.Mid(X73, 1, 3), "CRT", true) == 0)
+			else if (Operators.CompareString(Strings.Mid(X73, 4, 3), "CRT", true) == 0)
 			{
 				// CRT PARA ART
-				X73 = Strings.Mid(X73, 4);
-				ComboBox2.Text = Strings.Mid(X73, 1, 3);
+				ComboBox2.Text = Strings.Mid(X73, 4, 3);
+				X73 = Strings.Mid(X73, 7);
 			}
-			else if (Operators.CompareString(Strings.Mid(X73, 1, 3), "CAU", true) == 0)
+			else if (Operators.CompareString(Strings.Mid(X73, 4, 3), "CAU", true) == 0)
 			{
 				// CAU PARA ART
-				X73 = Strings.Mid(X73, 4);
-				ComboBox2.Text = Strings.Mid(X73, 1, 3);
+				ComboBox2.Text = Strings.Mid(X73, 4, 3);
+				X73 = Strings.Mid(X73, 7);
 			}
-			else if (Operators.CompareString(Strings.Mid(X73, 1, 3), "RRT", true) == 0)
+			else if (Operators.CompareString(Strings.Mid(X73, 4, 3), "RRT", true) == 0)
 			{
 				// RRT PARA ART
-				X73 = Strings.Mid(X73, 4);
-				ComboBox2.Text = Strings.Mid(X73, 1, 3);
+				ComboBox2.Text = Strings.Mid(X73, 4, 3);
+				X73 = Strings.Mid(X73, 7);
 			}
 			else
 			{
