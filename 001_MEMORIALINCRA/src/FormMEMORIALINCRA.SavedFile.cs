@@ -16,7 +16,7 @@ namespace MEMORIALINCRA
 			{
 				double XSOMA = 0.0;
 				J = XNPT - 1;
-				for (I = 0; I <= J; (I)++)
+				for (I = 0; I <= J; I++)
 					XSOMA += Math.Round(Conversion.Val(XDISTANCIA[I]), NCDD);
 				XPERIMETRO = XSOMA.ToString().Replace(",", ".");
 			}
@@ -106,10 +106,10 @@ namespace MEMORIALINCRA
 			TXTCINCRA.Text = Strings.Mid(X18, 4);
 			// LEITURO DE 19
 			X19 = FileSystem.LineInput(2);
-			var argExpression = Strings.Mid(X19, 4);
+			var textSGL = Strings.Mid(X19, 4);
 			try
 			{
-				XSGL = Conversions.ToInteger(argExpression);
+				XSGL = Conversions.ToInteger(textSGL);
 			}
 			catch (Exception ex)
 			{
@@ -126,7 +126,7 @@ namespace MEMORIALINCRA
 				// LÊ DE 21 ATÉ 50
 				string XCADEIA;
 				string[] XMOD;
-				for (I = 0; I <= J; (I)++)
+				for (I = 0; I <= J; I++)
 				{
 					XCADEIA = FileSystem.LineInput(2);
 					XMOD = XCADEIA.Split(Conversions.ToCharArrayRankOne(";"));
@@ -269,31 +269,31 @@ namespace MEMORIALINCRA
 			XFLAGC = Strings.Mid(X58, 4);
 			XFLAGV = Strings.Mid(X59, 4);
 			XFLAGIMP = Strings.Mid(X60, 4);
-			var argExpression1 = Strings.Mid(X61, 4, 2);
-			if (Operators.CompareString(argExpression1, "", true) == 0)
-				argExpression1 = "0";
-			NCDA = Conversions.ToInteger(argExpression1);
+			var textNCDA = Strings.Mid(X61, 4, 2);
+			if (Operators.CompareString(textNCDA, "", true) == 0)
+				textNCDA = "0";
+			NCDA = Conversions.ToInteger(textNCDA);
 			// NCDAA = X61 onde X61 é texto&numeral
 			// NCDA = 1 "Z"
 			// NCDA = 2 "Z\A"
 			// NCDA = 3 "Z\A\B"
 			// NCDA = 4 "Z\A\B\C"
-			var argExpression2 = Strings.Mid(X62, 4, 1);
-			if (Operators.CompareString(argExpression2, "", true) == 0)
-				argExpression2 = "2";
-			NCDD = Conversions.ToInteger(argExpression2); // NCDD = X62 0 ou 1 ou 2 ou 3
-			var argExpression3 = Strings.Mid(X63, 4, 1);
-			if (Operators.CompareString(argExpression3, "", true) == 0)
-				argExpression3 = "2";
-			NCDC = Conversions.ToInteger(argExpression3); // NCDC = X63 0 ou 1 ou 2 ou 3
-			var argExpression4 = Strings.Mid(X64, 4, 1);
-			if (Operators.CompareString(argExpression4, "", true) == 0)
-				argExpression4 = "3";
-			NCDG = Conversions.ToInteger(argExpression4); // NCDG = X64 0 ou 1 ou 2 ou 3
-			var argExpression5 = Strings.Mid(X65, 4, 1);
-			if (Operators.CompareString(argExpression5, "", true) == 0)
-				argExpression5 = "3";
-			NCDS = Conversions.ToInteger(argExpression5); // NCDS = X65 0 ou 1 ou 2 ou 3
+			var textNCDD = Strings.Mid(X62, 4, 1);
+			if (Operators.CompareString(textNCDD, "", true) == 0)
+				textNCDD = "2";
+			NCDD = Conversions.ToInteger(textNCDD); // NCDD = X62 0 ou 1 ou 2 ou 3
+			var textNCDC = Strings.Mid(X63, 4, 1);
+			if (Operators.CompareString(textNCDC, "", true) == 0)
+				textNCDC = "2";
+			NCDC = Conversions.ToInteger(textNCDC); // NCDC = X63 0 ou 1 ou 2 ou 3
+			var textNCDG = Strings.Mid(X64, 4, 1);
+			if (Operators.CompareString(textNCDG, "", true) == 0)
+				textNCDG = "3";
+			NCDG = Conversions.ToInteger(textNCDG); // NCDG = X64 0 ou 1 ou 2 ou 3
+			var textNCDS = Strings.Mid(X65, 4, 1);
+			if (Operators.CompareString(textNCDS, "", true) == 0)
+				textNCDS = "3";
+			NCDS = Conversions.ToInteger(textNCDS); // NCDS = X65 0 ou 1 ou 2 ou 3
 
 			TXTRESPONSAVEL.Text = Strings.Mid(X71, 4);
 			TXTTITULO.Text = Strings.Mid(X72, 4);
