@@ -428,40 +428,40 @@ Public Class ClassFCDATUM
         If XNS = "S" Then ns4 = -1
 
         'VERIFICA DATUM
-        Dim DMERA, DEquatorial As Double  'MERA: SEMI EIXO MAIOR, EQUATORIAL: SEMI EIXO MENOR
+        Dim DMERA, DPOLAR As Double  'MERA: SEMI EIXO MAIOR, POLAR: SEMI EIXO MENOR
 
         If XIDATUM = 0 Then 'SAD-69
             DMERA = 6378160
-            DEquatorial = 6356774.71919531
+            DPOLAR = 6356774.71919531
         End If
 
         If XIDATUM = 1 Then 'Corrego Alegre
             DMERA = 6378388
-            DEquatorial = 6356911.94612795
+            DPOLAR = 6356911.94612795
         End If
 
         If XIDATUM = 2 Then 'WGS-84
             DMERA = 6378137
-            DEquatorial = 6356752.31424518
+            DPOLAR = 6356752.31424518
         End If
 
         If XIDATUM = 3 Then 'SIRGAS2000
             DMERA = 6378137
-            DEquatorial = 6356752.31414036
+            DPOLAR = 6356752.31414036
         End If
 
         If XIDATUM = 4 Then
             DMERA = 6378388
-            DEquatorial = 6356911.9
+            DPOLAR = 6356911.9
         End If
 
         If XIDATUM = 5 Then
             DMERA = 6378137
-            DEquatorial = 6356752.3141
+            DPOLAR = 6356752.3141
         End If
 
         Dim DEXC As Double
-        DEXC = Sqrt(1 - ((DEquatorial / DMERA) ^ 2))
+        DEXC = Sqrt(1 - ((DPOLAR / DMERA) ^ 2))
 
         Dim DFN, DK0, DE1, DFE, DA As Double
         Dim DEXC2 As Double = DEXC
@@ -470,7 +470,7 @@ Public Class ClassFCDATUM
         Dim DKN As Double = DK0
         DE1 = (1 - Sqrt(1 - DEXC * DEXC)) / (1 + Sqrt(1 - DEXC * DEXC))
         DFE = 500000
-        Dim DN As Double = (DMERA - DEquatorial) / (DMERA + DEquatorial)
+        Dim DN As Double = (DMERA - DPOLAR) / (DMERA + DPOLAR)
         DA = DMERA / (1 + DN) * (1 + 0.25 * DN ^ 2 + 0.015625 * DN ^ 4 + 0.00390625 * DN ^ 6 + 0.00152587890625 * DN ^ 8 + 0.0007476806640625 * DN ^ 10)
 
         Dim DB1 As Double = 0.5 * DN - 0.6666666666666666 * DN ^ 2 + 0.3854166666666667 * DN ^ 3 - 0.002777777777777778 * DN ^ 4 - 0.158203125 * DN ^ 5 + 0.15905919312169312 * DN ^ 6 - 0.13967600343088624 * DN ^ 7 + 0.11728137696050643 * DN ^ 8 - 0.07564682993845204 * DN ^ 9 + 0.031220110524583594 * DN ^ 10
@@ -1996,7 +1996,7 @@ Public Class ClassFCDATUM
 
     Private Sub CONV_GEORTM(ByVal XIDATUM As Integer, ByVal XLATGR As Double, ByVal XLONGR As Double, ByVal XMC As Integer, ByVal XNS As String, ByVal XEW As String)
 
-        Dim DMERA, DEQUATORIAL As Double
+        Dim DMERA, DPOLAR As Double
         Dim MC4 As Integer
         Dim DLAT As Double = LATGR
         Dim DLON As Double = LONGR
@@ -2007,63 +2007,63 @@ Public Class ClassFCDATUM
         If XEW = "E" Then MC4 = MC4
 
         'VERIFICA DATUM
-        '  DMERA: SEMI EIXO MAIOR, DEQUATORIAL: SEMI EIXO MENOR
+        '  DMERA: SEMI EIXO MAIOR, DPOLAR: SEMI EIXO MENOR
 
         If XIDATUM = 0 Then 'SAD-69
             DMERA = 6378160
-            DEQUATORIAL = 6356774.719
+            DPOLAR = 6356774.719
         End If
 
         If XIDATUM = 1 Then 'Corrego Alegre
             DMERA = 6378388
-            DEQUATORIAL = 6356912
+            DPOLAR = 6356912
         End If
 
         If XIDATUM = 2 Then 'WGS-84
             DMERA = 6378137
-            DEQUATORIAL = 6356752.31424518
+            DPOLAR = 6356752.31424518
         End If
 
         If XIDATUM = 3 Then 'SIRGAS2000
             DMERA = 6378137
-            DEQUATORIAL = 6356752.3141
+            DPOLAR = 6356752.3141
         End If
 
         If XIDATUM = 4 Then
             DMERA = 6378388
-            DEQUATORIAL = 6356911.9
+            DPOLAR = 6356911.9
         End If
 
         If XIDATUM = 5 Then
             DMERA = 6378137
-            DEQUATORIAL = 6356752.3141
+            DPOLAR = 6356752.3141
         End If
 
-        Dim DEXC1 As Double = Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA
-        Dim DEXC2 As Double = Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL
-        Dim DA1 As Double = 1 + 3 / 4 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 2 + 45 / 64 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 4 + 175 / 256 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 11025 / 16384 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 43659 / 65536 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        Dim DB1 As Double = 3 / 4 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 2 + 15 / 16 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 4 + 525 / 512 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 2205 / 2048 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 72765 / 65536 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        Dim DC1 As Double = 15 / 64 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 4 + 105 / 256 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 2205 / 4096 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 10395 / 16384 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        Dim DD1 As Double = 35 / 512 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 315 / 2048 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 31185 / 131072 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        Dim DE1 As Double = 315 / 16384 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 3465 / 65536 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        Dim DF1 As Double = 639 / 131072 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
+        Dim DEXC1 As Double = Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA
+        Dim DEXC2 As Double = Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR
+        Dim DA1 As Double = 1 + 3 / 4 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 2 + 45 / 64 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 4 + 175 / 256 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 6 + 11025 / 16384 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 43659 / 65536 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        Dim DB1 As Double = 3 / 4 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 2 + 15 / 16 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 4 + 525 / 512 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 6 + 2205 / 2048 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 72765 / 65536 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        Dim DC1 As Double = 15 / 64 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 4 + 105 / 256 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 6 + 2205 / 4096 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 10395 / 16384 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        Dim DD1 As Double = 35 / 512 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 6 + 315 / 2048 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 31185 / 131072 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        Dim DE1 As Double = 315 / 16384 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 3465 / 65536 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        Dim DF1 As Double = 639 / 131072 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
 
         Dim DA6, DB5, DARCO0, DARCO, DII, DIII, DIV, DV, DP, DESTE, DNORTE As Double
 
-        DA6 = 1.29852166793243E-32 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2)) * Sin(RADIANOS(DLAT * Math.Sign(DLAT))) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 5 / 720 * (61 - 58 * Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 4 + 270 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL) ^ 2 * Cos(DLAT * Math.Sign(DLAT)) ^ 2 - 330 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL) ^ 2 * Sin(DLAT * Math.Sign(DLAT)) ^ 2) * 0.999995 * 1.0E+24
+        DA6 = 1.29852166793243E-32 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2)) * Sin(RADIANOS(DLAT * Math.Sign(DLAT))) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 5 / 720 * (61 - 58 * Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 4 + 270 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR) ^ 2 * Cos(DLAT * Math.Sign(DLAT)) ^ 2 - 330 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR) ^ 2 * Sin(DLAT * Math.Sign(DLAT)) ^ 2) * 0.999995 * 1.0E+24
 
-        DB5 = 2.6783932024479E-27 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2)) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 5 / 120 * (5 - 18 * Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 4 + 14 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL) ^ 2 * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 - 58 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL) ^ 2 * Sin(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2) * 0.999995 * 1.0E+20
+        DB5 = 2.6783932024479E-27 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2)) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 5 / 120 * (5 - 18 * Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 4 + 14 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR) ^ 2 * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 - 58 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR) ^ 2 * Sin(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2) * 0.999995 * 1.0E+20
 
-        DARCO = DMERA * (1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2) * (DA1 * (DLAT * Math.Sign(DLAT) * PI / 180) - DB1 * Sin(RADIANOS(2 * DLAT) * Math.Sign(DLAT)) / 2 + DC1 * Sin(RADIANOS(4 * DLAT) * Math.Sign(DLAT)) / 4 - DD1 * Sin(RADIANOS(6 * DLAT) * Math.Sign(DLAT)) / 6 + DE1 * Sin(RADIANOS(8 * DLAT) * Math.Sign(DLAT)) / 8 - DF1 * Sin(RADIANOS(10 * DLAT) * Math.Sign(DLAT)) / 10)
+        DARCO = DMERA * (1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2) * (DA1 * (DLAT * Math.Sign(DLAT) * PI / 180) - DB1 * Sin(RADIANOS(2 * DLAT) * Math.Sign(DLAT)) / 2 + DC1 * Sin(RADIANOS(4 * DLAT) * Math.Sign(DLAT)) / 4 - DD1 * Sin(RADIANOS(6 * DLAT) * Math.Sign(DLAT)) / 6 + DE1 * Sin(RADIANOS(8 * DLAT) * Math.Sign(DLAT)) / 8 - DF1 * Sin(RADIANOS(10 * DLAT) * Math.Sign(DLAT)) / 10)
         DARCO0 = 0.999995 * DARCO
 
-        DII = DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2) * Sin(RADIANOS(DLAT * Math.Sign(DLAT))) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) * 0.0000000000235044305389 / 2 * 99999500.0
+        DII = DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2) * Sin(RADIANOS(DLAT * Math.Sign(DLAT))) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) * 0.0000000000235044305389 / 2 * 99999500.0
 
-        DIII = 5.5245825495862E-22 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2)) * Sin(RADIANOS(DLAT * Math.Sign(DLAT))) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 3 / 24 * (5 - Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + 9 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL) ^ 2 * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + 4 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL) ^ 4 * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 4) * 0.999995 * 1.0E+16
+        DIII = 5.5245825495862E-22 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2)) * Sin(RADIANOS(DLAT * Math.Sign(DLAT))) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 3 / 24 * (5 - Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + 9 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR) ^ 2 * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + 4 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR) ^ 4 * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 4) * 0.999995 * 1.0E+16
 
-        DIV = DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) * 0.00000484813681107636 * 0.999995 * 10000
+        DIV = DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2) * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) * 0.00000484813681107636 * 0.999995 * 10000
 
-        DV = 1.13952694919095E-16 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2)) * (Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 3 / 6) * (1 - Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL) ^ 2 * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2) * 0.999995 * 1.0E+12
+        DV = 1.13952694919095E-16 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(DLAT)) ^ 2)) * (Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 3 / 6) * (1 - Tan(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2 + (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR) ^ 2 * Cos(RADIANOS(DLAT * Math.Sign(DLAT))) ^ 2) * 0.999995 * 1.0E+12
 
         DP = 0.0001 * ((DLON - MC4) * 3600) * Math.Sign(0.0001 * ((DLON - MC4) * 3600))
 
@@ -2148,39 +2148,39 @@ Public Class ClassFCDATUM
 
     Private Sub CONV_RTMGEO(ByVal XIDATUM As Integer, ByVal XRTME As Double, ByVal XRTMN As Double, ByVal XMC As Integer, ByVal XNS As String, ByVal XEW As String)
 
-        Dim DMERA, DEQUATORIAL As Double
+        Dim DMERA, DPOLAR As Double
 
         'VERIFICA DATUM
-        '  DMERA: SEMI EIXO MAIOR, DEQUATORIAL: SEMI EIXO MENOR
+        '  DMERA: SEMI EIXO MAIOR, DPOLAR: SEMI EIXO MENOR
 
         If XIDATUM = 0 Then 'SAD-69
             DMERA = 6378160
-            DEQUATORIAL = 6356774.719
+            DPOLAR = 6356774.719
         End If
 
         If XIDATUM = 1 Then 'Corrego Alegre
             DMERA = 6378388
-            DEQUATORIAL = 6356912
+            DPOLAR = 6356912
         End If
 
         If XIDATUM = 2 Then 'WGS-84
             DMERA = 6378137
-            DEQUATORIAL = 6356752.31424518
+            DPOLAR = 6356752.31424518
         End If
 
         If XIDATUM = 3 Then 'SIRGAS2000
             DMERA = 6378137
-            DEQUATORIAL = 6356752.3141
+            DPOLAR = 6356752.3141
         End If
 
         If XIDATUM = 4 Then
             DMERA = 6378388
-            DEQUATORIAL = 6356911.9
+            DPOLAR = 6356911.9
         End If
 
         If XIDATUM = 5 Then
             DMERA = 6378137
-            DEQUATORIAL = 6356752.3141
+            DPOLAR = 6356752.3141
         End If
 
         Dim MC4 As Integer
@@ -2199,19 +2199,19 @@ Public Class ClassFCDATUM
         WI4 = 5000000 - WF4
         If XNS = "N" Then WI4 = WF4
 
-        WS4 = 1 + 3 / 4 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 2 + 45 / 64 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 4 + 175 / 256 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 11025 / 16384 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 43659 / 65536 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        WT4 = 3 / 4 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 2 + 15 / 16 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 4 + 525 / 512 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 2205 / 2048 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 72765 / 65536 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        WY4 = WS4 * DMERA * (1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2) * PI / 180
+        WS4 = 1 + 3 / 4 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 2 + 45 / 64 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 4 + 175 / 256 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 6 + 11025 / 16384 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 43659 / 65536 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        WT4 = 3 / 4 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 2 + 15 / 16 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 4 + 525 / 512 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 6 + 2205 / 2048 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 72765 / 65536 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        WY4 = WS4 * DMERA * (1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2) * PI / 180
         WJ4 = WI4 / 0.999995 * (1 / WY4)
-        WZ4 = WT4 * DMERA * (1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2) / 2
-        WU4 = 15 / 64 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 4 + 105 / 256 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 2205 / 4096 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 10395 / 16384 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        WV4 = 35 / 512 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 6 + 315 / 2048 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 31185 / 131072 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        WW4 = 315 / 16384 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 8 + 3465 / 65536 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        WX4 = 639 / 131072 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA) ^ 10
-        Dim WAA4 As Double = WU4 * DMERA * (1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2) / 4
-        Dim WAB4 As Double = WV4 * DMERA * (1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2) / 6
-        Dim WAC4 As Double = WW4 * DMERA * (1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2) / 8
-        Dim WAD4 As Double = WX4 * DMERA * (1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2) / 10
+        WZ4 = WT4 * DMERA * (1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2) / 2
+        WU4 = 15 / 64 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 4 + 105 / 256 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 6 + 2205 / 4096 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 10395 / 16384 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        WV4 = 35 / 512 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 6 + 315 / 2048 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 31185 / 131072 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        WW4 = 315 / 16384 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 8 + 3465 / 65536 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        WX4 = 639 / 131072 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DMERA) ^ 10
+        Dim WAA4 As Double = WU4 * DMERA * (1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2) / 4
+        Dim WAB4 As Double = WV4 * DMERA * (1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2) / 6
+        Dim WAC4 As Double = WW4 * DMERA * (1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2) / 8
+        Dim WAD4 As Double = WX4 * DMERA * (1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2) / 10
 
         WK4 = 1 / WY4 * (WI4 / 0.999995 + WZ4 * Sin(2 * RADIANOS(WJ4)) - WAA4 * Sin(4 * RADIANOS(WJ4)) + WAB4 * Sin(6 * RADIANOS(WJ4)) - WAC4 * Sin(8 * RADIANOS(WJ4)) + WAD4 * Sin(10 * RADIANOS(WJ4)))
         WL4 = 1 / WY4 * (WI4 / 0.999995 + WZ4 * Sin(2 * RADIANOS(WK4)) - WAA4 * Sin(4 * RADIANOS(WK4)) + WAB4 * Sin(6 * RADIANOS(WK4)) - WAC4 * Sin(8 * RADIANOS(WK4)) + WAD4 * Sin(10 * RADIANOS(WK4)))
@@ -2222,17 +2222,17 @@ Public Class ClassFCDATUM
         Dim WAE4, WAF4, WAG4, WAH4, WAI4, WAJ4, WAK4, WAM4, WAN4, WAO4, WAP4, WAQ4, WAR4, WAS4 As Double
         Dim WAL4 As Double = 0
 
-        WAE4 = Tan(RADIANOS(WO4) * Math.Sign(WO4)) / (720 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 6 * Sin(RADIANOS(0.000277777777777777))) * (61 + 90 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + 45 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 4 + 107 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2) ^ 2 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 - 162 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2) ^ 2 * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 - 45 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2) ^ 2 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000300005250071 * 1.0E+36
+        WAE4 = Tan(RADIANOS(WO4) * Math.Sign(WO4)) / (720 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 6 * Sin(RADIANOS(0.000277777777777777))) * (61 + 90 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + 45 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 4 + 107 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2) ^ 2 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 - 162 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2) ^ 2 * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 - 45 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2) ^ 2 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000300005250071 * 1.0E+36
 
-        WAF4 = 1 / Cos(RADIANOS(WO4) * Math.Sign(WO4)) / (120 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 5 * Sin(RADIANOS(0.000277777777777777))) * (5 + 28 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + 24 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 4 + 6 * ((DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2) * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + 8 * ((DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2) * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000250003750044 * 1.0E+30
+        WAF4 = 1 / Cos(RADIANOS(WO4) * Math.Sign(WO4)) / (120 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 5 * Sin(RADIANOS(0.000277777777777777))) * (5 + 28 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + 24 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 4 + 6 * ((DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2) * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + 8 * ((DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2) * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000250003750044 * 1.0E+30
 
-        WAG4 = Tan(RADIANOS(WO4) * Math.Sign(WO4)) / (2 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 2 * Sin(RADIANOS(0.000277777777777777))) * (1 + (DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000100000750005 * 1.0E+12
+        WAG4 = Tan(RADIANOS(WO4) * Math.Sign(WO4)) / (2 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 2 * Sin(RADIANOS(0.000277777777777777))) * (1 + (DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000100000750005 * 1.0E+12
 
-        WAH4 = Tan(RADIANOS(WO4) * Math.Sign(WO4)) / (24 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 4 * Sin(RADIANOS(0.000277777777777777))) * (5 + 3 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + 6 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2) ^ 2 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 - 6 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2) ^ 2 * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 - 3 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2) ^ 4 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 4 - 9 * (Sqrt(DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2) ^ 4 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 4 * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000200002500026 * 1.0E+24
+        WAH4 = Tan(RADIANOS(WO4) * Math.Sign(WO4)) / (24 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 4 * Sin(RADIANOS(0.000277777777777777))) * (5 + 3 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + 6 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2) ^ 2 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 - 6 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2) ^ 2 * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 - 3 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2) ^ 4 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 4 - 9 * (Sqrt(DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2) ^ 4 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 4 * Sin(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000200002500026 * 1.0E+24
 
-        WAI4 = 1 / Cos(RADIANOS(WO4) * Math.Sign(WO4)) / (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2) * Sin(RADIANOS(0.000277777777777777))) * 1.0000050000250003 * 1000000.0
+        WAI4 = 1 / Cos(RADIANOS(WO4) * Math.Sign(WO4)) / (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2) * Sin(RADIANOS(0.000277777777777777))) * 1.0000050000250003 * 1000000.0
 
-        WAJ4 = 1 / Cos(RADIANOS(WO4) * Math.Sign(WO4)) / (6 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DEQUATORIAL ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 3 * Sin(RADIANOS(0.000277777777777777))) * (1 + 2 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + (DMERA ^ 2 - DEQUATORIAL ^ 2) / DEQUATORIAL ^ 2 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000150001500012 * 1.0E+18
+        WAJ4 = 1 / Cos(RADIANOS(WO4) * Math.Sign(WO4)) / (6 * (DMERA / Sqrt(1 - (DMERA ^ 2 - DPOLAR ^ 2) / DMERA ^ 2 * Sin(RADIANOS(WO4)) ^ 2)) ^ 3 * Sin(RADIANOS(0.000277777777777777))) * (1 + 2 * Tan(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2 + (DMERA ^ 2 - DPOLAR ^ 2) / DPOLAR ^ 2 * Cos(RADIANOS(WO4) * Math.Sign(WO4)) ^ 2) * 1.0000150001500012 * 1.0E+18
 
         WAK4 = 0.000001 * WH4
 
