@@ -464,10 +464,8 @@ Public Class ClassFCDATUM
         DEXC = Sqrt(1 - ((DPOLAR / DMERA) ^ 2))
 
         Dim DFN, DK0, DE1, DFE, DA As Double
-        Dim DEXC2 As Double = DEXC
         DFN = 0
         DK0 = 0.9996
-        Dim DKN As Double = DK0
         DE1 = (1 - Sqrt(1 - DEXC * DEXC)) / (1 + Sqrt(1 - DEXC * DEXC))
         DFE = 500000
         Dim DN As Double = (DMERA - DPOLAR) / (DMERA + DPOLAR)
@@ -483,11 +481,11 @@ Public Class ClassFCDATUM
 
         Dim DXI As Double
         If ns4 = 1 Then
-            DXI = N4 / (DKN * DA)
+            DXI = N4 / (DK0 * DA)
         Else
-            DXI = (10000000 - N4) / (DKN * DA)
+            DXI = (10000000 - N4) / (DK0 * DA)
         End If
-        Dim DETA As Double = (E4 - DFE) / (DKN * DA)
+        Dim DETA As Double = (E4 - DFE) / (DK0 * DA)
 
         Dim DXI1 As Double = DXI - (DB1 * Sin(2 * DXI) * Cosh(2 * DETA) + DB2 * Sin(4 * DXI) * Cosh(4 * DETA) + DB3 * Sin(6 * DXI) * Cosh(6 * DETA) + DB4 * Sin(8 * DXI) * Cosh(8 * DETA) + DB5 * Sin(10 * DXI) * Cosh(10 * DETA) + DB6 * Sin(12 * DXI) * Cosh(12 * DETA) + DB7 * Sin(14 * DXI) * Cosh(14 * DETA))
         Dim DETA1 As Double = DETA - (DB1 * Cos(2 * DXI) * Sinh(2 * DETA) + DB2 * Cos(4 * DXI) * Sinh(4 * DETA) + DB3 * Cos(6 * DXI) * Sinh(6 * DETA) + DB4 * Cos(8 * DXI) * Sinh(8 * DETA) + DB5 * Cos(10 * DXI) * Sinh(10 * DETA) + DB6 * Cos(12 * DXI) * Sinh(12 * DETA) + DB7 * Cos(14 * DXI) * Sinh(14 * DETA))
@@ -501,34 +499,34 @@ Public Class ClassFCDATUM
         Dim DDFT1 As Double = (Sqrt((1 + DSIG1 ^ 2) * (1 + DTAU0 ^ 2)) - DSIG1 * DTAU0) * (1 - DEXC ^ 2) * Sqrt(1 + DTAU0 ^ 2) / (1 + (1 - DEXC ^ 2) * DTAU0 ^ 2)
         Dim DTAU1 As Double = DTAU0 - DFT1 / DDFT1
 
-        Dim DSIG2 As Double = Sinh(DEXC2 * ATanH(DEXC2 * DTAU1 / Sqrt(1 + DTAU1 ^ 2)))
+        Dim DSIG2 As Double = Sinh(DEXC * ATanH(DEXC * DTAU1 / Sqrt(1 + DTAU1 ^ 2)))
         Dim DFT2 As Double = DTAU1 * Sqrt(1 + DSIG2 ^ 2) - DSIG2 * Sqrt(1 + DTAU1 ^ 2) - DTAUL
-        Dim DDFT2 As Double = (Sqrt((1 + DSIG2 ^ 2) * (1 + DTAU1 ^ 2)) - DSIG2 * DTAU1) * (1 - DEXC2 ^ 2) * Sqrt(1 + DTAU1 ^ 2) / (1 + (1 - DEXC2 ^ 2) * DTAU1 ^ 2)
+        Dim DDFT2 As Double = (Sqrt((1 + DSIG2 ^ 2) * (1 + DTAU1 ^ 2)) - DSIG2 * DTAU1) * (1 - DEXC ^ 2) * Sqrt(1 + DTAU1 ^ 2) / (1 + (1 - DEXC ^ 2) * DTAU1 ^ 2)
         Dim DTAU2 As Double = DTAU1 - DFT2 / DDFT2
 
-        Dim DSIG3 As Double = Sinh(DEXC2 * ATanH(DEXC2 * DTAU2 / Sqrt(1 + DTAU2 ^ 2)))
+        Dim DSIG3 As Double = Sinh(DEXC * ATanH(DEXC * DTAU2 / Sqrt(1 + DTAU2 ^ 2)))
         Dim DFT3 As Double = DTAU2 * Sqrt(1 + DSIG3 ^ 2) - DSIG3 * Sqrt(1 + DTAU2 ^ 2) - DTAUL
-        Dim DDFT3 As Double = (Sqrt((1 + DSIG3 ^ 2) * (1 + DTAU2 ^ 2)) - DSIG3 * DTAU2) * (1 - DEXC2 ^ 2) * Sqrt(1 + DTAU2 ^ 2) / (1 + (1 - DEXC2 ^ 2) * DTAU2 ^ 2)
+        Dim DDFT3 As Double = (Sqrt((1 + DSIG3 ^ 2) * (1 + DTAU2 ^ 2)) - DSIG3 * DTAU2) * (1 - DEXC ^ 2) * Sqrt(1 + DTAU2 ^ 2) / (1 + (1 - DEXC ^ 2) * DTAU2 ^ 2)
         Dim DTAU3 As Double = DTAU2 - DFT3 / DDFT3
 
-        Dim DSIG4 As Double = Sinh(DEXC2 * ATanH(DEXC2 * DTAU3 / Sqrt(1 + DTAU3 ^ 2)))
+        Dim DSIG4 As Double = Sinh(DEXC * ATanH(DEXC * DTAU3 / Sqrt(1 + DTAU3 ^ 2)))
         Dim DFT4 As Double = DTAU3 * Sqrt(1 + DSIG4 ^ 2) - DSIG4 * Sqrt(1 + DTAU3 ^ 2) - DTAUL
-        Dim DDFT4 As Double = (Sqrt((1 + DSIG4 ^ 2) * (1 + DTAU3 ^ 2)) - DSIG4 * DTAU3) * (1 - DEXC2 ^ 2) * Sqrt(1 + DTAU3 ^ 2) / (1 + (1 - DEXC2 ^ 2) * DTAU3 ^ 2)
+        Dim DDFT4 As Double = (Sqrt((1 + DSIG4 ^ 2) * (1 + DTAU3 ^ 2)) - DSIG4 * DTAU3) * (1 - DEXC ^ 2) * Sqrt(1 + DTAU3 ^ 2) / (1 + (1 - DEXC ^ 2) * DTAU3 ^ 2)
         Dim DTAU4 As Double = DTAU3 - DFT4 / DDFT4
 
-        Dim DSIG5 As Double = Sinh(DEXC2 * ATanH(DEXC2 * DTAU4 / Sqrt(1 + DTAU4 ^ 2)))
+        Dim DSIG5 As Double = Sinh(DEXC * ATanH(DEXC * DTAU4 / Sqrt(1 + DTAU4 ^ 2)))
         Dim DFT5 As Double = DTAU4 * Sqrt(1 + DSIG5 ^ 2) - DSIG5 * Sqrt(1 + DTAU4 ^ 2) - DTAUL
-        Dim DDFT5 As Double = (Sqrt((1 + DSIG5 ^ 2) * (1 + DTAU4 ^ 2)) - DSIG5 * DTAU4) * (1 - DEXC2 ^ 2) * Sqrt(1 + DTAU4 ^ 2) / (1 + (1 - DEXC2 ^ 2) * DTAU4 ^ 2)
+        Dim DDFT5 As Double = (Sqrt((1 + DSIG5 ^ 2) * (1 + DTAU4 ^ 2)) - DSIG5 * DTAU4) * (1 - DEXC ^ 2) * Sqrt(1 + DTAU4 ^ 2) / (1 + (1 - DEXC ^ 2) * DTAU4 ^ 2)
         Dim DTAU5 As Double = DTAU4 - DFT5 / DDFT5
 
-        Dim DSIG6 As Double = Sinh(DEXC2 * ATanH(DEXC2 * DTAU5 / Sqrt(1 + DTAU5 ^ 2)))
+        Dim DSIG6 As Double = Sinh(DEXC * ATanH(DEXC * DTAU5 / Sqrt(1 + DTAU5 ^ 2)))
         Dim DFT6 As Double = DTAU5 * Sqrt(1 + DSIG6 ^ 2) - DSIG6 * Sqrt(1 + DTAU5 ^ 2) - DTAUL
-        Dim DDFT6 As Double = (Sqrt((1 + DSIG6 ^ 2) * (1 + DTAU5 ^ 2)) - DSIG6 * DTAU5) * (1 - DEXC2 ^ 2) * Sqrt(1 + DTAU5 ^ 2) / (1 + (1 - DEXC2 ^ 2) * DTAU5 ^ 2)
+        Dim DDFT6 As Double = (Sqrt((1 + DSIG6 ^ 2) * (1 + DTAU5 ^ 2)) - DSIG6 * DTAU5) * (1 - DEXC ^ 2) * Sqrt(1 + DTAU5 ^ 2) / (1 + (1 - DEXC ^ 2) * DTAU5 ^ 2)
         Dim DTAU6 As Double = DTAU5 - DFT6 / DDFT6
 
-        Dim DSIG7 As Double = Sinh(DEXC2 * ATanH(DEXC2 * DTAU6 / Sqrt(1 + DTAU6 ^ 2)))
+        Dim DSIG7 As Double = Sinh(DEXC * ATanH(DEXC * DTAU6 / Sqrt(1 + DTAU6 ^ 2)))
         Dim DFT7 As Double = DTAU6 * Sqrt(1 + DSIG7 ^ 2) - DSIG7 * Sqrt(1 + DTAU6 ^ 2) - DTAUL
-        Dim DDFT7 As Double = (Sqrt((1 + DSIG7 ^ 2) * (1 + DTAU6 ^ 2)) - DSIG7 * DTAU6) * (1 - DEXC2 ^ 2) * Sqrt(1 + DTAU6 ^ 2) / (1 + (1 - DEXC2 ^ 2) * DTAU6 ^ 2)
+        Dim DDFT7 As Double = (Sqrt((1 + DSIG7 ^ 2) * (1 + DTAU6 ^ 2)) - DSIG7 * DTAU6) * (1 - DEXC ^ 2) * Sqrt(1 + DTAU6 ^ 2) / (1 + (1 - DEXC ^ 2) * DTAU6 ^ 2)
         Dim DTAU7 As Double = DTAU6 - DFT7 / DDFT7
 
         Dim DLONREL As Double = DLAMBDA * 180 / PI
@@ -546,9 +544,8 @@ Public Class ClassFCDATUM
         Else
             DLATDEC = DLATABS * -1
         End If
-        Dim DLONDIF As Double = DLONREL
-        Dim DLONDEC As Double = mc4 + DLONDIF
-        Dim DLONABS As Double = Math.Abs(DLONDIF)
+        Dim DLONDEC As Double = mc4 + DLONREL
+        Dim DLONABS As Double = Math.Abs(DLONREL)
 
         Dim ILATG As Integer = CInt(Math.Truncate(Math.Abs(DLATDEC))) * Math.Sign(DLATDEC)
         Dim ILATM As Integer = CInt(Math.Truncate(Math.Abs(60 * (DLATDEC - ILATG))))
@@ -560,10 +557,8 @@ Public Class ClassFCDATUM
         Dim DLONSEG As Double = 3600 * (Math.Abs(DLONDEC - ILONG) - ILONM / 60)
         Dim SLONGMS As String = CStr(ILONG) & "°" & CStr(ILONM) & "'" & DLONSEG.ToString("F5") & """"
 
-        Dim DVALOR As Double = DLONDEC
-        VVLONDEC = DVALOR
-        DVALOR = DLATDEC
-        VVLATDEC = DVALOR
+        VVLONDEC = DLONDEC
+        VVLATDEC = DLATDEC
 
     End Sub
 
