@@ -1217,35 +1217,35 @@ Public Class ClassFCDATUM
         NRDATUM2 = IDAT2 + 1
 
         'VERIFICA DATUM INICIAL E FINAL
-        If IDAT1 = 0 Then
+        If IDAT1 = ISAD69 Then
             DA1 = DA_SAD69
             DIF1 = DIF_SAD69
         End If
-        If IDAT2 = 0 Then
+        If IDAT2 = ISAD69 Then
             DA2 = DA_SAD69
             DIF2 = DIF_SAD69
         End If
-        If IDAT1 = 1 Then
+        If IDAT1 = ICORREGO Then
             DA1 = DA_CORREGO
             DIF1 = DIF_CORREGO
         End If
-        If IDAT2 = 1 Then
+        If IDAT2 = ICORREGO Then
             DA2 = DA_CORREGO
             DIF2 = DIF_CORREGO
         End If
-        If IDAT1 = 2 Then
+        If IDAT1 = IWGS84 Then
             DA1 = DA_WGS84
             DIF1 = DIF_WGS84
         End If
-        If IDAT2 = 2 Then
+        If IDAT2 = IWGS84 Then
             DA2 = DA_WGS84
             DIF2 = DIF_WGS84
         End If
-        If IDAT1 = 3 Then
+        If IDAT1 = ISIRGAS Then
             DA1 = DA_SIRGAS
             DIF1 = DIF_SIRGAS
         End If
-        If IDAT2 = 3 Then
+        If IDAT2 = ISIRGAS Then
             DA2 = DA_SIRGAS
             DIF2 = DIF_SIRGAS
         End If
@@ -1630,35 +1630,35 @@ Public Class ClassFCDATUM
         NRDATUM2 = IDAT2 + 1
 
         'VERIFICA DATUM INICIAL E FINAL
-        If IDAT1 = 0 Then
+        If IDAT1 = ISAD69 Then
             DA1 = DA_SAD69
             DIF1 = DIF_SAD69
         End If
-        If IDAT2 = 0 Then
+        If IDAT2 = ISAD69 Then
             DA2 = DA_SAD69
             DIF2 = DIF_SAD69
         End If
-        If IDAT1 = 1 Then
+        If IDAT1 = ICORREGO Then
             DA1 = DA_CORREGO
             DIF1 = DIF_CORREGO
         End If
-        If IDAT2 = 1 Then
+        If IDAT2 = ICORREGO Then
             DA2 = DA_CORREGO
             DIF2 = DIF_CORREGO
         End If
-        If IDAT1 = 2 Then
+        If IDAT1 = IWGS84 Then
             DA1 = DA_WGS84
             DIF1 = DIF_WGS84
         End If
-        If IDAT2 = 2 Then
+        If IDAT2 = IWGS84 Then
             DA2 = DA_WGS84
             DIF2 = DIF_WGS84
         End If
-        If IDAT1 = 3 Then
+        If IDAT1 = ISIRGAS Then
             DA1 = DA_SIRGAS
             DIF1 = DIF_SIRGAS
         End If
-        If IDAT2 = 3 Then
+        If IDAT2 = ISIRGAS Then
             DA2 = DA_SIRGAS
             DIF2 = DIF_SIRGAS
         End If
@@ -1810,9 +1810,7 @@ Public Class ClassFCDATUM
         Try
             Dim wClient As New System.Net.WebClient()
             System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls12
-            Dim content As String = wClient.DownloadString(url_fim)
-
-            result_url = content
+            result_url = wClient.DownloadString(url_fim)
         Catch ex As System.Exception
             result_url = ""
         End Try
@@ -1827,7 +1825,7 @@ Public Class ClassFCDATUM
         Dim XTypeValue As New TypedValue
 
         Dim origemPng As String
-        Dim origemZoom As Single
+        Dim anguloRotacao As Single
         Dim destinoTempJpg As String
 
         ARRArgs = rbfArgs.AsArray
@@ -1846,29 +1844,29 @@ Public Class ClassFCDATUM
         Else
             XTypeValue = Xobj
         End If
-        origemZoom = XTypeValue.Value ' Get the 1st argument.
+        anguloRotacao = XTypeValue.Value ' Get the 1st argument.
 
-        Dim LinhasExcluir, ColunasExcluir As Integer
+        Dim LarguraExtra, AlturaExtra As Integer
 
         destinoTempJpg = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(origemPng), "myimg.jpg")
 
         Dim bmp As System.Drawing.Image = New System.Drawing.Bitmap(origemPng)
 
-        If origemZoom = 0 Then
-            LinhasExcluir = 0
-            ColunasExcluir = 0
+        If anguloRotacao = 0 Then
+            LarguraExtra = 0
+            AlturaExtra = 0
         Else
-            LinhasExcluir = 5
-            ColunasExcluir = 5
+            LarguraExtra = 5
+            AlturaExtra = 5
         End If
 
-        Dim bmp3 As New System.Drawing.Bitmap(bmp.Width + LinhasExcluir, bmp.Height + ColunasExcluir)
+        Dim bmp3 As New System.Drawing.Bitmap(bmp.Width + LarguraExtra, bmp.Height + AlturaExtra)
         bmp3.SetResolution(bmp.HorizontalResolution, bmp.VerticalResolution)
         Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp3)
             g.Clear(System.Drawing.Color.White)
             g.TranslateTransform(0, bmp.Height)
 
-            g.RotateTransform(origemZoom)
+            g.RotateTransform(anguloRotacao)
             g.TranslateTransform(0, -bmp.Height)
 
             g.DrawImage(bmp, New System.Drawing.PointF(0, 0))
@@ -2262,7 +2260,6 @@ Public Class ClassFCDATUM
         Dim ARRArgs As Array, Xobj As Object
         Dim XTypeValue As New TypedValue
 
-        Dim WGR As Double
         Dim WW As String
         Dim N3 As Integer
         Dim dvdeg, dvmin, dvseg, WG As Double
@@ -2276,7 +2273,7 @@ Public Class ClassFCDATUM
         Else
             XTypeValue = Xobj
         End If
-        WGR = XTypeValue.Value ' Get the 0th argument.
+        WG = XTypeValue.Value ' Get the 0th argument.
 
         Xobj = ARRArgs.GetValue(1)
         If Xobj Is Nothing Then
@@ -2288,7 +2285,6 @@ Public Class ClassFCDATUM
 
         N3 = 3
 
-        WG = WGR
 
         dvdeg = Fix(WG)
         dvmin = Fix((WG - dvdeg) * 60)
@@ -2348,7 +2344,6 @@ Public Class ClassFCDATUM
         Dim ARRArgs As Array, Xobj As Object
         Dim XTypeValue As New TypedValue
 
-        Dim WGR As Double
         Dim WW As String
         Dim N3 As Integer
         Dim dvdeg, dvmin, dvseg, WG As Double
@@ -2362,7 +2357,7 @@ Public Class ClassFCDATUM
         Else
             XTypeValue = Xobj
         End If
-        WGR = XTypeValue.Value ' Get the 0th argument.
+        WG = XTypeValue.Value ' Get the 0th argument.
 
         Xobj = ARRArgs.GetValue(1)
         If Xobj Is Nothing Then
@@ -2380,7 +2375,6 @@ Public Class ClassFCDATUM
         End If
         N3 = XTypeValue.Value ' Get the 2nd argument.
 
-        WG = WGR
         dvdeg = Fix(WG)
         dvmin = Fix((WG - dvdeg) * 60)
         dvseg = ((WG - dvdeg) * 60 - dvmin) * 60
