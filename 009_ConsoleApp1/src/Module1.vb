@@ -66,11 +66,11 @@ Module Module1
             options.Direction = FindReplaceDirection.Forward
             ' A new callback is created for each column because it counts its own matches.
             options.ReplacingCallback = New Find_Replace_Evaluator()
-            Dim StrString As Integer = doc.Range.Text.IndexOf(replaceArry(0, k))
+            Dim HeaderPosition As Integer = doc.Range.Text.IndexOf(replaceArry(0, k))
             ' A header that is missing, or first found after the section start, begins at data row
             ' 1. Otherwise its first occurrence (the callback stops after one) takes row 1, and
             ' the section copies begin at row 2.
-            If StrString > StartSplitPosition Or StrString < 0 Then
+            If HeaderPosition > StartSplitPosition Or HeaderPosition < 0 Then
                 replaceCount(k) = 1
             Else
                 doc.Range.Replace(replaceArry(0, k), replaceArry(1, k), options)
