@@ -39,7 +39,7 @@ Public Class ClassFARQSHP
         ' The first Lisp argument carries the shapefile path.
         Pln = CType(If(auxa Is Nothing, (New TypedValue), auxa), TypedValue).Value
 
-        Dim arcshape As New ArcShapeFileDLL.ShapeFiles
+        Dim shape As New ArcShapeFileDLL.ShapeFiles
 
         ' Swaps the last four characters for ".TXT", e.g. "C:\map\roads.shp" gives
         ' "C:\map\roads.TXT".
@@ -47,7 +47,6 @@ Public Class ClassFARQSHP
         FileOpen(1, SARQ, OpenMode.Output)
 
         Try
-            Dim shape As ArcShapeFileDLL.ShapeFiles = arcshape
             ' The loop reads fields, parts and vertices of the current record only, so each
             ' MoveNext must bring in the next record's data.
             shape.ReadDataOnMove = ArcShapeFileDLL.ShapeFiles.eReadMode.rmExtractAutoDetect
@@ -60,9 +59,8 @@ Public Class ClassFARQSHP
             For ctr = 1 To shape.RecordCount
                 PrintLine(1, "** REGISTRO;" + ctr.ToString())
                 ed.WriteMessage(vbCrLf + "** REGISTRO;" + ctr.ToString())
-                ' arcshape and shape are the same object, so these are the current record's
-                ' fields; a Nothing value is listed as "*".
-                For Each CAMO As ArcShapeFileDLL.ShapeField In arcshape.ShapeFields
+                ' These are the current record's fields; a Nothing value is listed as "*".
+                For Each CAMO As ArcShapeFileDLL.ShapeField In shape.ShapeFields
                     STP = CAMO.FieldName
                     If CAMO.Value Is Nothing Then
                         DPC = "*"
@@ -103,13 +101,12 @@ Public Class ClassFARQSHP
 
                 shape.MoveNext()
             Next
-            shape = Nothing
         Catch ex As Exception
         End Try
 
         ' The Catch lets these run after any failure inside the Try, so the listing file is still
         ' closed.
-        arcshape.Dispose()
+        shape.Dispose()
         FileClose(1)
 
         Return "OK"
@@ -123,7 +120,7 @@ Public Class ClassFARQSHP
         Dim auxa = lvain.GetValue(0)
         Dim oSarq_imp, Pln As String
 
-        Dim linha, byteType, oSNome As String
+        Dim linha, shapeTypeName, oSNome As String
         Dim newx, newy As Double
 
         Pln = CType(If(auxa Is Nothing, (New TypedValue), auxa), TypedValue).Value
@@ -136,17 +133,17 @@ Public Class ClassFARQSHP
         linha = LineInput(3)
         ' The first line holds one marker character and then the type name, e.g. "*shpPolygon"
         ' gives "shpPolygon"; Option Compare Text makes the match case-insensitive.
-        byteType = Mid(linha, 2)
-        Dim shapesour As New ArcShapeFileDLL.ShapeFiles
+        shapeTypeName = Mid(linha, 2)
+        Dim shapedest As New ArcShapeFileDLL.ShapeFiles
 
-        Select Case byteType
+        Select Case shapeTypeName
 
             Case "shpPolygon"
-                shapesour.OpenShape(oSarq_imp, ArcShapeFileDLL.ShapeFiles.eNew.neNew, ArcShapeFileDLL.ShapeFiles.eShapeType.shpPolygon)
+                shapedest.OpenShape(oSarq_imp, ArcShapeFileDLL.ShapeFiles.eNew.neNew, ArcShapeFileDLL.ShapeFiles.eShapeType.shpPolygon)
             Case "shpPolyLine"
-                shapesour.OpenShape(oSarq_imp, ArcShapeFileDLL.ShapeFiles.eNew.neNew, ArcShapeFileDLL.ShapeFiles.eShapeType.shpPolyLine)
+                shapedest.OpenShape(oSarq_imp, ArcShapeFileDLL.ShapeFiles.eNew.neNew, ArcShapeFileDLL.ShapeFiles.eShapeType.shpPolyLine)
             Case "shpPoint"
-                shapesour.OpenShape(oSarq_imp, ArcShapeFileDLL.ShapeFiles.eNew.neNew, ArcShapeFileDLL.ShapeFiles.eShapeType.shpPoint)
+                shapedest.OpenShape(oSarq_imp, ArcShapeFileDLL.ShapeFiles.eNew.neNew, ArcShapeFileDLL.ShapeFiles.eShapeType.shpPoint)
             Case Else
                 MsgBox("ERRO")
         End Select
@@ -154,15 +151,15 @@ Public Class ClassFARQSHP
         Dim cam As ArcShapeFileDLL.ShapeField
         ' Fields must be defined before AppendFieldDefs: text of width 10, number of width 5 with
         ' 2 decimals, and a date.
-        cam = shapesour.ShapeFields.CreateField("TextField", ArcShapeFileDLL.ShapeFiles.eFieldType.ftString, 10)
-        cam = shapesour.ShapeFields.CreateField("NumField", ArcShapeFileDLL.ShapeFiles.eFieldType.ftNumber, 5, 2)
-        cam = shapesour.ShapeFields.CreateField("DateField", ArcShapeFileDLL.ShapeFiles.eFieldType.ftDate)
-        shapesour.AppendFieldDefs()
+        cam = shapedest.ShapeFields.CreateField("TextField", ArcShapeFileDLL.ShapeFiles.eFieldType.ftString, 10)
+        cam = shapedest.ShapeFields.CreateField("NumField", ArcShapeFileDLL.ShapeFiles.eFieldType.ftNumber, 5, 2)
+        cam = shapedest.ShapeFields.CreateField("DateField", ArcShapeFileDLL.ShapeFiles.eFieldType.ftDate)
+        shapedest.AppendFieldDefs()
 
         ' Set once, so every vertex below ends up in a record with these values.
-        shapesour.ShapeFields(1).Value = "NUM" + CStr(Chr(189))
-        shapesour.ShapeFields(2).Value = 1.23
-        shapesour.ShapeFields(3).Value = Now
+        shapedest.ShapeFields(1).Value = "NUM" + CStr(Chr(189))
+        shapedest.ShapeFields(2).Value = 1.23
+        shapedest.ShapeFields(3).Value = Now
 
         While Not EOF(3)
 
@@ -173,12 +170,12 @@ Public Class ClassFARQSHP
             newx = Val(Mid(linha, 11, 20))
             newy = Val(Mid(linha, 31, 20))
 
-            Dim ver As ArcShapeFileDLL.Vertice = shapesour.Vertices.AddVertice(newx, newy)
+            Dim ver As ArcShapeFileDLL.Vertice = shapedest.Vertices.AddVertice(newx, newy)
         End While
 
         ' All vertices read so far become one record.
-        shapesour.CreateShape()
-        shapesour = Nothing
+        shapedest.CreateShape()
+        shapedest = Nothing
 
         FileClose(3)
 
@@ -195,22 +192,20 @@ Public Class ClassFARQSHP
         Dim auxa = sourceArray.GetValue(0)
         Dim oSarq_imp, Pln As String
 
-        Dim linha, byteType, oSNome As String
+        Dim linha, shapeTypeName, oSNome As String
         Dim newx, newy, newz As Double
 
         Pln = CType(If(auxa Is Nothing, (New TypedValue), auxa), TypedValue).Value
 
         oSarq_imp = Mid(Pln, 1, Len(Pln) - 4) + ".SHP"
         Dim shapedest As New ArcShapeFileDLL.ShapeFiles
-        Dim shapesour As New ArcShapeFileDLL.ShapeFiles
+        Dim shape As New ArcShapeFileDLL.ShapeFiles
 
-        ' shape and shapesour refer to the same object.
-        Dim shape As ArcShapeFileDLL.ShapeFiles = shapesour
         FileOpen(3, Pln, OpenMode.Input)
         linha = LineInput(3)
-        byteType = Mid(linha, 2)
+        shapeTypeName = Mid(linha, 2)
 
-        Select Case byteType
+        Select Case shapeTypeName
             Case "shpPolygon"
                 MsgBox("Shape Poligono")
                 shape.OpenShape(oSarq_imp, ArcShapeFileDLL.ShapeFiles.eNew.neNew, ArcShapeFileDLL.ShapeFiles.eShapeType.shpPolygon)
@@ -249,7 +244,7 @@ Public Class ClassFARQSHP
                 newx = CDbl(Mid(linha, 11, 20))
                 newy = CDbl(Mid(linha, 31, 20))
 
-                If byteType = "shpPointZ" Then
+                If shapeTypeName = "shpPointZ" Then
                     newz = CDbl(Mid(linha, 51, 20))
                     Dim verZ As ArcShapeFileDLL.Vertice = shape.Vertices.AddVertice(newx, newy, newz)
                 Else
