@@ -63,14 +63,12 @@ Public Class ClassMEMORIALINCRA
             Dim filePonto As String = Path.Combine(Path.GetDirectoryName(Arquivo), Path.GetFileNameWithoutExtension(Arquivo)) & ".csv"
             '
             ' READ XML FILE
-            ' Set filepath
-            Dim filePath As String = Arquivo
             '
             ' Create a new XmlDocument
             Dim xmlDoc As New XmlDocument()
             '
             ' Load the XmlDocument with the XML.
-            xmlDoc.Load(filePath)
+            xmlDoc.Load(Arquivo)
             '
             ' Select all nodes
             Dim listAllNodes As XmlNodeList = xmlDoc.DocumentElement.ChildNodes
