@@ -3,7 +3,7 @@ Imports System.IO
 
 Public Class FormTESTEHTTP
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormTESTEHTTP_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     End Sub
 
     Private Sub BTTESTEHTTP_Click(sender As Object, e As EventArgs) Handles BTTESTEHTTP.Click
