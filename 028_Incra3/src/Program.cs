@@ -16,7 +16,7 @@ namespace Incra3
         static async Task Main(string[] args)
         {
             // Throws IndexOutOfRangeException when run without an argument.
-            var _numeroCertificacao = args[0];
+            var numeroCertificacao = args[0];
 
             using (var client = new HttpClient())
             {
@@ -26,7 +26,7 @@ namespace Incra3
                 client.BaseAddress = new Uri(_apiUrl);
 
                 // The number is appended without URL encoding, so it must already be query-safe.
-                var response = await client.GetAsync("incra/coordenadas?token=" + _apiToken + "&timeout=600&numero_certificacao=" + _numeroCertificacao);
+                var response = await client.GetAsync("incra/coordenadas?token=" + _apiToken + "&timeout=600&numero_certificacao=" + numeroCertificacao);
 
                 if (response.IsSuccessStatusCode)
                 {
@@ -37,11 +37,11 @@ namespace Incra3
                     // An HTTP 200 can still carry a failure code, so both checks are needed.
                     if (result.Code == 200)
                     {
-                        using (var _webClient = new WebClient())
+                        using (var webClient = new WebClient())
                         {
                             // An empty Data list makes FirstOrDefault null and throws; an existing
                             // file with the same name is overwritten.
-                            _webClient.DownloadFile(result.Data.FirstOrDefault().CsvCoordenadas, AppDomain.CurrentDomain.BaseDirectory + _numeroCertificacao + ".csv");
+                            webClient.DownloadFile(result.Data.FirstOrDefault().CsvCoordenadas, AppDomain.CurrentDomain.BaseDirectory + numeroCertificacao + ".csv");
                         }
                     }
                 }
