@@ -18,9 +18,9 @@ Partial Public Class FormMEMORIALGERAL
         Dim ZERO, CENTRO As Boolean
 
         ' Val always reads "." as the decimal mark, so the rounding goes through en-US text. For
-        ' example, "512345.6789" with _codeC = 2 becomes 512345.68.
-        X = Val(Val(_utmX).ToString("F" & _codeC, System.Globalization.CultureInfo.CreateSpecificCulture("en-US")))
-        Y = Val(Val(_utmY).ToString("F" & _codeC, System.Globalization.CultureInfo.CreateSpecificCulture("en-US")))
+        ' example, "512345.6789" with NCDC = 2 becomes 512345.68.
+        X = Val(Val(_utmX).ToString("F" & NCDC, System.Globalization.CultureInfo.CreateSpecificCulture("en-US")))
+        Y = Val(Val(_utmY).ToString("F" & NCDC, System.Globalization.CultureInfo.CreateSpecificCulture("en-US")))
         FUSO = CInt(Val(ComboBox4.Text))
 
         ZERO = True
@@ -36,13 +36,13 @@ Partial Public Class FormMEMORIALGERAL
         If ComboBox3.Text = "S" Then NS = -1
 
         ' Constantes do datum
-        Dim VD, VA, e2, N, I0, K0, K1, ECC, E0, N0, No As Double
+        Dim VD, VA, E1, N, I0, K0, K1, ECC, E0, N0, No As Double
         Dim P1, P2, P3, P4, P5, P6, P7 As Double
-        Dim Xi0, Eta0, Xsi, EEs, Sen0, LAT0, Etam, Sinh As Double
+        Dim Xi0, Eta0, Xsi, EEs, TAU0, LAMB, Etam, Sinh As Double
         Dim Pf1, DF1, Ls1, Pf2, DF2, Ls2, Pf3, DF3, Ls3, Pf4, DF4, Ls4 As Double
         Dim Pf5, DF5, Ls5, Pf6, DF6, Ls6, Pf7, DF7, Ls7 As Double
-        Dim LAT0GRAUS, LAT1GRAUS, LAT2GRAUS, LAT3GRAUS, LAT4GRAUS, LAT5GRAUS, LAT6GRAUS, LAT7GRAUS As Double
-        Dim LONGRAD, LATDEC, LONGRADM, LONGRADD, LONDEG As Double
+        Dim LONDIF, LAT1GRAUS, LAT2GRAUS, LAT3GRAUS, LAT4GRAUS, LAT5GRAUS, LAT6GRAUS, LAT7GRAUS As Double
+        Dim LATABS, LATDEC, LONGRADM, LONGRADD, LONDEG As Double
         Dim LATD, LATM, LONGD, LONGM As Integer
         Dim LATS, LONGS As Double
         Dim LATI, LONGI As String
@@ -70,15 +70,15 @@ Partial Public Class FormMEMORIALGERAL
             VA = 6356752.31414036
         End If
 
-        ' This is the first eccentricity, not its square. N is set equal to it, so all seven
+        ' N is set equal to the first eccentricity, so all seven
         ' Newton steps use the same value.
-        e2 = Math.Sqrt(1 - ((VA / VD) ^ 2))
-        N = e2
+        E1 = Math.Sqrt(1 - ((VA / VD) ^ 2))
+        N = E1
         I0 = 0
         K0 = 0.9996
         K1 = K0
 
-        ECC = (1 - Math.Sqrt(1 - e2 * e2)) / (1 + Math.Sqrt(1 - e2 * e2))
+        ECC = (1 - Math.Sqrt(1 - E1 * E1)) / (1 + Math.Sqrt(1 - E1 * E1))
 
         E0 = 500000
 
@@ -114,68 +114,68 @@ Partial Public Class FormMEMORIALGERAL
 
         ' This is the tangent of the conformal latitude, the value each Newton step below solves
         ' for.
-        Sen0 = Math.Sin(Xsi) / Math.Sqrt((Math.Sinh(EEs)) ^ 2 + (Math.Cos(Xsi)) ^ 2)
+        TAU0 = Math.Sin(Xsi) / Math.Sqrt((Math.Sinh(EEs)) ^ 2 + (Math.Cos(Xsi)) ^ 2)
 
-        ' This is the longitude difference from the central meridian in radians, not a latitude.
-        LAT0 = Math.Atan(Math.Sinh(EEs) / Math.Cos(Xsi))
+        ' The longitude difference from the central meridian in radians.
+        LAMB = Math.Atan(Math.Sinh(EEs) / Math.Cos(Xsi))
 
-        Etam = Sen0
+        Etam = TAU0
 
-        Sinh = Math.Sinh(e2 * ATanH(e2 * Etam / Math.Sqrt(1 + Etam ^ 2)))
+        Sinh = Math.Sinh(E1 * ATanH(E1 * Etam / Math.Sqrt(1 + Etam ^ 2)))
 
-        ' Pf is the gap between the conformal tangent implied by the current estimate and Sen0,
+        ' Pf is the gap between the conformal tangent implied by the current estimate and TAU0,
         ' and DF is its derivative. The next six steps repeat this, and only Ls7 reaches the
         ' result.
-        Pf1 = Etam * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Etam ^ 2) - Sen0
+        Pf1 = Etam * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Etam ^ 2) - TAU0
 
-        DF1 = ((Math.Sqrt((1 + Sinh ^ 2) * (1 + Etam ^ 2)) - Sinh * Etam) * (1 - e2 ^ 2) * Math.Sqrt(1 + Etam ^ 2)) / (1 + (1 - e2 ^ 2) * Etam ^ 2)
+        DF1 = ((Math.Sqrt((1 + Sinh ^ 2) * (1 + Etam ^ 2)) - Sinh * Etam) * (1 - E1 ^ 2) * Math.Sqrt(1 + Etam ^ 2)) / (1 + (1 - E1 ^ 2) * Etam ^ 2)
 
         Ls1 = Etam - Pf1 / DF1
 
         Sinh = Math.Sinh(N * ATanH(N * Ls1 / Math.Sqrt(1 + Ls1 ^ 2)))
-        Pf2 = Ls1 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls1 ^ 2) - Sen0
+        Pf2 = Ls1 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls1 ^ 2) - TAU0
 
         DF2 = ((Math.Sqrt((1 + Sinh ^ 2) * (1 + Ls1 ^ 2)) - Sinh * Ls1) * (1 - N ^ 2) * Math.Sqrt(1 + Ls1 ^ 2)) / (1 + (1 - N ^ 2) * Ls1 ^ 2)
 
         Ls2 = Ls1 - Pf2 / DF2
 
         Sinh = Math.Sinh(N * ATanH(N * Ls2 / Math.Sqrt(1 + Ls2 ^ 2)))
-        Pf3 = Ls2 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls2 ^ 2) - Sen0
+        Pf3 = Ls2 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls2 ^ 2) - TAU0
 
         DF3 = ((Math.Sqrt((1 + Sinh ^ 2) * (1 + Ls2 ^ 2)) - Sinh * Ls2) * (1 - N ^ 2) * Math.Sqrt(1 + Ls2 ^ 2)) / (1 + (1 - N ^ 2) * Ls2 ^ 2)
 
         Ls3 = Ls2 - Pf3 / DF3
 
         Sinh = Math.Sinh(N * ATanH(N * Ls3 / Math.Sqrt(1 + Ls3 ^ 2)))
-        Pf4 = Ls3 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls3 ^ 2) - Sen0
+        Pf4 = Ls3 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls3 ^ 2) - TAU0
 
         DF4 = ((Math.Sqrt((1 + Sinh ^ 2) * (1 + Ls3 ^ 2)) - Sinh * Ls3) * (1 - N ^ 2) * Math.Sqrt(1 + Ls3 ^ 2)) / (1 + (1 - N ^ 2) * Ls3 ^ 2)
 
         Ls4 = Ls3 - Pf4 / DF4
 
         Sinh = Math.Sinh(N * ATanH(N * Ls4 / Math.Sqrt(1 + Ls4 ^ 2)))
-        Pf5 = Ls4 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls4 ^ 2) - Sen0
+        Pf5 = Ls4 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls4 ^ 2) - TAU0
 
         DF5 = ((Math.Sqrt((1 + Sinh ^ 2) * (1 + Ls4 ^ 2)) - Sinh * Ls4) * (1 - N ^ 2) * Math.Sqrt(1 + Ls4 ^ 2)) / (1 + (1 - N ^ 2) * Ls4 ^ 2)
 
         Ls5 = Ls4 - Pf5 / DF5
 
         Sinh = Math.Sinh(N * ATanH(N * Ls5 / Math.Sqrt(1 + Ls5 ^ 2)))
-        Pf6 = Ls5 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls5 ^ 2) - Sen0
+        Pf6 = Ls5 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls5 ^ 2) - TAU0
 
         DF6 = ((Math.Sqrt((1 + Sinh ^ 2) * (1 + Ls5 ^ 2)) - Sinh * Ls5) * (1 - N ^ 2) * Math.Sqrt(1 + Ls5 ^ 2)) / (1 + (1 - N ^ 2) * Ls5 ^ 2)
 
         Ls6 = Ls5 - Pf6 / DF6
 
         Sinh = Math.Sinh(N * ATanH(N * Ls6 / Math.Sqrt(1 + Ls6 ^ 2)))
-        Pf7 = Ls6 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls6 ^ 2) - Sen0
+        Pf7 = Ls6 * Math.Sqrt(1 + Sinh ^ 2) - Sinh * Math.Sqrt(1 + Ls6 ^ 2) - TAU0
 
         DF7 = ((Math.Sqrt((1 + Sinh ^ 2) * (1 + Ls6 ^ 2)) - Sinh * Ls6) * (1 - N ^ 2) * Math.Sqrt(1 + Ls6 ^ 2)) / (1 + (1 - N ^ 2) * Ls6 ^ 2)
 
         Ls7 = Ls6 - Pf7 / DF7
 
 
-        LAT0GRAUS = LAT0 * 180 / Pi
+        LONDIF = LAMB * 180 / Pi
 
         LAT1GRAUS = Math.Atan(Ls1) * 180 / Pi
 
@@ -192,15 +192,15 @@ Partial Public Class FormMEMORIALGERAL
         LAT7GRAUS = Math.Atan(Ls7) * 180 / Pi
 
         ' The hemisphere choice, not the series, decides the sign of LATDEC.
-        LONGRAD = Math.Abs(LAT7GRAUS)
+        LATABS = Math.Abs(LAT7GRAUS)
 
         If NS = 1 Then
-            LATDEC = LONGRAD
+            LATDEC = LATABS
         Else
-            LATDEC = LONGRAD * (-1)
+            LATDEC = LATABS * (-1)
         End If
 
-        LONGRADM = LAT0GRAUS
+        LONGRADM = LONDIF
         ' Central meridian 45 and an offset of -1.5 degrees give -46.5.
         LONGRADD = FUSO + LONGRADM
 
@@ -231,21 +231,21 @@ Partial Public Class FormMEMORIALGERAL
         GRAUSLO = CStr(Math.Abs(Fix(VALOR)))
         MINUTOSLO = CStr(Math.Abs(Fix((VALOR - Fix(VALOR)) * 60)))
         SEGUNDOSLO = ""
-        ' _codeG 0 to 12 sets the decimals of the seconds, and any other value leaves them empty.
-        ' "00" pads to two digits, so 5.3 with _codeG = 1 gives "05.3".
-        If _codeG = 0 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00")
-        If _codeG = 1 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0")
-        If _codeG = 2 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00")
-        If _codeG = 3 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000")
-        If _codeG = 4 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000")
-        If _codeG = 5 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000")
-        If _codeG = 6 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000")
-        If _codeG = 7 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000000")
-        If _codeG = 8 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000")
-        If _codeG = 9 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000")
-        If _codeG = 10 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000000000")
-        If _codeG = 11 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000000")
-        If _codeG = 12 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000000")
+        ' NCDG 0 to 12 sets the decimals of the seconds, and any other value leaves them empty.
+        ' "00" pads to two digits, so 5.3 with NCDG = 1 gives "05.3".
+        If NCDG = 0 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00")
+        If NCDG = 1 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0")
+        If NCDG = 2 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00")
+        If NCDG = 3 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000")
+        If NCDG = 4 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000")
+        If NCDG = 5 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000")
+        If NCDG = 6 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000")
+        If NCDG = 7 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000000")
+        If NCDG = 8 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000")
+        If NCDG = 9 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000")
+        If NCDG = 10 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000000000")
+        If NCDG = 11 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000000")
+        If NCDG = 12 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000000")
         ' This forces a comma decimal mark whatever the current culture; "45.00" becomes "45,00".
         SEGUNDOSLO = Replace(SEGUNDOSLO, ".", ",")
 
@@ -261,19 +261,19 @@ Partial Public Class FormMEMORIALGERAL
         GRAUSLA = CStr(Math.Abs(Fix(VALOR)))
         MINUTOSLA = CStr(Math.Abs(Fix((VALOR - Fix(VALOR)) * 60)))
         SEGUNDOSLA = ""
-        If _codeG = 0 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00")
-        If _codeG = 1 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0")
-        If _codeG = 2 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00")
-        If _codeG = 3 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000")
-        If _codeG = 4 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000")
-        If _codeG = 5 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000")
-        If _codeG = 6 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000")
-        If _codeG = 7 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000000")
-        If _codeG = 8 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000")
-        If _codeG = 9 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000")
-        If _codeG = 10 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000000000")
-        If _codeG = 11 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000000")
-        If _codeG = 12 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000000")
+        If NCDG = 0 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00")
+        If NCDG = 1 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0")
+        If NCDG = 2 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00")
+        If NCDG = 3 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000")
+        If NCDG = 4 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000")
+        If NCDG = 5 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000")
+        If NCDG = 6 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000")
+        If NCDG = 7 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000000")
+        If NCDG = 8 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000")
+        If NCDG = 9 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000")
+        If NCDG = 10 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.0000000000")
+        If NCDG = 11 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000000")
+        If NCDG = 12 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000000")
         SEGUNDOSLA = Replace(SEGUNDOSLA, ".", ",")
 
         _latitude = GRAUSLA & "°" & MINUTOSLA & "'" & SEGUNDOSLA & """ " & ComboBox3.Text
@@ -293,7 +293,7 @@ Partial Public Class FormMEMORIALGERAL
     ''' this equals the inverse hyperbolic tangent.
     ''' </summary>
     Public Function ATanH(ByVal value As Double) As Double
-        Return CDbl(Math.Log((1 / value + 1) / (1 / value - 1)) / 2)
+        Return Math.Log((1 / value + 1) / (1 / value - 1)) / 2
     End Function
     ''' <summary>
     ''' Series conversion that always treats the point as southern and takes the central meridian
@@ -301,8 +301,7 @@ Partial Public Class FormMEMORIALGERAL
     ''' </summary>
     Public Sub CONVERTEUTMGEOX()
 
-        ' Achatamento holds the semi-minor axis in metres.
-        Dim SemiEixo, Achatamento As Double
+        Dim SemiEixo, SemiEixoMenor As Double
         Dim Ecc2, ESemiEixoMaior, ESemiEixoMenor, C As Double
         Dim X, Y, N1, XMC1, YMC As Double
         Dim ES As String
@@ -315,29 +314,29 @@ Partial Public Class FormMEMORIALGERAL
 
         If IDATUM = 0 Then
             SemiEixo = 6378160
-            Achatamento = 6356774.71919531
+            SemiEixoMenor = 6356774.71919531
         End If
         If IDATUM = 1 Then
             SemiEixo = 6378388
-            Achatamento = 6356911.94612795
+            SemiEixoMenor = 6356911.94612795
         End If
         If IDATUM = 2 Then
             SemiEixo = 6378137
-            Achatamento = 6356752.31424518
+            SemiEixoMenor = 6356752.31424518
         End If
         If IDATUM = 3 Then
             SemiEixo = 6378137
-            Achatamento = 6356752.31
+            SemiEixoMenor = 6356752.31
         End If
 
 
-        ESemiEixoMaior = Math.Sqrt((SemiEixo ^ 2) - (Achatamento ^ 2)) / SemiEixo
-        ESemiEixoMenor = Math.Sqrt((SemiEixo ^ 2) - (Achatamento ^ 2)) / Achatamento
+        ESemiEixoMaior = Math.Sqrt((SemiEixo ^ 2) - (SemiEixoMenor ^ 2)) / SemiEixo
+        ESemiEixoMenor = Math.Sqrt((SemiEixo ^ 2) - (SemiEixoMenor ^ 2)) / SemiEixoMenor
 
         ' Ecc2 is the second eccentricity squared, (a² - b²) / b². C = a² / b is the polar radius
         ' of curvature.
         Ecc2 = ESemiEixoMenor ^ 2
-        C = SemiEixo * SemiEixo / Achatamento
+        C = SemiEixo * SemiEixo / SemiEixoMenor
 
         ' Here Y holds the easting and X the northing.
         Y = Val(_utmX)
@@ -387,14 +386,14 @@ Partial Public Class FormMEMORIALGERAL
         LATM = Fix((LATT - LATG) * 60)
         LATS = ((LATT - LATG) * 60 - LATM) * 60
 
-        ' Only _codeG 1 to 6 change this format. Any other value rounds to whole seconds.
+        ' Only NCDG 1 to 6 change this format. Any other value rounds to whole seconds.
         FORMATO = "00"
-        If _codeG = 1 Then FORMATO = "00.0"
-        If _codeG = 2 Then FORMATO = "00.00"
-        If _codeG = 3 Then FORMATO = "00.000"
-        If _codeG = 4 Then FORMATO = "00.0000"
-        If _codeG = 5 Then FORMATO = "00.00000"
-        If _codeG = 6 Then FORMATO = "00.000000"
+        If NCDG = 1 Then FORMATO = "00.0"
+        If NCDG = 2 Then FORMATO = "00.00"
+        If NCDG = 3 Then FORMATO = "00.000"
+        If NCDG = 4 Then FORMATO = "00.0000"
+        If NCDG = 5 Then FORMATO = "00.00000"
+        If NCDG = 6 Then FORMATO = "00.000000"
 
         TLONGG = CStr(Math.Abs(LONGG))
         TLONGM = CStr(Math.Abs(LONGM))

@@ -76,11 +76,11 @@ Partial Public Class FormMEMORIALGERAL
         '----------------------------------------------------------------------------
         ZONAUTM = Int(LAMDA0LON / 6) + 31
         Dim K0 As Double = 0.9996
-        Dim E0 As Double = 1
+        Dim XUM As Double = 1
         Dim COSLATR As Double = Math.Cos(RADIANOS(LAT))
         ' Scale factor grows with the angular distance from the central meridian; on the central
         ' meridian it is exactly K0 = 0.9996.
-        TRX = K0 / Math.Sqrt(E0 - (COSLATR * Math.Sin(RADIANOS([LONG] - LAMDA0LON))) ^ 2)
+        TRX = K0 / Math.Sqrt(XUM - (COSLATR * Math.Sin(RADIANOS([LONG] - LAMDA0LON))) ^ 2)
         ' Convergence in decimal degrees as longitude offset times sin(latitude); LONG = -49.5 and
         ' LAT = -23.5 give 1.5 × -0.3987 ≈ -0.598°.
         VCM2 = ([LONG] - LAMDA0LON) * Math.Sin(RADIANOS(LAT))
@@ -98,7 +98,7 @@ Partial Public Class FormMEMORIALGERAL
         VSSEG = Format(Math.Abs(((VZ - Fix(VZ)) * 60 - Fix((VZ - Fix(VZ)) * 60)) * 60), "00.000")
         ' For -0.598° this gives -0°35'52.800" with a trailing space; minutes are not zero-padded
         ' here.
-        ResultCoordinate = ASENOUTM & VSGRAU & "°" & VSMIN & "'" & VSSEG & """" & " "
+        VCM = ASENOUTM & VSGRAU & "°" & VSMIN & "'" & VSSEG & """" & " "
 
         VFATORESCALA = Format(TRX, "#0.00000000")
 
@@ -356,11 +356,11 @@ Partial Public Class FormMEMORIALGERAL
         CONV7 = -(CONVM / 100 + CONVG + CONVS1)
         CONVF = CONV7
 
-        ResultCoordinate = Format(CONVF, "#00.000000")
+        VCM = Format(CONVF, "#00.000000")
         ' Mid relies on the "-DD.MM…" layout of the format above: characters 1 to 3 hold the sign
         ' and two degree digits, and 5 to 6 the minutes. So -0.35528 gives -00°35'52.80" with a
         ' trailing space.
-        ResultCoordinate = Mid(ResultCoordinate, 1, 3) & "°" & Mid(ResultCoordinate, 5, 2) & "'" & Format(CONVS1 * 10000, "00.00") & """" & " "
+        VCM = Mid(VCM, 1, 3) & "°" & Mid(VCM, 5, 2) & "'" & Format(CONVS1 * 10000, "00.00") & """" & " "
 
     End Sub
 
@@ -390,9 +390,9 @@ Partial Public Class FormMEMORIALGERAL
                 End If
                 If AZM >= 360 Then AZM = AZM - 360
             End If
-            ComputeAzimuth = FormatDegreesMinutesSeconds(AZM, _codeA, "")
+            ComputeAzimuth = FormatDegreesMinutesSeconds(AZM, NCDA, "")
         Catch
-            ComputeAzimuth = FormatDegreesMinutesSeconds(0, _codeA, "")
+            ComputeAzimuth = FormatDegreesMinutesSeconds(0, NCDA, "")
         End Try
     End Function
     ''' <summary>
@@ -415,9 +415,9 @@ Partial Public Class FormMEMORIALGERAL
                 End If
                 If AZM > 360 Then AZM = AZM - 360
             End If
-            ComputeAzimuthX = FormatDegreesMinutesSeconds(AZM, _codeA, "")
+            ComputeAzimuthX = FormatDegreesMinutesSeconds(AZM, NCDA, "")
         Catch
-            ComputeAzimuthX = FormatDegreesMinutesSeconds(0, _codeA, "")
+            ComputeAzimuthX = FormatDegreesMinutesSeconds(0, NCDA, "")
         End Try
 
     End Function

@@ -356,14 +356,14 @@ Partial Public Class FormMEMORIALGERAL
 	Private Sub ComboBox11_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox11.SelectedIndexChanged
 		' The index is shifted because the list starts at "-1". Index 0 gives -1 and index 2 gives
 		' 1.
-		_codeA = ComboBox11.SelectedIndex - 1
+		NCDA = ComboBox11.SelectedIndex - 1
 		LBPONTOS_ATUALIZA()
 		SUB_PERIMETRO()
 	End Sub
 
 	Private Sub ComboBox8_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox8.SelectedIndexChanged
 		' The list starts at "0", so the index equals the decimal count.
-		_codeD = ComboBox8.SelectedIndex
+		NCDD = ComboBox8.SelectedIndex
 		LBPONTOS_ATUALIZA()
 		SUB_PERIMETRO()
 	End Sub
@@ -371,13 +371,13 @@ Partial Public Class FormMEMORIALGERAL
 	Private Sub ComboBox9_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox9.SelectedIndexChanged
 		' The index equals the decimal count. Only the point list is refreshed here, not the
 		' perimeter.
-		_codeC = ComboBox9.SelectedIndex
+		NCDC = ComboBox9.SelectedIndex
 		LBPONTOS_ATUALIZA()
 	End Sub
 
 	Private Sub ComboBox14_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox14.SelectedIndexChanged
 		' Only the value is stored; nothing is redrawn when this changes.
-		_codeG = ComboBox14.SelectedIndex
+		NCDG = ComboBox14.SelectedIndex
 	End Sub
 
 

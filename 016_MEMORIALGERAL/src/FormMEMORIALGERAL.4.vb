@@ -93,17 +93,17 @@ Partial Public Class FormMEMORIALGERAL
                 LBL82.Enabled = False
                 LBL83.Enabled = False
                 LBL84.Enabled = False
-                ' Each _code field is assigned before the combo that displays it, so the combo
+                ' Each NCD field is assigned before the combo that displays it, so the combo
                 ' text always matches the field just set.
-                _codeD = 4
-                _codeC = 4
-                ' SIMPLES-SP1 is the only template that sets _codeG and ComboBox14. Every other
+                NCDD = 4
+                NCDC = 4
+                ' SIMPLES-SP1 is the only template that sets NCDG and ComboBox14. Every other
                 ' template leaves both as they were.
-                _codeG = 0
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
-                ComboBox14.Text = NumDecimalsGOptions(_codeG)
-            ' Same field layout as SIMPLES-SP1, except the boundary limits stay enabled and _codeG
+                NCDG = 0
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
+                ComboBox14.Text = NumDecimalsGOptions(NCDG)
+            ' Same field layout as SIMPLES-SP1, except the boundary limits stay enabled and NCDG
             ' and ComboBox14 are not touched.
             Case "DER-PR"
                 LBL06.Text = "Datum"
@@ -143,10 +143,10 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeD = 4
-                _codeC = 4
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 4
+                NCDC = 4
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             Case "CARTORIO-CE"
                 LBL06.Text = "Datum"
                 TXT06.Width = 70
@@ -184,10 +184,10 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeD = 4
-                _codeC = 4
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 4
+                NCDC = 4
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             Case "CARTORIO-MA"
                 LBL06.Text = "Datum"
                 TXT06.Width = 70
@@ -224,10 +224,10 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeD = 4
-                _codeC = 4
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 4
+                NCDC = 4
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             Case "CARTORIO-PA"
                 LBL06.Text = "Matricula"
                 LBL07.Text = "Comarca"
@@ -248,12 +248,12 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                ' Three decimals for both _codeD and _codeC, one fewer than most templates in this
+                ' Three decimals for both NCDD and NCDC, one fewer than most templates in this
                 ' handler.
-                _codeD = 3
-                _codeC = 3
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 3
+                NCDC = 3
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             Case "LT-COELBA"
                 LBL06.Text = "Datum"
                 TXT06.Width = 70
@@ -291,10 +291,10 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeD = 4
-                _codeC = 4
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 4
+                NCDC = 4
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             ' This case rebuilds the top rows explicitly, with labels 14 px above their boxes (y
             ' 88 over y 102). Along that row TXT06 spans x 10 to 290, TXT04 x 300 to 420 and TXT05
             ' x 437 to 480. TXT15 moves to the first row at x 298 with width 183, ending at x 481.
@@ -393,16 +393,16 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeA = 0
-                ' Distances get two decimals and coordinates three, paired with _codeA = 0 above.
-                _codeD = 2
-                _codeC = 3
-                ' ComboBox11 is filled from one past _codeA, while the other decimal combos use
-                ' their field directly. With _codeA = 0 it shows NumDecimalsAOptions(1). Keep the
-                ' +1 if _codeA is set elsewhere, or the combo and the field drift apart.
-                ComboBox11.Text = NumDecimalsAOptions(_codeA + 1)
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDA = 0
+                ' Distances get two decimals and coordinates three, paired with NCDA = 0 above.
+                NCDD = 2
+                NCDC = 3
+                ' ComboBox11 is filled from one past NCDA, while the other decimal combos use
+                ' their field directly. With NCDA = 0 it shows NumDecimalsAOptions(1). Keep the
+                ' +1 if NCDA is set elsewhere, or the combo and the field drift apart.
+                ComboBox11.Text = NumDecimalsAOptions(NCDA + 1)
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             Case "CARTORIO-SC"
                 LBL02.Visible = True
                 TXT02.Visible = True
@@ -445,12 +445,12 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeA = 0
-                _codeD = 2
-                _codeC = 3
-                ComboBox11.Text = NumDecimalsAOptions(_codeA + 1)
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDA = 0
+                NCDD = 2
+                NCDC = 3
+                ComboBox11.Text = NumDecimalsAOptions(NCDA + 1)
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             ' CARTORIO-RO and SIMPLES-RO have the same body. TXT08 (x 298 to 378) and TXT09 (x 392
             ' to 472) move up to the row at y 72, with labels at y 56. This keeps them clear of
             ' TXT10, which sits at x 380, y 102.
@@ -499,10 +499,10 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeD = 4
-                _codeC = 4
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 4
+                NCDC = 4
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             ' Same body as CARTORIO-RO, so a change to one usually belongs in both.
             Case "SIMPLES-RO"
                 LBL06.Text = "Datum"
@@ -549,10 +549,10 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeD = 4
-                _codeC = 4
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 4
+                NCDC = 4
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             Case "SIMPLES-AM1"
                 LBL02.Text = "Imovel"
                 TXT02.Width = 470
@@ -587,10 +587,10 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeD = 4
-                _codeC = 4
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 4
+                NCDC = 4
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             Case "SIMPLES-AM2"
                 LBL02.Visible = False
                 TXT02.Visible = False
@@ -627,10 +627,10 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeD = 4
-                _codeC = 4
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 4
+                NCDC = 4
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             Case "CARTORIO-BA1"
                 LBL02.Text = "Imovel"
                 TXT02.Width = 400
@@ -665,11 +665,11 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                ' CARTORIO-BA1 and CARTORIO-MG use two decimals for both _codeD and _codeC.
-                _codeD = 2
-                _codeC = 2
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                ' CARTORIO-BA1 and CARTORIO-MG use two decimals for both NCDD and NCDC.
+                NCDD = 2
+                NCDC = 2
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             ' Changes only the LBL74 caption and switches the boundary limits off. Field layout
             ' and decimals stay as the previous template left them.
             Case "CARTORIO-BA2"
@@ -722,10 +722,10 @@ Partial Public Class FormMEMORIALGERAL
                 LBL82.Enabled = False
                 LBL83.Enabled = False
                 LBL84.Enabled = False
-                _codeD = 2
-                _codeC = 2
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 2
+                NCDC = 2
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             Case "DNIT-BA"
                 LBL02.Text = "Propriedade"
                 TXT02.Width = 400
@@ -748,10 +748,10 @@ Partial Public Class FormMEMORIALGERAL
                 TXT82.Enabled = True
                 TXT83.Enabled = True
                 TXT84.Enabled = True
-                _codeD = 4
-                _codeC = 4
-                ComboBox8.Text = NumDecimalsDOptions(_codeD)
-                ComboBox9.Text = NumDecimalsCOptions(_codeC)
+                NCDD = 4
+                NCDC = 4
+                ComboBox8.Text = NumDecimalsDOptions(NCDD)
+                ComboBox9.Text = NumDecimalsCOptions(NCDC)
             ' DNIT is the only template that shows TXT16 to TXT18 along with TXT15. Their captions
             ' and positions are not set here, so they appear wherever they currently are.
             Case "DNIT"

@@ -50,17 +50,17 @@ Partial Public Class FormMEMORIALGERAL
 			If XDISTANCIA(I) = "" Then
 				XDISTANCIA(I) = "0"
 			End If
-			XXXD = CONVSTRMIL(XDISTANCIA(I), _codeD).PadLeft(8, " "c) & " |"
+			XXXD = CONVSTRMIL(XDISTANCIA(I), NCDD).PadLeft(8, " "c) & " |"
 
 			If XCOORDX(I) = "" Then XCOORDX(I) = "0"
-			XXXX = CONVSTRMIL(XCOORDX(I), _codeC).PadLeft(10, " "c) & " |"
+			XXXX = CONVSTRMIL(XCOORDX(I), NCDC).PadLeft(10, " "c) & " |"
 			If XCOORDY(I) = "" Then XCOORDY(I) = "0"
-			XXXY = CONVSTRMIL(XCOORDY(I), _codeC).PadLeft(10, " "c) & " |"
+			XXXY = CONVSTRMIL(XCOORDY(I), NCDC).PadLeft(10, " "c) & " |"
 
 			' The azimuth is recomputed and stored for every point on each rebuild. Its column
-			' widens by _codeA.
+			' widens by NCDA.
 			XAZIMUTE(I) = ComputeAzimuth(I)
-			XXXA = XAZIMUTE(I).PadLeft(11 + _codeA, " "c) & "| "
+			XXXA = XAZIMUTE(I).PadLeft(11 + NCDA, " "c) & "| "
 
 			' Situation is cut or padded with dots to 31 characters to keep the columns aligned.
 			XXXS = Mid(XSITUACAO(I), 1, 31).PadRight(31, "."c) & " |"
@@ -69,7 +69,7 @@ Partial Public Class FormMEMORIALGERAL
 			If _coordZ(I) = "" Then
 				XXXZ = "........|"
 			Else
-				XXXZ = CONVSTRMIL(_coordZ(I), _codeC).PadLeft(8, " "c) & " |"
+				XXXZ = CONVSTRMIL(_coordZ(I), NCDC).PadLeft(8, " "c) & " |"
 			End If
 
 			LLMEM = XXXV & XXXP & XXXD & XXXA & XXXX & XXXY & XXXZ & XXXC

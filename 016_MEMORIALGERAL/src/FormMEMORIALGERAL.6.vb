@@ -152,15 +152,15 @@ Partial Public Class FormMEMORIALGERAL
 
         ' Each precision code is an index into its option array below, so an out-of-range code
         ' fails the load.
-        _codeA = Text61
-        _codeD = Text62
-        _codeC = Text63
-        _codeG = Text64
+        NCDA = Text61
+        NCDD = Text62
+        NCDC = Text63
+        NCDG = Text64
 
-        ComboBox11.Text = NumDecimalsAOptions(_codeA + 1)
-        ComboBox8.Text = NumDecimalsDOptions(_codeD)
-        ComboBox9.Text = NumDecimalsCOptions(_codeC)
-        ComboBox14.Text = NumDecimalsGOptions(_codeG)
+        ComboBox11.Text = NumDecimalsAOptions(NCDA + 1)
+        ComboBox8.Text = NumDecimalsDOptions(NCDD)
+        ComboBox9.Text = NumDecimalsCOptions(NCDC)
+        ComboBox14.Text = NumDecimalsGOptions(NCDG)
 
         ' These five lines are read only to reach the next section.
         Text66 = LineInput(2)

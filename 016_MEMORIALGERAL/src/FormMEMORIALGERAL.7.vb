@@ -196,14 +196,14 @@ Partial Public Class FormMEMORIALGERAL
         ComboBox7.Text = XLDATUM(IDATUM)
         _flagC = Text58
         _flagV = Text59
-        _codeA = Text61
-        _codeD = Text62
-        _codeC = Text63
-        _codeG = Text64
-        ComboBox11.Text = NumDecimalsAOptions(_codeA + 1)
-        ComboBox8.Text = NumDecimalsDOptions(_codeD)
-        ComboBox9.Text = NumDecimalsCOptions(_codeC)
-        ComboBox14.Text = NumDecimalsGOptions(_codeG)
+        NCDA = Text61
+        NCDD = Text62
+        NCDC = Text63
+        NCDG = Text64
+        ComboBox11.Text = NumDecimalsAOptions(NCDA + 1)
+        ComboBox8.Text = NumDecimalsDOptions(NCDD)
+        ComboBox9.Text = NumDecimalsCOptions(NCDC)
+        ComboBox14.Text = NumDecimalsGOptions(NCDG)
 
         TXTRESPONSAVEL.Text = Text71
         TXTTITULO.Text = Text72

@@ -78,7 +78,7 @@ Partial Public Class FormMEMORIALGERAL
                         XLONGIT = _longitude
                         XLATITU = _latitude
                         XFATORK = VFATORESCALA
-                        XCONVER = ResultCoordinate
+                        XCONVER = VCM
                     End If
 
                     PrintLine(2, "29-" & VFATORESCALA)
@@ -131,10 +131,10 @@ Partial Public Class FormMEMORIALGERAL
         PrintLine(2, "59-" & _flagV)
         PrintLine(2, "60-")
 
-        PrintLine(2, "61-" & CDbl(_codeA))
-        PrintLine(2, "62-" & CDbl(_codeD))
-        PrintLine(2, "63-" & CDbl(_codeC))
-        PrintLine(2, "64-" & CDbl(_codeG))
+        PrintLine(2, "61-" & CDbl(NCDA))
+        PrintLine(2, "62-" & CDbl(NCDD))
+        PrintLine(2, "63-" & CDbl(NCDC))
+        PrintLine(2, "64-" & CDbl(NCDG))
         PrintLine(2, "65-")
         PrintLine(2, "66-")
         PrintLine(2, "67-")
@@ -222,7 +222,7 @@ Partial Public Class FormMEMORIALGERAL
     End Sub
 
     ''' <summary>
-    ''' Each distance is rounded to _codeD decimals before summing. With _codeD = 2, distances
+    ''' Each distance is rounded to NCDD decimals before summing. With NCDD = 2, distances
     ''' 10.006 and 5.004 give 10.01 + 5.00 = 15.01.
     ''' </summary>
     Public Sub SUB_PERIMETRO()
@@ -235,7 +235,7 @@ Partial Public Class FormMEMORIALGERAL
             For CurrentIndex = 0 To _pointCount - 1
                 ' Val reads only a period as the decimal point, so distances must be stored with
                 ' periods.
-                PERIME = PERIME + Math.Round(Val(XDISTANCIA(CurrentIndex)), _codeD)
+                PERIME = PERIME + Math.Round(Val(XDISTANCIA(CurrentIndex)), NCDD)
             Next
             ' The sum's text may use the culture's comma, and the replace keeps the stored
             ' perimeter in period form.
@@ -253,12 +253,12 @@ Partial Public Class FormMEMORIALGERAL
             PERIME = 0
 
             For CurrentIndex = 0 To _pointCount - 1
-                ' Each distance passes through FormatNumber with _codeD decimals before Val reads
+                ' Each distance passes through FormatNumber with NCDD decimals before Val reads
                 ' it back.
-                PERIME = PERIME + Val(FormatNumber(XDISTANCIA(CurrentIndex), _codeD))
+                PERIME = PERIME + Val(FormatNumber(XDISTANCIA(CurrentIndex), NCDD))
             Next
             ' Unlike SUB_PERIMETRO, the result is not converted to period decimals.
-            XPERIMETRO = CDbl(PERIME)
+            XPERIMETRO = PERIME
             TXT44.Text = XPERIMETRO
         End If
     End Sub
@@ -406,10 +406,10 @@ Partial Public Class FormMEMORIALGERAL
         _flagV = K_MGEREG.GetValue("VSXFLAGV", "").ToString
 
         'NUMERO DECIMAIS
-        _codeA = K_MGEREG.GetValue("VSXNCDA", 2)
-        _codeD = K_MGEREG.GetValue("VSXNCDD", 2)
-        _codeC = K_MGEREG.GetValue("VSXNCDC", 2)
-        _codeG = K_MGEREG.GetValue("VSXNCDG", 2)
+        NCDA = K_MGEREG.GetValue("VSXNCDA", 2)
+        NCDD = K_MGEREG.GetValue("VSXNCDD", 2)
+        NCDC = K_MGEREG.GetValue("VSXNCDC", 2)
+        NCDG = K_MGEREG.GetValue("VSXNCDG", 2)
 
         'CAMPO DE SEGUNDA PARTE DO IMOVEL
         TXT81.Text = K_MGEREG.GetValue("VSX81", "").ToString
@@ -418,12 +418,12 @@ Partial Public Class FormMEMORIALGERAL
         TXT84.Text = K_MGEREG.GetValue("VSX84", "").ToString
 
         'MOSTRA INFORMAÇÕES EM CAIXAS DE TEXTO
-        ComboBox11.Text = NumDecimalsAOptions(_codeA + 1)
+        ComboBox11.Text = NumDecimalsAOptions(NCDA + 1)
         ' The A option list is indexed one past its decimal count, while the D, C and G lists use
         ' the count itself.
-        ComboBox8.Text = NumDecimalsDOptions(_codeD)
-        ComboBox9.Text = NumDecimalsCOptions(_codeC)
-        ComboBox14.Text = NumDecimalsGOptions(_codeG)
+        ComboBox8.Text = NumDecimalsDOptions(NCDD)
+        ComboBox9.Text = NumDecimalsCOptions(NCDC)
+        ComboBox14.Text = NumDecimalsGOptions(NCDG)
         ComboBox7.Text = XLDATUM(IDATUM)
 
         ' The key is closed only on the normal path, and any exception above leaves it open.

@@ -54,7 +54,7 @@ Partial Public Class FormMEMORIALGERAL
   Dim VLOD As Double
   Dim Latitude As Double
   Dim Longitude As Double
-  Dim ResultCoordinate As String
+  Dim VCM As String
   Dim VFATORESCALA As String
   Dim XDATA As String
   Dim XAREAM2 As String, XAREAHA As String, XPERIMETRO As String, XPONTOX As String, XLONGIT As String, XLATITU As String, XFATORK As String, XCONVER As String, XDATUM As String
@@ -66,7 +66,7 @@ Partial Public Class FormMEMORIALGERAL
   Dim _flagC As String
   Dim _flagV As String
   Dim IDATUM As Integer
-  Dim _codeA As Integer, _codeD As Integer, _codeC As Integer, _codeG As Integer
+  Dim NCDA As Integer, NCDD As Integer, NCDC As Integer, NCDG As Integer
   Dim CentralMeridian As String
   Dim FontName As String
   Dim CtrlPos() As ControlPlaces
