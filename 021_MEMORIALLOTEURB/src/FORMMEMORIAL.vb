@@ -97,7 +97,7 @@ Partial Public Class FormMEMORIAL
     ''' These are Int32, unlike the Int16 counters above, so they are not bound by the 32767 limit.
     ''' </summary>
     Dim IDATUM As Int32
-    Dim _ddCodeIndex As Int32
+    Dim _distanceDecimals As Int32
     Dim _coordinateDecimals As Int32
 
     Dim _mcText As String

@@ -79,14 +79,14 @@ Partial Public Class FormMEMORIAL
     Dim XRAIO(99999) As String
     Dim XCOMP(99999) As String
     ''' <summary>
-    ''' These sizes are also upper bounds: XLPONTO holds 5 entries and _headerSituations holds 6.
+    ''' These sizes are also upper bounds: XLPONTO holds 5 entries and _situationLabels holds 6.
     ''' </summary>
     Dim XLPONTO(4) As String
-    Dim _headerSituations(5) As String
+    Dim _situationLabels(5) As String
     Dim XLCONFRO(4) As String
-    Dim _headerSituationsAlt(5) As String
+    Dim _situationTexts(5) As String
     Dim XLCONFROX(4) As String
-    Dim _headerMarks(7) As String
+    Dim _centralMeridians(7) As String
     Dim XLESC(19) As String
     Dim _heLabels(1) As String
     Dim _formatLabels(4) As String

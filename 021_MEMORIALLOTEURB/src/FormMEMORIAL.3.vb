@@ -63,21 +63,21 @@ Partial Public Class FormMEMORIAL
         XLPONTO(3) = "O-Paralelo"
         XLPONTO(4) = "R-Registro"
 
-        _headerSituations(0) = "Estrada"
-        _headerSituations(1) = "Corrego"
-        _headerSituations(2) = "Fazenda"
-        _headerSituations(3) = "Propriedade"
-        _headerSituations(4) = "Propriedade e Propriedade"
-        _headerSituations(5) = "Outros"
+        _situationLabels(0) = "Estrada"
+        _situationLabels(1) = "Corrego"
+        _situationLabels(2) = "Fazenda"
+        _situationLabels(3) = "Propriedade"
+        _situationLabels(4) = "Propriedade e Propriedade"
+        _situationLabels(5) = "Outros"
 
-        ' Entry i is the phrase for _headerSituations(i). Both arrays have six entries and must
+        ' Entry i is the phrase for _situationLabels(i). Both arrays have six entries and must
         ' keep the same order.
-        _headerSituationsAlt(0) = " no limite da faixa de domínio da Estrada XXXX, que liga XXXX e YYYYY "
-        _headerSituationsAlt(1) = " na margem esquerda do Córrego XXXX "
-        _headerSituationsAlt(2) = " na divisa da Fazenda XXXX, código do imovel ZZZ "
-        _headerSituationsAlt(3) = " nos limites da propriedade de FULANOXXXX  "
-        _headerSituationsAlt(4) = " nos limites da propriedade de FULANOXXXX e nos limites da propriedade de CICRANOYYYY "
-        _headerSituationsAlt(5) = " na XXXXXXX "
+        _situationTexts(0) = " no limite da faixa de domínio da Estrada XXXX, que liga XXXX e YYYYY "
+        _situationTexts(1) = " na margem esquerda do Córrego XXXX "
+        _situationTexts(2) = " na divisa da Fazenda XXXX, código do imovel ZZZ "
+        _situationTexts(3) = " nos limites da propriedade de FULANOXXXX  "
+        _situationTexts(4) = " nos limites da propriedade de FULANOXXXX e nos limites da propriedade de CICRANOYYYY "
+        _situationTexts(5) = " na XXXXXXX "
 
 
         XLCONFRO(0) = "Estrada"
@@ -109,18 +109,18 @@ Partial Public Class FormMEMORIAL
         ComboBox7.Text = XLDATUM(IDATUM)
         XDATUM = XLDATUM(IDATUM)
 
-        _headerMarks(0) = "33"
-        _headerMarks(1) = "39"
-        _headerMarks(2) = "45"
-        _headerMarks(3) = "51"
-        _headerMarks(4) = "57"
-        _headerMarks(5) = "63"
-        _headerMarks(6) = "69"
-        _headerMarks(7) = "75"
+        _centralMeridians(0) = "33"
+        _centralMeridians(1) = "39"
+        _centralMeridians(2) = "45"
+        _centralMeridians(3) = "51"
+        _centralMeridians(4) = "57"
+        _centralMeridians(5) = "63"
+        _centralMeridians(6) = "69"
+        _centralMeridians(7) = "75"
 
-        ComboBox4.Items.AddRange(_headerMarks)
+        ComboBox4.Items.AddRange(_centralMeridians)
         ' The default is set through Text, so it should be spelled exactly as one of the entries
-        ' in _headerMarks.
+        ' in _centralMeridians.
         ComboBox4.Text = "51"
         ComboBox3.Text = "S"
 
@@ -248,12 +248,12 @@ Partial Public Class FormMEMORIAL
 
     Private Sub ComboBox2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox2.TextChanged
         Dim xindex As Short = ComboBox2.SelectedIndex
-        ' The selected index goes straight into _headerSituationsAlt, so this combo's items must
+        ' The selected index goes straight into _situationTexts, so this combo's items must
         ' stay in the same order as that array.
-        TXTSITUACAO.Text = _headerSituationsAlt(xindex)
+        TXTSITUACAO.Text = _situationTexts(xindex)
     End Sub
 
-    Private Sub ComboBox3_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox33.TextChanged
+    Private Sub ComboBox33_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox33.TextChanged
 
 
         Dim xindex As Short = ComboBox33.SelectedIndex

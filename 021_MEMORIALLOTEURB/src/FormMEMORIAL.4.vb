@@ -14,7 +14,7 @@ Partial Public Class FormMEMORIAL
 		' The selected position, not the item text, is passed to CONVSTRMIL for distances.
 		' Reordering the ComboBox8 items changes the formatting. The perimeter is recomputed
 		' because the distances depend on this setting.
-		_ddCodeIndex = ComboBox8.SelectedIndex
+		_distanceDecimals = ComboBox8.SelectedIndex
 
 		LBPONTOS_ATUALIZA()
 		SUB_PERIMETRO()
@@ -243,7 +243,7 @@ Partial Public Class FormMEMORIAL
 		ComboBox1.Items.Clear()
 		ComboBox1.Items.AddRange(XLPONTO)
 		ComboBox2.Items.Clear()
-		ComboBox2.Items.AddRange(_headerSituations)
+		ComboBox2.Items.AddRange(_situationLabels)
 		ComboBox33.Items.Clear()
 		ComboBox33.Items.AddRange(XLCONFRO)
 
@@ -276,7 +276,7 @@ Partial Public Class FormMEMORIAL
 			' An empty distance or coordinate is written back into the array as "0". Rebuilding
 			' the list therefore changes the stored data, not only the display.
 			If (XDISTANCIA(IR) = "") Then XDISTANCIA(IR) = "0"
-			XXD = CONVSTRMIL(XDISTANCIA(IR), _ddCodeIndex).PadLeft(8, " "c) & " |"
+			XXD = CONVSTRMIL(XDISTANCIA(IR), _distanceDecimals).PadLeft(8, " "c) & " |"
 			XXZ = XAZIMUTE(IR).PadLeft(11, " "c) & "| "
 			If (XCOORDX(IR) = "") Then XCOORDX(IR) = "0"
 			XXE = CONVSTRMIL(XCOORDX(IR), _coordinateDecimals).PadLeft(10, " "c) & " |"

@@ -243,9 +243,9 @@ Partial Public Class FormMEMORIAL
         IDATUM = Val(XL57)
         _flagC = XL58
         _flagV = XL59
-        _ddCodeIndex = Val(XL60)
+        _distanceDecimals = Val(XL60)
         _coordinateDecimals = Val(XL61)
-        ComboBox8.Text = _ddCodeList(_ddCodeIndex)
+        ComboBox8.Text = _ddCodeList(_distanceDecimals)
         ComboBox9.Text = _dcCodeList(_coordinateDecimals)
         TXTRESPONSAVEL.Text = XL71
         TXTTITULO.Text = XL72
@@ -342,7 +342,7 @@ Partial Public Class FormMEMORIAL
         PrintLine(2, "57-" & Val(IDATUM))
         PrintLine(2, "58-" & _flagC)
         PrintLine(2, "59-" & _flagV)
-        PrintLine(2, "60-" & Val(_ddCodeIndex))
+        PrintLine(2, "60-" & Val(_distanceDecimals))
         PrintLine(2, "61-" & Val(_coordinateDecimals))
         PrintLine(2, "71-" & TXTRESPONSAVEL.Text)
         PrintLine(2, "72-" & TXTTITULO.Text)

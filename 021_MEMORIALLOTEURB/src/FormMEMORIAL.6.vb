@@ -52,12 +52,12 @@ Partial Public Class FormMEMORIAL
         'perimetro
         Dim xTOTPERIMETRO As Double
         xTOTPERIMETRO = 0.0
-        ' Each distance is formatted to _ddCodeIndex decimals before it is added. The total is
+        ' Each distance is formatted to _distanceDecimals decimals before it is added. The total is
         ' therefore built from the distances as formatted, not at full precision.
         For Index = 0 To _pointCount - 1
-            xTOTPERIMETRO = xTOTPERIMETRO + Math.Round(Val(XDISTANCIA(Index)), _ddCodeIndex, MidpointRounding.AwayFromZero)
+            xTOTPERIMETRO = xTOTPERIMETRO + Math.Round(Val(XDISTANCIA(Index)), _distanceDecimals, MidpointRounding.AwayFromZero)
         Next
-        XPERIMETRO = FormatNumber(xTOTPERIMETRO, _ddCodeIndex)
+        XPERIMETRO = FormatNumber(xTOTPERIMETRO, _distanceDecimals)
         TXT44.Text = XPERIMETRO
     End Sub
     Public Sub SUB_MEMORIAL_LE_VAR()
@@ -144,13 +144,13 @@ Partial Public Class FormMEMORIAL
         _flagV = K_MLUREG.GetValue("VSXFLAGV", "").ToString
         ' These values index _ddCodeList and _dcCodeList below, so the stored numbers must lie
         ' within those lists.
-        _ddCodeIndex = K_MLUREG.GetValue("VSXNCDD", 2)
+        _distanceDecimals = K_MLUREG.GetValue("VSXNCDD", 2)
         _coordinateDecimals = K_MLUREG.GetValue("VSXNCDC", 2)
         TXT81.Text = K_MLUREG.GetValue("VSX81", "").ToString
         TXT82.Text = K_MLUREG.GetValue("VSX82", "").ToString
         TXT83.Text = K_MLUREG.GetValue("VSX83", "").ToString
         TXT84.Text = K_MLUREG.GetValue("VSX84", "").ToString
-        ComboBox8.Text = _ddCodeList(_ddCodeIndex)
+        ComboBox8.Text = _ddCodeList(_distanceDecimals)
         ComboBox9.Text = _dcCodeList(_coordinateDecimals)
         ' F I M
         K_MLUREG.Close()
@@ -235,7 +235,7 @@ Partial Public Class FormMEMORIAL
         K_MLUREG.SetValue("VSXIDATUM", IDATUM, Microsoft.Win32.RegistryValueKind.DWord)
         K_MLUREG.SetValue("VSXFLAGC", _flagC, Microsoft.Win32.RegistryValueKind.String)
         K_MLUREG.SetValue("VSXFLAGV", _flagV, Microsoft.Win32.RegistryValueKind.String)
-        K_MLUREG.SetValue("VSXNCDD", _ddCodeIndex, Microsoft.Win32.RegistryValueKind.DWord)
+        K_MLUREG.SetValue("VSXNCDD", _distanceDecimals, Microsoft.Win32.RegistryValueKind.DWord)
         K_MLUREG.SetValue("VSXNCDC", _coordinateDecimals, Microsoft.Win32.RegistryValueKind.DWord)
         K_MLUREG.SetValue("VSX81", TXT81.Text, Microsoft.Win32.RegistryValueKind.String)
         K_MLUREG.SetValue("VSX82", TXT82.Text, Microsoft.Win32.RegistryValueKind.String)
