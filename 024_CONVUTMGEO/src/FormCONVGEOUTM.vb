@@ -334,7 +334,7 @@ Partial Public Class FormCONVGEOUTM
     End Sub
     Private Sub CALCULA_GEOUTM()
         Dim XXAA As String
-        Dim Dta0, DtExc As Double
+        Dim Dta0, Dtb0 As Double
         Dim L, M, I, ACHA1, ACHA2, RMEDIO, K0, EXC, Q, NTERC, N, AK, O, P As Double
         Dim J, H As Integer
         Dim VLG, VLGMIN, VLA, VLAMIN As Integer
@@ -403,22 +403,22 @@ Partial Public Class FormCONVGEOUTM
         'define o Dátum
         If IDATUM = 0 Then
             Dta0 = 6378160                 'semi-eixo maior SAD-69
-            DtExc = 6356774.71919531        'semi-eixo menor SAD-69
+            Dtb0 = 6356774.71919531        'semi-eixo menor SAD-69
         End If
         If IDATUM = 1 Then
             Dta0 = 6378388                 'semi-eixo maior Córrego Alegre
-            DtExc = 6356911.94612795        'semi-eixo menor Córrego Alegre
+            Dtb0 = 6356911.94612795        'semi-eixo menor Córrego Alegre
         End If
         If IDATUM = 2 Then
             Dta0 = 6378137                 'semi-eixo maior WGS-84
-            DtExc = 6356752.31424518        'semi-eixo menor WGS-84
+            Dtb0 = 6356752.31424518        'semi-eixo menor WGS-84
         End If
         If IDATUM = 3 Then
             Dta0 = 6378137                 'semi-eixo maior SIRGAS2000
-            DtExc = 6356752.31414036        'semi-eixo menor SIRGAS2000
+            Dtb0 = 6356752.31414036        'semi-eixo menor SIRGAS2000
         End If
         L = Dta0
-        M = DtExc
+        M = Dtb0
         I = (L - M) / L
         ACHA1 = I    'achatamento
         ACHA2 = 1 / ACHA1
@@ -518,7 +518,7 @@ Partial Public Class FormCONVGEOUTM
         Dim LONRAD As Double = RADIANOS(LONDEC)
         Dim DT_HGELIPS As Double = 1133.95
         Dim DT_AXMAIELI As Double = Dta0
-        Dim DT_AXMENIELI As Double = DtExc
+        Dim DT_AXMENIELI As Double = Dtb0
         Dim DT_ACHAELIP As Double = 1 / ACHA2
         'primeira excentricidade ao quadrado
         Dim DTCteExcen As Double = 2 * DT_ACHAELIP - DT_ACHAELIP * DT_ACHAELIP
