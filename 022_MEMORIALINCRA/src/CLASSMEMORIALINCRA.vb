@@ -83,14 +83,14 @@ Public Class ClassMEMORIALINCRA
                 ' Only child elements named exactly "Row" (case-sensitive) become CSV lines; the
                 ' rest are skipped.
                 If String.Compare(nnode.Name, "Row") = 0 Then
-                    Dim sheet1 As Object
-                    sheet1 = nnode.ChildNodes
+                    Dim celulas As Object
+                    celulas = nnode.ChildNodes
                     Dim wcsv As String
                     wcsv = ""
-                    For Each xmf As Xml.XmlNode In sheet1
+                    For Each celula As Xml.XmlNode In celulas
                         ' Cells are written unquoted. A comma inside a cell therefore becomes an
                         ' extra column in the CSV.
-                        wcsv = wcsv & xmf.InnerText & ","
+                        wcsv = wcsv & celula.InnerText & ","
                     Next
                     ' TrimEnd removes every trailing comma, not just the last. For example, cells
                     ' "A", "", "" give "A,,," and then "A", so trailing empty cells disappear from
@@ -238,21 +238,13 @@ Public Class ClassMEMORIALINCRA
         ' The first line is a header with at least five ";" fields. Mid(s, 4) drops three leading
         ' characters ("abc123" gives "123"); Mid(s, 5) drops four.
         partes = linha.Split(";")
-        Dim ojc As Object
-        ojc = oDoc.getSheets().getByIndex(0)
-        Dim txt0 As String
-        txt0 = Mid(partes(1), 4)
+        Dim sheet0 As Object
+        sheet0 = oDoc.getSheets().getByIndex(0)
         ' getCellByPosition takes (column, row), both zero-based, so (1, 5) is cell B6.
-        ojc.getCellByPosition(1, 5).SetString(txt0)
-        Dim txt1 As String
-        txt1 = Mid(partes(2), 5)
-        ojc.getCellByPosition(1, 9).SetString(txt1)
-        Dim txt2 As String
-        txt2 = Mid(partes(3), 5)
-        ojc.getCellByPosition(1, 14).SetString(txt2)
-        Dim txt3 As String
-        txt3 = Mid(partes(4), 5)
-        ojc.getCellByPosition(1, 16).SetString(txt3)
+        sheet0.getCellByPosition(1, 5).SetString(Mid(partes(1), 4))
+        sheet0.getCellByPosition(1, 9).SetString(Mid(partes(2), 5))
+        sheet0.getCellByPosition(1, 14).SetString(Mid(partes(3), 5))
+        sheet0.getCellByPosition(1, 16).SetString(Mid(partes(4), 5))
         Dim sheetidx As Integer
         ' Sheet index from the header, zero-based. An index past the last sheet throws.
         sheetidx = Int(Mid(partes(0), 3))
@@ -262,8 +254,8 @@ Public Class ClassMEMORIALINCRA
         ' Data starts at zero-based row 11, i.e. spreadsheet row 12. Every following line needs at
         ' least twelve fields.
         pr = 11
-        ojc.IsVisible = True
-        ojc.IsActive = True
+        sheet0.IsVisible = True
+        sheet0.IsActive = True
         While Not EOF(1)
             linha = LineInput(1)
             partes = linha.Split(";")

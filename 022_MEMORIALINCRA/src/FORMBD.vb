@@ -38,13 +38,13 @@ Partial Public Class FORMBD
         _responsavelTecnicoIndex = -1
 
         'User escolheu aba do formulário.
-        Dim FORMBD As Object = FORMBDABA
+        Dim ABA As Object = FORMBDABA
 
         ' The page must be taken before the removals below, since each RemoveAt(0) shifts the
         ' remaining indexes down.
         Dim firstItem
         With TabControl1.TabPages
-            firstItem = .Item(FORMBD)
+            firstItem = .Item(ABA)
         End With
 
         ' Four removals empty the collection, so only the chosen page is left after the insert.
@@ -58,9 +58,9 @@ Partial Public Class FORMBD
 
         ' Only the first three tabs load data; with index 3 the vertices page shows and nothing is
         ' fetched.
-        If FORMBD = 0 Then ObterImoveis()
-        If FORMBD = 1 Then ObterProprietarios()
-        If FORMBD = 2 Then ObterResponsaveisTecnicos()
+        If ABA = 0 Then ObterImoveis()
+        If ABA = 1 Then ObterProprietarios()
+        If ABA = 2 Then ObterResponsaveisTecnicos()
 
     End Sub
 
@@ -600,8 +600,7 @@ Partial Public Class FORMBD
     '' Funções de Exlusão de Objetos
     ''
     Private Sub CMDVOLTAR_Click(sender As Object, e As EventArgs) Handles BTNVOLTAR.Click
-        Dim formAtivo = ActiveForm
-        formAtivo.Close()
+        ActiveForm.Close()
     End Sub
 
     ' Excluir Registro
@@ -860,32 +859,26 @@ Partial Public Class FORMBD
                 X74 = TXTAtrt.Text
                 ' Only export sets FLAGBDEXP to True; Voltar closes the form without changing it.
                 FLAGBDEXP = True
-                Dim formAtivo = ActiveForm
-                formAtivo.Close()
+                ActiveForm.Close()
             Case "TabProprietarios"
                 X03 = TXTProprieta.Text
                 X09 = TXTCpfcpj.Text
                 FLAGBDEXP = True
-                Dim formAtivo = ActiveForm
-                formAtivo.Close()
+                ActiveForm.Close()
             Case "TabResponsaveisTecnicos"
                 X01 = TXTCOD.Text
                 X71 = TXTResptec.Text
                 X72 = TXTTitulo.Text
                 X73 = TXTCR.Text
                 FLAGBDEXP = True
-                Dim formAtivo = ActiveForm
-                formAtivo.Close()
+                ActiveForm.Close()
         End Select
     End Sub
 
     ' Video Botão Trazer vídeo do portifólio
     Private Sub BTNVIDEO_Click(sender As Object, e As EventArgs) Handles BTNVIDEO.Click
-        Dim _urlVideosTecMemorial As String
-
-        _urlVideosTecMemorial = "https://video.example/tutorial-memorial"
         ' Process.Start with a URL hands it to the shell, which opens it in the default browser.
-        System.Diagnostics.Process.Start(_urlVideosTecMemorial)
+        System.Diagnostics.Process.Start("https://video.example/tutorial-memorial")
     End Sub
 
 End Class

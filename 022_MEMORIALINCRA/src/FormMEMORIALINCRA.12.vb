@@ -76,10 +76,9 @@ Partial Public Class FormMEMORIALINCRA
             Elips_Sz = 6378137
             Elips_b = 6356752.31414036
         End If
-        Dim Elips_e, Elips_e2 As Double
+        Dim Elips_e As Double
         Elips_e = Sqrt(1 - Pow(Elips_b / Elips_Sz, 2))
-        Elips_e2 = Elips_e
-        Dim UTM_f0, UTM_lat0, UTM_k0, UTM_x0, UTM_n, UTM_n_ln As Double
+        Dim UTM_f0, UTM_lat0, UTM_k0, UTM_x0, UTM_A, UTM_n_ln As Double
         UTM_lat0 = 0
         UTM_f0 = 0.9996
         UTM_k0 = UTM_f0
@@ -90,7 +89,7 @@ Partial Public Class FormMEMORIALINCRA
         UTM_n_ln = (Elips_Sz - Elips_b) / (Elips_Sz + Elips_b)
         ' Rectifying radius A = a/(1+n)·(1 + n²/4 + n⁴/64 + ...), about 6367449.146 m for those
         ' axes. Dividing by A·k0 turns metres into the unitless ξ and η.
-        UTM_n = Elips_Sz / (1 + UTM_n_ln) * ((1) + (1 / 4 * Pow(UTM_n_ln, 2)) + (1 / 64 * Pow(UTM_n_ln, 4)) + (1 / 256 * Pow(UTM_n_ln, 6)) + (25 / 16384 * Pow(UTM_n_ln, 8)) + (49 / 65536 * Pow(UTM_n_ln, 10)))
+        UTM_A = Elips_Sz / (1 + UTM_n_ln) * ((1) + (1 / 4 * Pow(UTM_n_ln, 2)) + (1 / 64 * Pow(UTM_n_ln, 4)) + (1 / 256 * Pow(UTM_n_ln, 6)) + (25 / 16384 * Pow(UTM_n_ln, 8)) + (49 / 65536 * Pow(UTM_n_ln, 10)))
         Dim UTM_L2, UTM_L4, UTM_L6, UTM_L8, UTM_L10, UTM_L12, UTM_L14 As Double
         ' Inverse Krüger coefficients, each cut off at n^10. They must stay paired with the
         ' matching multiples of ξ and η below.
@@ -106,74 +105,71 @@ Partial Public Class FormMEMORIALINCRA
         ' In the south the northing is measured down from the 10,000,000 m false northing, so ξ is
         ' a positive distance from the equator and the sign is applied later from the hemisphere
         ' alone. For example, Yu = 7,500,000 gives 2,500,000 / (A·0.9996).
-        If SSulnorte = 1 Then Gama = Yu / (UTM_n * UTM_k0) Else Gama = (10000000 - Yu) / (UTM_n * UTM_k0)
+        If SSulnorte = 1 Then Gama = Yu / (UTM_A * UTM_k0) Else Gama = (10000000 - Yu) / (UTM_A * UTM_k0)
 
         Dim y_PHI_n, x_lambda_zero_0 As Double
         ' An easting of 500000 gives 0, which is a point on the central meridian.
-        x_lambda_zero_0 = (Xu - UTM_x0) / (UTM_n * UTM_k0)
+        x_lambda_zero_0 = (Xu - UTM_x0) / (UTM_A * UTM_k0)
         ' Removes the Krüger terms from ξ and η to get ξ′ and η′ on the conformal sphere.
         y_PHI_n = Gama - (UTM_L2 * Sin(2 * Gama) * ModXSGL.Cosh(2 * x_lambda_zero_0) + UTM_L4 * Sin(4 * Gama) * ModXSGL.Cosh(4 * x_lambda_zero_0) + UTM_L6 * Sin(6 * Gama) * ModXSGL.Cosh(6 * x_lambda_zero_0) + UTM_L8 * Sin(8 * Gama) * ModXSGL.Cosh(8 * x_lambda_zero_0) + UTM_L10 * Sin(10 * Gama) * ModXSGL.Cosh(10 * x_lambda_zero_0) + UTM_L12 * Sin(12 * Gama) * ModXSGL.Cosh(12 * x_lambda_zero_0) + UTM_L14 * Sin(14 * Gama) * ModXSGL.Cosh(14 * x_lambda_zero_0))
         Dim x_PHI_n As Double
         x_PHI_n = x_lambda_zero_0 - (UTM_L2 * Cos(2 * Gama) * ModXSGL.Sinh(2 * x_lambda_zero_0) + UTM_L4 * Cos(4 * Gama) * ModXSGL.Sinh(4 * x_lambda_zero_0) + UTM_L6 * Cos(6 * Gama) * ModXSGL.Sinh(6 * x_lambda_zero_0) + UTM_L8 * Cos(8 * Gama) * ModXSGL.Sinh(8 * x_lambda_zero_0) + UTM_L10 * Cos(10 * Gama) * ModXSGL.Sinh(10 * x_lambda_zero_0) + UTM_L12 * Cos(12 * Gama) * ModXSGL.Sinh(12 * x_lambda_zero_0) + UTM_L14 * Cos(14 * Gama) * ModXSGL.Sinh(14 * x_lambda_zero_0))
-        Dim LatRad As Double
-        ' Despite its name, this is the tangent of the conformal latitude, not an angle. It is the
-        ' target value of the Newton solve below.
-        LatRad = Sin(y_PHI_n) / Sqrt(Pow(ModXSGL.Sinh(x_PHI_n), 2) + Pow(Cos(y_PHI_n), 2))
+        Dim TanLatConf As Double
+        ' The tangent of the conformal latitude, the target value of the Newton solve below.
+        TanLatConf = Sin(y_PHI_n) / Sqrt(Pow(ModXSGL.Sinh(x_PHI_n), 2) + Pow(Cos(y_PHI_n), 2))
         Dim LongRad As Double
         ' Longitude offset from the central meridian in radians; it is negative west of it.
         LongRad = Atan(ModXSGL.Sinh(x_PHI_n) / Cos(y_PHI_n))
         Dim LatitudeDeg, LongitudeDeg As Double
         LongitudeDeg = LongRad * 180 / PI
-        Dim LatInic As Double
         Dim TanLat0, LatIter0, SENHo, SENlnW0, TanW0, TanLat1, LatIter1, SENlnW1, TanW1, TanLat2, LatIter2, SENlnW2, TanW2 As Double
         Dim TanLat3, LatIter3, SENlnW3, TanW3, TanLat4, LatIter4, SENlnW4, TanW4 As Double
         Dim TanLat5, LatIter5, SENlnW5, TanW5, TanLat6, LatIter6, SENlnW6, TanW6, TanLat7 As Double
 
 
-        ' Newton iteration that solves τ'(τ) = LatRad for τ, the tangent of the geodetic latitude,
+        ' Newton iteration that solves τ'(τ) = TanLatConf for τ, the tangent of the geodetic latitude,
         ' starting from τ = τ'. Each step computes σ, the residual TanW and the derivative
         ' LatIter, then updates τ. There are always seven steps with no convergence test, and only
         ' TanLat7 reaches the output.
-        LatInic = LatRad
-        TanLat0 = LatInic
-        SENHo = Elips_e2 * TanLat0 / Sqrt(1 + (Pow(TanLat0, 2)))
-        SENlnW0 = ModXSGL.Sinh(Elips_e2 * ATanH(SENHo))
+        TanLat0 = TanLatConf
+        SENHo = Elips_e * TanLat0 / Sqrt(1 + (Pow(TanLat0, 2)))
+        SENlnW0 = ModXSGL.Sinh(Elips_e * ATanH(SENHo))
         ' Residual τ·√(1+σ²) − σ·√(1+τ²) − τ', which is zero at the solution.
-        TanW0 = TanLat0 * Sqrt(1 + Pow(SENlnW0, 2)) - SENlnW0 * Sqrt(1 + Pow(TanLat0, 2)) - LatRad
+        TanW0 = TanLat0 * Sqrt(1 + Pow(SENlnW0, 2)) - SENlnW0 * Sqrt(1 + Pow(TanLat0, 2)) - TanLatConf
         ' Derivative dτ'/dτ, used as the Newton divisor.
-        LatIter0 = (Sqrt((1 + Pow(SENlnW0, 2)) * (1 + Pow(TanLat0, 2))) - (SENlnW0 * TanLat0)) * (1 - Pow(Elips_e2, 2)) * Sqrt(1 + Pow(TanLat0, 2)) / (1 + ((1 - Pow(Elips_e2, 2)) * (Pow(TanLat0, 2))))
+        LatIter0 = (Sqrt((1 + Pow(SENlnW0, 2)) * (1 + Pow(TanLat0, 2))) - (SENlnW0 * TanLat0)) * (1 - Pow(Elips_e, 2)) * Sqrt(1 + Pow(TanLat0, 2)) / (1 + ((1 - Pow(Elips_e, 2)) * (Pow(TanLat0, 2))))
         TanLat1 = TanLat0 - (TanW0 / LatIter0)
-        SENHo = Elips_e2 * TanLat1 / Math.Sqrt(1 + (Math.Pow(TanLat1, 2)))
-        SENlnW1 = ModXSGL.Sinh(Elips_e2 * ATanH(SENHo))
-        TanW1 = TanLat1 * Sqrt(1 + Pow(SENlnW1, 2)) - SENlnW1 * Sqrt(1 + Pow(TanLat1, 2)) - LatRad
-        LatIter1 = (Sqrt((1 + Pow(SENlnW1, 2)) * (1 + Pow(TanLat1, 2))) - (SENlnW1 * TanLat1)) * (1 - Pow(Elips_e2, 2)) * Sqrt(1 + Pow(TanLat1, 2)) / (1 + ((1 - Pow(Elips_e2, 2)) * (Pow(TanLat1, 2))))
+        SENHo = Elips_e * TanLat1 / Math.Sqrt(1 + (Math.Pow(TanLat1, 2)))
+        SENlnW1 = ModXSGL.Sinh(Elips_e * ATanH(SENHo))
+        TanW1 = TanLat1 * Sqrt(1 + Pow(SENlnW1, 2)) - SENlnW1 * Sqrt(1 + Pow(TanLat1, 2)) - TanLatConf
+        LatIter1 = (Sqrt((1 + Pow(SENlnW1, 2)) * (1 + Pow(TanLat1, 2))) - (SENlnW1 * TanLat1)) * (1 - Pow(Elips_e, 2)) * Sqrt(1 + Pow(TanLat1, 2)) / (1 + ((1 - Pow(Elips_e, 2)) * (Pow(TanLat1, 2))))
 
 
         TanLat2 = TanLat1 - (TanW1 / LatIter1) 'loopei daki
-        SENHo = Elips_e2 * TanLat2 / Math.Sqrt(1 + (Math.Pow(TanLat2, 2)))
-        SENlnW2 = ModXSGL.Sinh(Elips_e2 * ATanH(SENHo))
-        TanW2 = TanLat2 * Sqrt(1 + Pow(SENlnW2, 2)) - SENlnW2 * Sqrt(1 + Pow(TanLat2, 2)) - LatRad
-        LatIter2 = (Sqrt((1 + Pow(SENlnW2, 2)) * (1 + Pow(TanLat2, 2))) - (SENlnW2 * TanLat2)) * (1 - Pow(Elips_e2, 2)) * Sqrt(1 + Pow(TanLat2, 2)) / (1 + ((1 - Pow(Elips_e2, 2)) * (Pow(TanLat2, 2))))
+        SENHo = Elips_e * TanLat2 / Math.Sqrt(1 + (Math.Pow(TanLat2, 2)))
+        SENlnW2 = ModXSGL.Sinh(Elips_e * ATanH(SENHo))
+        TanW2 = TanLat2 * Sqrt(1 + Pow(SENlnW2, 2)) - SENlnW2 * Sqrt(1 + Pow(TanLat2, 2)) - TanLatConf
+        LatIter2 = (Sqrt((1 + Pow(SENlnW2, 2)) * (1 + Pow(TanLat2, 2))) - (SENlnW2 * TanLat2)) * (1 - Pow(Elips_e, 2)) * Sqrt(1 + Pow(TanLat2, 2)) / (1 + ((1 - Pow(Elips_e, 2)) * (Pow(TanLat2, 2))))
         TanLat3 = TanLat2 - (TanW2 / LatIter2) 'loopei daki
-        SENHo = Elips_e2 * TanLat3 / Math.Sqrt(1 + (Math.Pow(TanLat3, 2)))
-        SENlnW3 = ModXSGL.Sinh(Elips_e2 * ATanH(SENHo))
-        TanW3 = TanLat3 * Sqrt(1 + Pow(SENlnW3, 2)) - SENlnW3 * Sqrt(1 + Pow(TanLat3, 2)) - LatRad
-        LatIter3 = (Sqrt((1 + Pow(SENlnW3, 2)) * (1 + Pow(TanLat3, 2))) - (SENlnW3 * TanLat3)) * (1 - Pow(Elips_e2, 2)) * Sqrt(1 + Pow(TanLat3, 2)) / (1 + ((1 - Pow(Elips_e2, 2)) * (Pow(TanLat3, 2))))
+        SENHo = Elips_e * TanLat3 / Math.Sqrt(1 + (Math.Pow(TanLat3, 2)))
+        SENlnW3 = ModXSGL.Sinh(Elips_e * ATanH(SENHo))
+        TanW3 = TanLat3 * Sqrt(1 + Pow(SENlnW3, 2)) - SENlnW3 * Sqrt(1 + Pow(TanLat3, 2)) - TanLatConf
+        LatIter3 = (Sqrt((1 + Pow(SENlnW3, 2)) * (1 + Pow(TanLat3, 2))) - (SENlnW3 * TanLat3)) * (1 - Pow(Elips_e, 2)) * Sqrt(1 + Pow(TanLat3, 2)) / (1 + ((1 - Pow(Elips_e, 2)) * (Pow(TanLat3, 2))))
         TanLat4 = TanLat3 - (TanW3 / LatIter3) 'loopei daki
-        SENHo = Elips_e2 * TanLat4 / Math.Sqrt(1 + (Math.Pow(TanLat4, 2)))
-        SENlnW4 = ModXSGL.Sinh(Elips_e2 * ATanH(SENHo))
-        TanW4 = TanLat4 * Sqrt(1 + Pow(SENlnW4, 2)) - SENlnW4 * Sqrt(1 + Pow(TanLat4, 2)) - LatRad
-        LatIter4 = (Sqrt((1 + Pow(SENlnW4, 2)) * (1 + Pow(TanLat4, 2))) - (SENlnW4 * TanLat4)) * (1 - Pow(Elips_e2, 2)) * Sqrt(1 + Pow(TanLat4, 2)) / (1 + ((1 - Pow(Elips_e2, 2)) * (Pow(TanLat4, 2))))
+        SENHo = Elips_e * TanLat4 / Math.Sqrt(1 + (Math.Pow(TanLat4, 2)))
+        SENlnW4 = ModXSGL.Sinh(Elips_e * ATanH(SENHo))
+        TanW4 = TanLat4 * Sqrt(1 + Pow(SENlnW4, 2)) - SENlnW4 * Sqrt(1 + Pow(TanLat4, 2)) - TanLatConf
+        LatIter4 = (Sqrt((1 + Pow(SENlnW4, 2)) * (1 + Pow(TanLat4, 2))) - (SENlnW4 * TanLat4)) * (1 - Pow(Elips_e, 2)) * Sqrt(1 + Pow(TanLat4, 2)) / (1 + ((1 - Pow(Elips_e, 2)) * (Pow(TanLat4, 2))))
         TanLat5 = TanLat4 - (TanW4 / LatIter4) 'loopei daki
-        SENHo = Elips_e2 * TanLat5 / Math.Sqrt(1 + (Math.Pow(TanLat5, 2)))
-        SENlnW5 = ModXSGL.Sinh(Elips_e2 * ATanH(SENHo))
-        TanW5 = TanLat5 * Sqrt(1 + Pow(SENlnW5, 2)) - SENlnW5 * Sqrt(1 + Pow(TanLat5, 2)) - LatRad
-        LatIter5 = (Sqrt((1 + Pow(SENlnW5, 2)) * (1 + Pow(TanLat5, 2))) - (SENlnW5 * TanLat5)) * (1 - Pow(Elips_e2, 2)) * Sqrt(1 + Pow(TanLat5, 2)) / (1 + ((1 - Pow(Elips_e2, 2)) * (Pow(TanLat5, 2))))
+        SENHo = Elips_e * TanLat5 / Math.Sqrt(1 + (Math.Pow(TanLat5, 2)))
+        SENlnW5 = ModXSGL.Sinh(Elips_e * ATanH(SENHo))
+        TanW5 = TanLat5 * Sqrt(1 + Pow(SENlnW5, 2)) - SENlnW5 * Sqrt(1 + Pow(TanLat5, 2)) - TanLatConf
+        LatIter5 = (Sqrt((1 + Pow(SENlnW5, 2)) * (1 + Pow(TanLat5, 2))) - (SENlnW5 * TanLat5)) * (1 - Pow(Elips_e, 2)) * Sqrt(1 + Pow(TanLat5, 2)) / (1 + ((1 - Pow(Elips_e, 2)) * (Pow(TanLat5, 2))))
         TanLat6 = TanLat5 - (TanW5 / LatIter5) 'loopei daki
-        SENHo = Elips_e2 * TanLat6 / Math.Sqrt(1 + (Math.Pow(TanLat6, 2)))
-        SENlnW6 = ModXSGL.Sinh(Elips_e2 * ATanH(SENHo))
-        TanW6 = TanLat6 * Sqrt(1 + Pow(SENlnW6, 2)) - SENlnW6 * Sqrt(1 + Pow(TanLat6, 2)) - LatRad
-        LatIter6 = (Sqrt((1 + Pow(SENlnW6, 2)) * (1 + Pow(TanLat6, 2))) - (SENlnW6 * TanLat6)) * (1 - Pow(Elips_e2, 2)) * Sqrt(1 + Pow(TanLat6, 2)) / (1 + ((1 - Pow(Elips_e2, 2)) * (Pow(TanLat6, 2))))
+        SENHo = Elips_e * TanLat6 / Math.Sqrt(1 + (Math.Pow(TanLat6, 2)))
+        SENlnW6 = ModXSGL.Sinh(Elips_e * ATanH(SENHo))
+        TanW6 = TanLat6 * Sqrt(1 + Pow(SENlnW6, 2)) - SENlnW6 * Sqrt(1 + Pow(TanLat6, 2)) - TanLatConf
+        LatIter6 = (Sqrt((1 + Pow(SENlnW6, 2)) * (1 + Pow(TanLat6, 2))) - (SENlnW6 * TanLat6)) * (1 - Pow(Elips_e, 2)) * Sqrt(1 + Pow(TanLat6, 2)) / (1 + ((1 - Pow(Elips_e, 2)) * (Pow(TanLat6, 2))))
         TanLat7 = TanLat6 - (TanW6 / LatIter6) 'loopei daki
 
         Dim LatDeg1, LatDeg2, LatDeg3, LatDeg4, LatDeg5, LatDeg6 As Double

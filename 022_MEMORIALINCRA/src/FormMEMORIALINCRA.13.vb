@@ -15,7 +15,6 @@ Partial Public Class FormMEMORIALINCRA
         A1 = VLACM 'local
         Dim B1 As Double
         B1 = VLOCM 'local
-        Dim C1 As Double
         Dim D1 As Double
         ' The combo value is negated, so a typed 51 becomes -51.
         D1 = -Val(ComboBox4.Text)
@@ -223,9 +222,8 @@ Partial Public Class FormMEMORIALINCRA
         ' The result is packed as a negative DD.MMSS value; for example, Q2 = 1.5 gives S2 = 1, U2
         ' = 30, V2 = 0 and X2 = -1.30.
         X2 = -(U2 / 100 + S2 + W2)
-        C1 = X2
 
-        VCM = Format(C1, "#00.000000")
+        VCM = Format(X2, "#00.000000")
         ' The text assumes a sign and two degree digits; -1.30 gives -01°30'00.00".
         VCM = Mid(VCM, 1, 3) + "°" + Mid(VCM, 5, 2) + "'" + Format((W2 * 10000), "00.00") + """ "
     End Sub
@@ -261,8 +259,6 @@ Partial Public Class FormMEMORIALINCRA
         Dim I As Integer
         Dim AA$, VERTICE$
         Dim Datu, Datup As Double
-        Dim CS As Double
-        Dim FAT As Double
         Dim DN As Integer
         PI = 3.14159265358979
 
@@ -458,10 +454,8 @@ Partial Public Class FormMEMORIALINCRA
         Next I
         ' Shoelace formula; Abs makes the vertex order irrelevant. For example, a 100 m square
         ' gives 10000 m² and 1 ha.
-        FAT = Abs(((SOMADX - SOMADY) / 2) / 1)
-        XAREALOCM2 = FAT.ToString("F5")
-        CS = Abs(((SOMADX - SOMADY) / 2) / 10000)
-        XAREALOCHA = CS.ToString("F5")
+        XAREALOCM2 = Abs(((SOMADX - SOMADY) / 2) / 1).ToString("F5")
+        XAREALOCHA = Abs(((SOMADX - SOMADY) / 2) / 10000).ToString("F5")
     End Sub
 
 End Class

@@ -299,20 +299,16 @@ Partial Public Class FormMEMORIALINCRA
     End Sub
     Private Sub CRTFTXT2()
         'Create a new instance of the RichTextBox control
-        Dim rtfTemp As String
-        Dim txtTemp As String
         Dim rtbTemp As New RichTextBox
         Dim saveTextFileContent As New StringBuilder
-        rtfTemp = XARQRTF
-        txtTemp = XARQTXT
         'Load Rtf content
-        rtbTemp.LoadFile(rtfTemp, RichTextBoxStreamType.RichText)
+        rtbTemp.LoadFile(XARQRTF, RichTextBoxStreamType.RichText)
         ' Append returns the builder, so Replace runs on the whole text. RichTextBox separates
         ' lines with LF only, and this turns them into CRLF for the plain text file.
         saveTextFileContent.Append(rtbTemp.Text).Replace(vbLf, vbCrLf)
         Try
             'Save the text to Plain Text file
-            Dim writeTextFile As New StreamWriter(txtTemp)
+            Dim writeTextFile As New StreamWriter(XARQTXT)
             writeTextFile.Write(saveTextFileContent.ToString)
             writeTextFile.Close()
             saveTextFileContent = Nothing

@@ -216,8 +216,7 @@ Partial Public Class FormMEMORIALINCRA
     End Sub
 
     Private Sub ComboBox7_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox7.SelectedIndexChanged
-        Dim I As Integer = ComboBox7.SelectedIndex
-        IDATUM = I
+        IDATUM = ComboBox7.SelectedIndex
         XDATUM = XLDATUM(IDATUM)
     End Sub
 

@@ -12,7 +12,7 @@ Imports Autodesk.AutoCAD.Runtime
 ''' </summary>
 Public Class FormPARCELAINCRA
 
-    Private Sub FormPARCELASIGEF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormPARCELAINCRA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         K_MICREG = Registry.CurrentUser.OpenSubKey(MICREG)
         If K_MICREG IsNot Nothing Then
             XCODIGOI = K_MICREG.GetValue("XCODIGOI", "").ToString
@@ -90,8 +90,7 @@ Public Class FormPARCELAINCRA
     End Sub
     Private Sub BTVISUALIZAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTVISUALIZAR.Click
         Dim XWEB As String = "https://sigef.incra.gov.br/geo/parcela/detalhe/" & XCODIGOI & "/"
-        Dim ENDERECO As String = XWEB
-        System.Diagnostics.Process.Start(ENDERECO)
+        System.Diagnostics.Process.Start(XWEB)
     End Sub
     Private Sub BTIMPORTAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTIMPORTAR.Click
         Me.Close()

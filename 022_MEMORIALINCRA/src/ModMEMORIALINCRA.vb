@@ -306,8 +306,7 @@ Module ModMEMORIALINCRA
     ''' 1234567.891 with DD = 2 gives "1.234.567,89", rounded.
     ''' </summary>
     Public Function CONVNUMMIL(ByVal VV As Double, ByVal DD As Integer) As String
-        Dim formattedValue As String = VV.ToString("N" & DD, System.Globalization.CultureInfo.CreateSpecificCulture("pt-BR"))
-        Return formattedValue
+        Return VV.ToString("N" & DD, System.Globalization.CultureInfo.CreateSpecificCulture("pt-BR"))
     End Function
     ''' <summary>
     ''' Val reads only a leading number with "." as the decimal point and returns 0 for empty text.
@@ -315,8 +314,7 @@ Module ModMEMORIALINCRA
     ''' "1.234,5" reads as 1.234 and gives "1,23".
     ''' </summary>
     Public Function CONVSTRMIL(ByVal VV As String, ByVal DD As Integer) As String
-        Dim formattedValue As String = CDbl(Val(VV)).ToString("N" & DD, System.Globalization.CultureInfo.CreateSpecificCulture("pt-BR"))
-        Return formattedValue
+        Return Val(VV).ToString("N" & DD, System.Globalization.CultureInfo.CreateSpecificCulture("pt-BR"))
     End Function
 
 End Module
