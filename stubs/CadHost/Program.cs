@@ -122,16 +122,15 @@ namespace CadHost
             MethodInfo method;
             if (!LispFunctions.TryGetValue(name, out method)) return "; error: no function definition: " + name.ToUpperInvariant();
             var api = method.GetCustomAttributes(false).First(a => a.GetType().Name == "LispFunctionAttribute").GetType().Assembly;
-            var typedValue = api.GetTypes().First(t => t.Name == "TypedValue");
+            var typedValueType = api.GetTypes().First(t => t.Name == "TypedValue");
             var buffer = Activator.CreateInstance(api.GetTypes().First(t => t.Name == "ResultBuffer"));
-            var add = buffer.GetType().GetMethod("Add", new[] { typedValue });
+            var add = buffer.GetType().GetMethod("Add", new[] { typedValueType });
             foreach (var arg in call.Skip(1))
             {
                 int code = arg is string ? 5005 : arg is short ? 5003 : 5001;
-                add.Invoke(buffer, new[] { Activator.CreateInstance(typedValue, code, arg) });
+                add.Invoke(buffer, new[] { Activator.CreateInstance(typedValueType, code, arg) });
             }
-            var result = method.Invoke(method.IsStatic ? null : Instance(method.DeclaringType), new[] { buffer });
-            return Format(result);
+            return Format(method.Invoke(method.IsStatic ? null : Instance(method.DeclaringType), new[] { buffer }));
         }
 
         // Prints what a LISP function returns: a ResultBuffer as a list (ListBegin/ListEnd nest), a string quoted.
