@@ -7,11 +7,11 @@ Imports Xunit
 Public Class FCDATUMTests
 
     Private ReadOnly fc As New ClassFCDATUM()
-    Private Shared Elevation, Servers As String
+    Private Shared ElevationUrl, Servers As String
 
     Shared Sub New()
-        Elevation = UseTestSettings(GetType(ClassFCDATUM))("URLALTITUDE") & "?locations=-46.6,-23.5&key=K"
-        Servers = New Uri(Elevation).GetLeftPart(UriPartial.Authority)
+        ElevationUrl = UseTestSettings(GetType(ClassFCDATUM))("URLALTITUDE") & "?locations=-46.6,-23.5&key=K"
+        Servers = New Uri(ElevationUrl).GetLeftPart(UriPartial.Authority)
     End Sub
 
     Private Function Run(f As Func(Of ResultBuffer, Object), ParamArray args() As Object) As Object()
@@ -124,13 +124,13 @@ Public Class FCDATUMTests
 
     <Fact>
     Public Sub FCDECLINA_returns_the_page_at_the_url()
-        Assert.Contains("<ElevationResponse>", CStr(Run(AddressOf fc.FCDECLINA, Elevation)(0)))
+        Assert.Contains("<ElevationResponse>", CStr(Run(AddressOf fc.FCDECLINA, ElevationUrl)(0)))
     End Sub
 
     <Fact>
     Public Sub FIMGIMP_downloads_the_url_to_the_file()
         Dim target = Path.Combine(Scratch(), "img.png")
-        Assert.Equal(target, Run(AddressOf fc.FIMGIMP, Elevation, target)(0))
+        Assert.Equal(target, Run(AddressOf fc.FIMGIMP, ElevationUrl, target)(0))
         Assert.Contains("<ElevationResponse>", File.ReadAllText(target))
     End Sub
 
