@@ -229,8 +229,8 @@ Public Function FCMEMOMOUMAPX(ByVal rbfArgs As ResultBuffer) As ResultBuffer
         Dim vMUNICIPIO As String
         Dim vUF As String
         Dim vAREA As String
-        Dim vNenhum As Integer
-        Dim vLINHA As Object
+        Dim sheetidx As Integer
+        Dim sheet As Object
         Dim nLINHA As Integer = 11
 
         vARQ = XARQ1
@@ -268,8 +268,8 @@ Public Function FCMEMOMOUMAPX(ByVal rbfArgs As ResultBuffer) As ResultBuffer
 
         ' The rest of field 0 must be an integer. It selects the zero-based sheet that receives
         ' the data rows.
-        vNenhum = Int(Mid(partes(0), 3))
-        vLINHA = oDoc.getSheets.getByIndex(vNenhum)
+        sheetidx = Int(Mid(partes(0), 3))
+        sheet = oDoc.getSheets.getByIndex(sheetidx)
         nLINHA = 11
         vDADOS.IsVisible = True
         vDADOS.IsActive = True
@@ -279,18 +279,18 @@ Public Function FCMEMOMOUMAPX(ByVal rbfArgs As ResultBuffer) As ResultBuffer
         Do Until EOF(1)
             linha = LineInput(1)
             partes = linha.Split(";")
-            vLINHA.getCellByPosition(0, nLINHA).SetString(partes(0))
-            vLINHA.getCellByPosition(1, nLINHA).SetString(partes(1))
-            vLINHA.getCellByPosition(2, nLINHA).SetString(partes(2))
-            vLINHA.getCellByPosition(3, nLINHA).SetString(partes(3))
-            vLINHA.getCellByPosition(4, nLINHA).SetString(partes(4))
-            vLINHA.getCellByPosition(5, nLINHA).SetString(partes(5))
-            vLINHA.getCellByPosition(6, nLINHA).SetString(partes(6))
-            vLINHA.getCellByPosition(7, nLINHA).SetString(partes(7))
-            vLINHA.getCellByPosition(8, nLINHA).SetString(partes(8))
-            vLINHA.getCellByPosition(9, nLINHA).SetString(partes(9))
-            vLINHA.getCellByPosition(10, nLINHA).SetString(partes(10))
-            vLINHA.getCellByPosition(11, nLINHA).SetString(partes(11))
+            sheet.getCellByPosition(0, nLINHA).SetString(partes(0))
+            sheet.getCellByPosition(1, nLINHA).SetString(partes(1))
+            sheet.getCellByPosition(2, nLINHA).SetString(partes(2))
+            sheet.getCellByPosition(3, nLINHA).SetString(partes(3))
+            sheet.getCellByPosition(4, nLINHA).SetString(partes(4))
+            sheet.getCellByPosition(5, nLINHA).SetString(partes(5))
+            sheet.getCellByPosition(6, nLINHA).SetString(partes(6))
+            sheet.getCellByPosition(7, nLINHA).SetString(partes(7))
+            sheet.getCellByPosition(8, nLINHA).SetString(partes(8))
+            sheet.getCellByPosition(9, nLINHA).SetString(partes(9))
+            sheet.getCellByPosition(10, nLINHA).SetString(partes(10))
+            sheet.getCellByPosition(11, nLINHA).SetString(partes(11))
 
             nLINHA = nLINHA + 1
         Loop
