@@ -159,11 +159,9 @@ Module ModMEMORIALINCRA
     ''' for decimals and carry no thousands separators.
     ''' </summary>
     Public Function CONVSTRMIL(ByVal VV As String, ByVal DD As Integer) As String
-        Dim V As Double
         ' Empty or non-numeric text gives 0, so the result is "0" followed by DD zeros, such as
         ' "0,00", and no error is raised.
-        V = Val(VV)
-        CONVSTRMIL = V.ToString("N" & DD, CultureInfo.CreateSpecificCulture("pt-BR"))
+        CONVSTRMIL = Val(VV).ToString("N" & DD, CultureInfo.CreateSpecificCulture("pt-BR"))
 
     End Function
 
