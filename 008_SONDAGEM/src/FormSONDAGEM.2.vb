@@ -127,7 +127,7 @@ Partial Friend Class FormSONDAGEM
 
         If (TXTDENU.Text <> "") Then
             ' A one-digit entry is padded, so "5" becomes "05".
-            TXTDENU.Text = Format$(TXTDENU.Text, "00")
+            TXTDENU.Text = Format$(Val(TXTDENU.Text), "00")
         End If
     End Sub
     Private Sub TXTDEST_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TXTDEST.TextChanged
@@ -285,6 +285,7 @@ Partial Friend Class FormSONDAGEM
         TXTTEXTO1.Text = ""
         TXTTEXTO2.Text = ""
         TXTTEXTO3.Text = ""
+        TXTTEXTO.Text = ""
         FLAGSALVAR = True
     End Sub
     Private Sub TXTPROF1S_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTPROF1S.LostFocus
