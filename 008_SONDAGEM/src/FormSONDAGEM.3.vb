@@ -602,6 +602,8 @@ Partial Friend Class FormSONDAGEM
             If FLAGSALVAR = True Then
                 If MsgBox("Deseja SALVAR ?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Aviso") = MsgBoxResult.Yes Then
                     CMDSALVARDADOS_Click(CMDSALVARDADOS, New System.EventArgs())
+                    ' A save that did not complete cancels drawing and keeps the form open.
+                    If FLAGSALVAR = True Then Exit Sub
                 Else
                     ' Declining the save cancels drawing and keeps the form open.
                     Exit Sub
