@@ -92,6 +92,7 @@ Public Class FormGERINS
             VNSERIE0 = PARM(0).Trim
             VUNAME = PARM(1).Trim
             VCNAME = PARM(2).Trim
+            If VCNAME.EndsWith("-X") Then VCNAME = VCNAME.Substring(0, VCNAME.Length - 2)
             RETCOD = 0
             Try
                 ' With fields A, B and C this gives {"nserie0": "A", "uname": "B", "cname": "C"}.
@@ -105,13 +106,16 @@ Public Class FormGERINS
                 req.ContentLength = postbytes.Length
                 req.ContentType = "application/json"
                 req.Method = "PUT"
-                Dim sendstream As IO.Stream = req.GetRequestStream()
-                sendstream.Write(postbytes, 0, postbytes.Length)
-                Dim receiveStream As IO.Stream = req.GetResponse.GetResponseStream()
-                Dim readStream As New IO.StreamReader(receiveStream)
-                Dim retorno As String = readStream.ReadToEnd
-                sendstream.Close()
-                readStream.Close()
+                Using sendstream As IO.Stream = req.GetRequestStream()
+                    sendstream.Write(postbytes, 0, postbytes.Length)
+                End Using
+                Dim retorno As String = ""
+                Using resp As WebResponse = req.GetResponse()
+                    Dim receiveStream As IO.Stream = resp.GetResponseStream()
+                    Dim readStream As New IO.StreamReader(receiveStream)
+                    retorno = readStream.ReadToEnd
+                    readStream.Close()
+                End Using
                 ' retorno is text compared with numbers. A reply of 0 means not found, and 1 means
                 ' deleted. A reply that is not numeric raises an error here and ends in the Catch
                 ' with "not deleted".
@@ -139,6 +143,7 @@ Public Class FormGERINS
                     ' Remove matches by text and drops only the first equal line.
                     LSTLISTAINS.Items.Remove(ITEMSEL)
                     LSTLISTAINS.ClearSelected()
+                    ITEMSEL = ""
                     ' Once the list is empty there is nothing left to remove, so the button is
                     ' disabled.
                     If LSTLISTAINS.Items.Count = 0 Then
@@ -178,10 +183,10 @@ Public Class FormGERINS
     End Sub
 
     ''' <summary>
-    ''' ITEMSEL changes only on a click that lands on an item, and it keeps its last value after the
-    ''' list is cleared of that item.
+    ''' ITEMSEL changes whenever an item becomes selected, by click or by keys, and it is cleared
+    ''' after that item is deleted.
     ''' </summary>
-    Private Sub LSTLISTAINS_Click(sender As Object, e As EventArgs) Handles LSTLISTAINS.Click
+    Private Sub LSTLISTAINS_Click(sender As Object, e As EventArgs) Handles LSTLISTAINS.Click, LSTLISTAINS.SelectedIndexChanged
         If LSTLISTAINS.SelectedItem IsNot Nothing Then
             ITEMSEL = LSTLISTAINS.SelectedItem.ToString
         End If
