@@ -237,7 +237,7 @@ Public Function FCMEMOMOUMAPX(ByVal rbfArgs As ResultBuffer) As ResultBuffer
         arquivo = XARQ2
 
 
-        ' There is no Try in this function, so any failure is raised to the LISP caller instead of
+        ' Failures are not caught in this function, so any failure is raised to the LISP caller instead of
         ' returning 0.
         oSM = CreateObject("com.sun.star.ServiceManager")
         oDP = oSM.createInstance("com.sun.star.frame.Desktop")
@@ -246,6 +246,7 @@ Public Function FCMEMOMOUMAPX(ByVal rbfArgs As ResultBuffer) As ResultBuffer
 
         'Open file for input
         FileOpen(1, arquivo, OpenMode.Input)
+        Try
         ' The first line is a header and is read before the loop. File number 1 is fixed, so it
         ' must not already be open.
         linha = LineInput(1)
@@ -294,7 +295,9 @@ Public Function FCMEMOMOUMAPX(ByVal rbfArgs As ResultBuffer) As ResultBuffer
 
             nLINHA = nLINHA + 1
         Loop
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
 
         ' store writes back to the file loaded from vARQ. The document is left open.
         oDoc.store()
