@@ -30,7 +30,7 @@ Public Class FormSOLICITA
         Dim VJSON As String
 
         ' Any failure here (timeout, HTTP error status, bad JSON, bad address) ends the whole
-        ' lookup and loop in the Catch, which only sets RETCOD to 0 and shows nothing.
+        ' lookup and loop in the Catch, which sets RETCOD to 0 and shows the error.
         Try
             '--------------------------------
             TXTCGC.Text = mascaraCNPJ_CPF(TXTCGC.Text)
@@ -77,6 +77,7 @@ Public Class FormSOLICITA
                     VVERSAO = row("versao")
                     VEMAIL = row("email")
                     VUF = row("uf")
+                    VCLIENTE = row("cliente")
                     ' The e-mail box forces lower case, so this compares the lowercase input with
                     ' the stored value. Each matching row sends its own mail.
                     If XEMAIL = VEMAIL Then
@@ -94,8 +95,10 @@ Public Class FormSOLICITA
                 MsgBox("NÃO ENCONTRADO NENHUM REGISTRO")
             End If
 
-        Catch
+        Catch ex As Exception
+            If response IsNot Nothing Then response.Close()
             RETCOD = 0
+            MsgBox("*** FALHA NA SOLICITAÇÃO ***" & vbNewLine & vbNewLine & ex.Message, vbCritical)
         End Try
 
     End Sub
@@ -118,7 +121,7 @@ Public Class FormSOLICITA
         VM = XSOFT & " " & VVERSAO & " - " & VNSERIE & " " & VTIPO & " * CHAVE VIRTUAL SOLICITADA"
         '-------------------------------------------------------------
         VA = ""
-        VA = VA & "<p class=MsoNormal><span style='margin-bottom:10.0pt'><span style='font-family:""Arial"",""sans-serif""'>*" & XSOFT & " " & XVERSAO & " - " & XNSERIE & " " & XTIPO & " >>> " & XCLIENTE & "-" & XUF & "<br><br></span>"
+        VA = VA & "<p class=MsoNormal><span style='margin-bottom:10.0pt'><span style='font-family:""Arial"",""sans-serif""'>*" & XSOFT & " " & VVERSAO & " - " & VNSERIE & " " & VTIPO & " >>> " & VCLIENTE & "-" & XUF & "<br><br></span>"
         VA = VA & "<br></p>"
         '-------------------------------------------------------------
         Dim VB As String
@@ -161,6 +164,9 @@ Public Class FormSOLICITA
         Catch
 
             MsgBox("*** EMAIL: " & XEMAIL & vbNewLine & "  NÃO FOI ENVIADO. ***", vbCritical)
+        Finally
+            client.Dispose()
+            message.Dispose()
         End Try
 
     End Sub
