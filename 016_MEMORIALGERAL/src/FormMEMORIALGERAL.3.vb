@@ -319,6 +319,7 @@ Partial Public Class FormMEMORIALGERAL
 		Dim A As Integer
 		Dim XIP As String
 		A = Me.ComboBox1.SelectedIndex
+		If A < 0 Then Exit Sub
 		' Keeps only the type letter of the chosen entry. For example, "V-Vertice" gives "V".
 		XIP = Mid(XLPONTO(A), 1, 1)
 		' Replaces just the first character of the point name. For example, "M12" with type P
@@ -335,6 +336,7 @@ Partial Public Class FormMEMORIALGERAL
 	Private Sub ComboBox2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox2.TextChanged
 		Dim A As Integer
 		A = Me.ComboBox2.SelectedIndex
+		If A < 0 Then Exit Sub
 		' ComboBox2's items must be in the same order as SituationTexts, since its SelectedIndex
 		' indexes the array directly.
 		TXTSITUACAO.Text = SituationTexts(A)
