@@ -227,7 +227,7 @@ Public Class ClassMEMORIALINCRA
     End Function
 
     ''' <summary>
-    ''' Fills the spreadsheet template from a semicolon-separated text file. There is no Try, so any
+    ''' Fills the spreadsheet template from a semicolon-separated text file. Errors are not caught, so any
     ''' failure reaches the LISP caller.
     ''' </summary>
     <LispFunction("FCODSVB")> Function FCODSVB(ByVal rbfArgs As ResultBuffer) As ResultBuffer
@@ -261,6 +261,7 @@ Public Class ClassMEMORIALINCRA
         Dim XLOTE As Integer
         ' File number 1 is fixed, so it must not already be open elsewhere.
         FileOpen(1, Arquivo2, OpenMode.Input)
+        Try
         Texto = LineInput(1)
         CampoVolta = Texto.Split(";")
         XDYN = oDoc.getSheets.getByIndex(0)
@@ -314,7 +315,9 @@ Public Class ClassMEMORIALINCRA
             XDFD.getCellByPosition(11, i).SetString(CampoVolta(11))
             i = i + 1
         Loop
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
         ' Saves over the template file that was loaded.
         oDoc.store()
         '
