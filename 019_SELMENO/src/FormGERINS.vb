@@ -91,7 +91,8 @@ Public Class FormGERINS
 
     Private Sub BTREMOVE_Click(sender As Object, e As EventArgs) Handles BTREMOVE.Click
 
-        ' ITEMSEL is set only by clicking a list row, so it is empty until the user picks one.
+        ' ITEMSEL is set when a list row is picked, by click or by keys, so it is empty until the
+        ' user picks one.
         If ITEMSEL = "" Then
             Exit Sub
         End If
@@ -148,16 +149,18 @@ Public Class FormGERINS
                 request.ContentType = "application/json"
                 request.Method = "PUT"
                 ' The body has to be written before GetResponse, which sends the request.
-                Dim strmis As IO.Stream = request.GetRequestStream()
-                strmis.Write(BUFFER1, 0, BUFFER1.Length)
+                Using strmis As IO.Stream = request.GetRequestStream()
+                    strmis.Write(BUFFER1, 0, BUFFER1.Length)
+                End Using
 
-                Dim strm As IO.Stream = request.GetResponse.GetResponseStream
-                Dim sr As New IO.StreamReader(strm)
+                Using resp As Net.WebResponse = request.GetResponse
+                    Dim strm As IO.Stream = resp.GetResponseStream
+                    Dim sr As New IO.StreamReader(strm)
 
-                'Resposta lida
-                JSRESPO = sr.ReadToEnd
-                strmis.Close()
-                sr.Close()
+                    'Resposta lida
+                    JSRESPO = sr.ReadToEnd
+                    sr.Close()
+                End Using
 
                 Select XIDI
                     Case "BR"
@@ -195,13 +198,15 @@ Public Class FormGERINS
                     End Select
                     ' This removes the first list entry whose text equals ITEMSEL.
                     Me.LSTLISTAINS.Items.Remove(ITEMSEL)
+                    ITEMSEL = ""
                     Me.LSTLISTAINS.ClearSelected()
                     If Me.LSTLISTAINS.Items.Count = 0 Then
                         Me.BTREMOVE.Enabled = False
                     End If
                 End If
 
-            Catch
+            Catch ex As Exception
+                If TypeOf ex Is Net.WebException AndAlso CType(ex, Net.WebException).Response IsNot Nothing Then CType(ex, Net.WebException).Response.Close()
                 Select XIDI
                     Case "BR"
                         MsgBox("NÃO DELETADO")
@@ -234,7 +239,7 @@ Public Class FormGERINS
     End Sub
 
     Dim ITEMSEL As String = ""
-    Private Sub LSTLISTAINS_Click(sender As Object, e As EventArgs) Handles LSTLISTAINS.Click
+    Private Sub LSTLISTAINS_Click(sender As Object, e As EventArgs) Handles LSTLISTAINS.Click, LSTLISTAINS.SelectedIndexChanged
         If LSTLISTAINS.SelectedItem IsNot Nothing Then
             ITEMSEL = LSTLISTAINS.SelectedItem.ToString
         End If
