@@ -232,6 +232,7 @@ Partial Public Class FormMEMORIAL
 
     Private Sub ComboBox1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox1.TextChanged
         Dim xindex As Short = ComboBox1.SelectedIndex
+        If xindex < 0 Then Exit Sub
         ' Only the first letter of the chosen type is kept and replaces the first character of the
         ' current point name, e.g. picking "V-Vertice" turns "P12" into "V12".
         Dim xst$ = Mid(XLPONTO(xindex), 1, 1)
@@ -248,6 +249,7 @@ Partial Public Class FormMEMORIAL
 
     Private Sub ComboBox2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboBox2.TextChanged
         Dim xindex As Short = ComboBox2.SelectedIndex
+        If xindex < 0 Then Exit Sub
         ' The selected index goes straight into _situationTexts, so this combo's items must
         ' stay in the same order as that array.
         TXTSITUACAO.Text = _situationTexts(xindex)
@@ -257,6 +259,7 @@ Partial Public Class FormMEMORIAL
 
 
         Dim xindex As Short = ComboBox33.SelectedIndex
+        If xindex < 0 Then Exit Sub
         ' The selected index of ComboBox33 goes straight into XLCONFROX, so its items must stay in
         ' the same order as that array.
         TXTCONFRONTANTE.Text = XLCONFROX(xindex)
