@@ -352,7 +352,7 @@ Partial Public Class FormMEMORIAL
 		OpenFileDialog1.FileName = NOMEARQ
 		OpenFileDialog1.DefaultExt = "MEM"
 		OpenFileDialog1.Filter = "Arquivo de Memorial (*.MEM) |*.MEM"
-		OpenFileDialog1.ShowDialog()
+		If OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 		NOMEARQ = OpenFileDialog1.FileName
 		Me.Text = NOMEARQ
 		VSXMEARQ = NOMEARQ
@@ -389,7 +389,7 @@ Partial Public Class FormMEMORIAL
 			SaveFileDialog1.FileName = NOMEARQ
 		End If
 
-		SaveFileDialog1.ShowDialog()
+		If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
 		NOMEARQ = SaveFileDialog1.FileName
 		Me.Text = NOMEARQ
