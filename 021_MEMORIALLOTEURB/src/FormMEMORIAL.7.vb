@@ -136,12 +136,12 @@ Partial Public Class FormMEMORIAL
             VF1 = Int(LONO)
         End If
         VF2 = (LONO - VF1) * 100
-        If Int(VF2) < 0 Then
+        If Int(VF2) < 0 AndAlso Int(VF2) <> VF2 Then
             VF3 = Int(VF2 + 1) / 60
             VLONNRZ = VF1 + VF3 + (VF2 - (1 + Int(VF2))) * 100 / 3600
         Else
             VF3 = Int(VF2) / 60
-            VLONNRZ = VF1 + VF3 + (Int(VF2) - VF2) * 100 / 3600
+            VLONNRZ = VF1 + VF3 + (VF2 - Int(VF2)) * 100 / 3600
         End If
         VL13 = 0.234375 * VZ4 + 0.41015625 * VZ6 + 0.538330078125 * VZ8 + 0.63446044921875 * VZ10
         VL12 = 0.068359375 * VZ6 + 0.15380859375 * VZ8 + 0.23792266845703125 * VZ10
@@ -153,12 +153,12 @@ Partial Public Class FormMEMORIAL
             VF4 = Int(LATO)
         End If
         VF5 = (LATO - VF4) * 100
-        If Int(VF5) < 0 Then
+        If Int(VF5) < 0 AndAlso Int(VF5) <> VF5 Then
             VF6 = Int(VF5 + 1) / 60
             VLATNRZG = VF4 + VF6 + (VF5 - (1 + Int(VF5))) * 100 / 3600
         Else
             VF6 = Int(VF5) / 60
-            VLATNRZG = VF4 + VF6 + (Int(VF5) - VF5) * 100 / 3600
+            VLATNRZG = VF4 + VF6 + (VF5 - Int(VF5)) * 100 / 3600
         End If
         ' Repeats the VLONNRZ conversion on the same input, so VLONNRORIG equals VLONNRZ.
         If LONO < 0 Then
@@ -167,12 +167,12 @@ Partial Public Class FormMEMORIAL
             VF7 = Int(LONO)
         End If
         VF8 = (LONO - VF7) * 100
-        If Int(VF8) < 0 Then
+        If Int(VF8) < 0 AndAlso Int(VF8) <> VF8 Then
             VF9 = Int(VF8 + 1) / 60
             VLONNRORIG = VF7 + VF9 + (VF8 - (1 + Int(VF8))) * 100 / 3600
         Else
             VF9 = Int(VF8) / 60
-            VLONNRORIG = VF7 + VF9 + (Int(VF8) - VF8) * 100 / 3600
+            VLONNRORIG = VF7 + VF9 + (VF8 - Int(VF8)) * 100 / 3600
         End If
         'RAIO DE CURVATURA PRIMEIRO VERTICAL
         RAIOV1 = lado1 / Math.Sqrt(1 - VZ2 * Math.Sin(VLATNRZG * _piValue / 180) ^ 2)
@@ -190,15 +190,15 @@ Partial Public Class FormMEMORIAL
             VF10 = Int(LATO)
         End If
         VF11 = (LATO - VF10) * 100
-        If Int(VF11) < 0 Then
+        If Int(VF11) < 0 AndAlso Int(VF11) <> VF11 Then
             VF12 = Int(VF11 + 1) / 60
             VLATRO = VF10 + VF12 + (VF11 - (1 + Int(VF11))) * 100 / 3600
         Else
             VF12 = Int(VF11) / 60
-            VLATRO = VF10 + VF12 + (Int(VF11) - VF11) * 100 / 3600
+            VLATRO = VF10 + VF12 + (VF11 - Int(VF11)) * 100 / 3600
         End If
         CONVER3 = 5.5245825495862E-22 * RAIOV1 * Math.Sin(RADIANOS(VLATNRZG * Math.Sign(VLATNRZG))) * Math.Cos(RADIANOS(VLATNRZG * Math.Sign(VLATNRZG))) ^ 3 / 24 * (5 - Math.Tan(RADIANOS(VLATNRZG * Math.Sign(VLATNRZG))) ^ 2 + 9 * VZQUADR2 * Math.Cos(RADIANOS(VLATNRZG * Math.Sign(VLATNRZG))) ^ 2 + 4 * VZQUADR2 ^ 2 * Math.Cos(RADIANOS(VLATNRZG * Math.Sign(VLATNRZG))) ^ 4) * 0.9996 * 1.0E+16 * ((VLONNRZ - LC) * 3600 * 0.0001 * Math.Sign((VLONNRZ - LC) * 3600 * 0.0001)) ^ 4
-        CONVER4 = 1.29852166793243E-32 * RAIOV1 * (Math.Sin(RADIANOS(VLATRO * Math.Sign(VLATRO))) * (Math.Cos(RADIANOS(VLATRO * Math.Sign(VLATRO))) ^ 5 / 720) * (61 - 58 * Math.Tan(RADIANOS(VLATRO * Math.Sign(VLATRO))) ^ 2 + Math.Tan(RADIANOS(VLATRO * Math.Sign(VLATRO))) ^ 4 + 270 * VZQUADR2 * Math.Cos(VLATRO * Math.Sign(VLATRO)) ^ 2 - 330 * VZQUADR2 * Math.Sin(VLATRO * Math.Sign(VLATRO)) ^ 2) * 0.9996 * 1.0E+24) * (0.0001 * (LC * Math.Sign(LC) - VLONNRORIG * Math.Sign(VLONNRORIG)) * 3600 * Math.Sign(0.0001 * (VLONNRORIG * Math.Sign(LC) - LC * Math.Sign(VLONNRORIG)) * 3600)) ^ 6
+        CONVER4 = 1.29852166793243E-32 * RAIOV1 * (Math.Sin(RADIANOS(VLATRO * Math.Sign(VLATRO))) * (Math.Cos(RADIANOS(VLATRO * Math.Sign(VLATRO))) ^ 5 / 720) * (61 - 58 * Math.Tan(RADIANOS(VLATRO * Math.Sign(VLATRO))) ^ 2 + Math.Tan(RADIANOS(VLATRO * Math.Sign(VLATRO))) ^ 4 + 270 * VZQUADR2 * Math.Cos(RADIANOS(VLATRO * Math.Sign(VLATRO))) ^ 2 - 330 * VZQUADR2 * Math.Sin(RADIANOS(VLATRO * Math.Sign(VLATRO))) ^ 2) * 0.9996 * 1.0E+24) * (0.0001 * (LC * Math.Sign(LC) - VLONNRORIG * Math.Sign(VLONNRORIG)) * 3600 * Math.Sign(0.0001 * (VLONNRORIG * Math.Sign(LC) - LC * Math.Sign(VLONNRORIG)) * 3600)) ^ 6
         '**********CONVERGENCIA DO MERID.
         CONVERG = CONVER1 + CONVER2 + CONVER3 + CONVER4
         Dim FI1, VB4, VB6, VB8, VB10, VDM As Double
