@@ -636,6 +636,9 @@ Partial Public Class FORMBD
                 ClearResponsavelTecnicoId()
                 ClearResponsavelTecnicoFields()
         End Select
+        DisableDelete()
+        DisableEdit()
+        DisableSave()
     End Sub
 
     ' Excluir Imovel
