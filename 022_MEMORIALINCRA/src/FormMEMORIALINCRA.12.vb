@@ -234,6 +234,14 @@ Partial Public Class FormMEMORIALINCRA
         ' Format follows the current culture, and this Replace makes the seconds use a comma
         ' either way.
         VLO2 = Replace(VLO2, ".", ",")
+        If Val(VLO2) >= 60 Then
+            VLO2 = Replace(VLO2, "6", "0", 1, 1)
+            VLO1 = Format(Val(VLO1) + 1, "00")
+            If VLO1 = "60" Then
+                VLO1 = "00"
+                VLO0 = Val(VLO0) + 1
+            End If
+        End If
         ' The W label and the minus sign in VLODEC are fixed text; only the magnitude of
         ' LongitudeCM reaches the digits.
         VLO = VLO0 & "°" & VLO1 & "'" & VLO2 & Chr(34) & " W"
@@ -261,6 +269,14 @@ Partial Public Class FormMEMORIALINCRA
         If NCDG = 12 Then VLA2 = Format(Math.Abs((((VCOORD - Fix(VCOORD)) * 60) - Fix(((VCOORD - Fix(VCOORD)) * 60))) * 60), "00.000000000000")
 
         VLA2 = Replace(VLA2, ".", ",")
+        If Val(VLA2) >= 60 Then
+            VLA2 = Replace(VLA2, "6", "0", 1, 1)
+            VLA1 = Format(Val(VLA1) + 1, "00")
+            If VLA1 = "60" Then
+                VLA1 = "00"
+                VLA0 = Val(VLA0) + 1
+            End If
+        End If
         ' The hemisphere label is the ComboBox3 text exactly as selected.
         VLA = VLA0 & "°" & VLA1 & "'" & VLA2 & Chr(34) & " " & ComboBox3.Text
 
@@ -274,11 +290,11 @@ Partial Public Class FormMEMORIALINCRA
     End Sub
 
     ''' <summary>
-    ''' Inverse hyperbolic tangent, ½·ln((1+v)/(1−v)), written with 1/value. Callers pass
+    ''' Inverse hyperbolic tangent, ½·ln((1+v)/(1−v)). Callers pass
     ''' e·sin(latitude), whose magnitude stays below e and so inside (−1, 1).
     ''' </summary>
     Function ATanH(ByVal value As Double) As Double
-        Return (Log((1 / value + 1) / (1 / value - 1))) / 2
+        Return (Log((1 + value) / (1 - value))) / 2
     End Function
 
 End Class
