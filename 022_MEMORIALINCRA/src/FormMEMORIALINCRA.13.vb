@@ -84,12 +84,12 @@ Partial Public Class FormMEMORIALINCRA
         ' The fractional part times 100 holds minutes and seconds; for example, 45.3020 gives J1 =
         ' 30.20 and L1 = 0.5.
         J1 = (B1 - I1) * 100
-        If (Int(J1) < 0) Then
+        If (Int(J1) < 0 AndAlso Int(J1) <> J1) Then
             L1 = Int(J1 + 1) / 60
             O1 = I1 + L1 + ((J1 - (1 + Int(J1))) * 100 / 3600)
         Else
             L1 = Int(J1) / 60
-            O1 = I1 + L1 + ((Int(J1) - J1) * 100 / 3600)
+            O1 = I1 + L1 + ((J1 - Int(J1)) * 100 / 3600)
         End If
 
         DatumM12 = 0.234375 * ExcB4 + 0.41015625 * ExcB6 + 0.538330078125 * ExcB8 + 0.63446044921875 * ExcB10
@@ -105,12 +105,12 @@ Partial Public Class FormMEMORIALINCRA
         End If
         R1 = (A1 - Q1) * 100
 
-        If (Int(R1) < 0) Then
+        If (Int(R1) < 0 AndAlso Int(R1) <> R1) Then
             M1 = Int(R1 + 1) / 60
             P1 = Q1 + M1 + ((R1 - (1 + Int(R1))) * 100 / 3600)
         Else
             M1 = Int(R1) / 60
-            P1 = Q1 + M1 + ((Int(R1) - R1) * 100 / 3600)
+            P1 = Q1 + M1 + ((R1 - Int(R1)) * 100 / 3600)
         End If
 
         Dim XJA1, XJB1, XJA1INTEIRO, XJA1DECIMAL As Double 'instuction 
@@ -120,12 +120,12 @@ Partial Public Class FormMEMORIALINCRA
             XJA1INTEIRO = Int(B1)
         End If
         XJA1DECIMAL = (B1 - XJA1INTEIRO) * 100
-        If (Int(XJA1DECIMAL)) < 0 Then
+        If (Int(XJA1DECIMAL)) < 0 AndAlso Int(XJA1DECIMAL) <> XJA1DECIMAL Then
             XJA1 = Int(XJA1DECIMAL + 1) / 60
             XJB1 = XJA1INTEIRO + XJA1 + ((XJA1DECIMAL - (1 + Int(XJA1DECIMAL))) * 100) / 3600
         Else
             XJA1 = Int(XJA1DECIMAL) / 60
-            XJB1 = XJA1INTEIRO + XJA1 + ((Int(XJA1DECIMAL) - XJA1DECIMAL) * 100) / 3600
+            XJB1 = XJA1INTEIRO + XJA1 + ((XJA1DECIMAL - Int(XJA1DECIMAL)) * 100) / 3600
         End If
 
         Dim Ni As Double
@@ -149,16 +149,16 @@ Partial Public Class FormMEMORIALINCRA
             XPA1INTEIRO = Int(A1)
         End If
         XPA1DECIMAL = (A1 - XPA1INTEIRO) * 100
-        If (Int(XPA1DECIMAL)) < 0 Then
+        If (Int(XPA1DECIMAL)) < 0 AndAlso Int(XPA1DECIMAL) <> XPA1DECIMAL Then
             XPA1 = Int(XPA1DECIMAL + 1) / 60
             XPB1 = XPA1INTEIRO + XPA1 + ((XPA1DECIMAL - (1 + Int(XPA1DECIMAL))) * 100 / 3600)
         Else
             XPA1 = Int(XPA1DECIMAL) / 60
-            XPB1 = XPA1INTEIRO + XPA1 + ((Int(XPA1DECIMAL) - XPA1DECIMAL) * 100 / 3600)
+            XPB1 = XPA1INTEIRO + XPA1 + ((XPA1DECIMAL - Int(XPA1DECIMAL)) * 100 / 3600)
         End If
 
         XJC12 = 5.5245825495862E-22 * Ni * Sin(RADIANOS(P1 * Sign(P1))) * Cos(RADIANOS(P1 * Sign(P1))) ^ 3 / 24 * (5 - Tan(RADIANOS(P1 * Sign(P1))) ^ 2 + 9 * EN2 * Cos(RADIANOS(P1 * Sign(P1))) ^ 2 + 4 * EN2 ^ 2 * Cos(RADIANOS(P1 * Sign(P1))) ^ 4) * 0.9996 * 1.0E+16 * ((O1 - D1) * 3600 * 0.0001 * Sign((O1 - D1) * 3600 * 0.0001)) ^ 4 'instruction
-        XJC31 = 1.29852166793243E-32 * Ni * (Sin(RADIANOS(XPB1 * Sign(XPB1))) * (Cos(RADIANOS(XPB1 * Sign(XPB1))) ^ 5 / 720) * (61 - 58 * Tan(RADIANOS(XPB1 * Sign(XPB1))) ^ 2 + Tan(RADIANOS(XPB1 * Sign(XPB1))) ^ 4 + 270 * EN2 * Cos(XPB1 * Sign(XPB1)) ^ 2 - 330 * EN2 * Sin(XPB1 * Sign(XPB1)) ^ 2) * 0.9996 * 1.0E+24) * (0.0001 * (D1 * Sign(D1) - XJB1 * Sign(XJB1)) * 3600 * Sign(0.0001 * (XJB1 * Sign(D1) - D1 * Sign(XJB1)) * 3600)) ^ 6
+        XJC31 = 1.29852166793243E-32 * Ni * (Sin(RADIANOS(XPB1 * Sign(XPB1))) * (Cos(RADIANOS(XPB1 * Sign(XPB1))) ^ 5 / 720) * (61 - 58 * Tan(RADIANOS(XPB1 * Sign(XPB1))) ^ 2 + Tan(RADIANOS(XPB1 * Sign(XPB1))) ^ 4 + 270 * EN2 * Cos(RADIANOS(XPB1 * Sign(XPB1))) ^ 2 - 330 * EN2 * Sin(RADIANOS(XPB1 * Sign(XPB1))) ^ 2) * 0.9996 * 1.0E+24) * (0.0001 * (D1 * Sign(D1) - XJB1 * Sign(XJB1)) * 3600 * Sign(0.0001 * (XJB1 * Sign(D1) - D1 * Sign(XJB1)) * 3600)) ^ 6
         XJC32 = XJC1 + XJC2 + XJC12 + XJC31
         ' Dividing by metres per radian gives a first estimate of latitude, in radians, from the
         ' summed northing terms.
