@@ -312,11 +312,20 @@ Partial Public Class FormMEMORIALINCRA
             writeTextFile.Write(saveTextFileContent.ToString)
             writeTextFile.Close()
             saveTextFileContent = Nothing
-        Catch
+        Catch ex As System.Exception
+            MsgBox("Erro ao gravar arquivo texto: " & ex.Message)
         End Try
 
     End Sub
     Private Sub CMDABRIRDADOS_Click(eventSender As System.Object, eventArgs As System.EventArgs) Handles CMDABRIRDADOS.Click
+        OpenFileDialog1.CheckFileExists = True
+        OpenFileDialog1.ReadOnlyChecked = True
+        OpenFileDialog1.Title = "Selecione Arquivo de Memorial INCRA.."
+        ' The dialog starts at the current file.
+        OpenFileDialog1.FileName = XARQM
+        OpenFileDialog1.DefaultExt = "MEM"
+        OpenFileDialog1.Filter = "Arquivo de Memorial INCRA (*.MEM) |*.MEM"
+        If OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         ' XTIPO is set to 1 before the current settings are saved.
         XTIPO = 1
         Call GR_VAR_REGX()
@@ -332,15 +341,6 @@ Partial Public Class FormMEMORIALINCRA
             End If
         Next
         K_MEMREG.Close()
-        OpenFileDialog1.CheckFileExists = True
-        OpenFileDialog1.ReadOnlyChecked = True
-        OpenFileDialog1.Title = "Selecione Arquivo de Memorial INCRA.."
-        ' Cancelling the dialog leaves FileName at this preset, so LER_DADOSX then reads the
-        ' previous file again.
-        OpenFileDialog1.FileName = XARQM
-        OpenFileDialog1.DefaultExt = "MEM"
-        OpenFileDialog1.Filter = "Arquivo de Memorial INCRA (*.MEM) |*.MEM"
-        OpenFileDialog1.ShowDialog()
         XARQM = OpenFileDialog1.FileName
         Me.Text = "MEMORIAL INCRA * " & XARQM
         Call LER_DADOSX()
