@@ -181,7 +181,7 @@ Partial Public Class FormMEMORIALINCRA
 
             For I = 0 To XNPT - 1
                 If XNPT > 500 Then
-                    ed.WriteMessage(vbCrLf & "GR-REG>>> " + I.ToString + "-" + X22)
+                    ed.WriteMessage(vbCrLf & "GR-REG>>> " + I.ToString + "-" + XPONTO(I))
                 End If
                 K_MEMREG.SetValue("X21" + I.ToString, XVERTICE(I), RegistryValueKind.String)
                 K_MEMREG.SetValue("X22" + I.ToString, XPONTO(I), RegistryValueKind.String)
