@@ -68,10 +68,11 @@ Public Class FormPARCELASIGEF
             startInfo.Arguments = ARGQ(XCODIGO) & " " & ARGQ(CPF) & " " & ARGQ(SENHA)
             ' "runas" asks for elevation, and refusing it throws into the Catch.
             startInfo.Verb = "runas"
-            Dim myProcess As Process = Process.Start(startInfo)
-            ' Blocks the form until the helper ends, because the helper writes the CSV files
-            ' checked below.
-            myProcess.WaitForExit()
+            Using myProcess As Process = Process.Start(startInfo)
+                ' Blocks the form until the helper ends, because the helper writes the CSV files
+                ' checked below.
+                myProcess.WaitForExit()
+            End Using
 
             Dim XFLAQ1 As String = XDRV & "SIGEF\" & XCODIGO & "-informa.csv"
             Dim XFLAQ2 As String = XDRV & "SIGEF\" & XCODIGO & "-vertices.csv"
