@@ -248,6 +248,14 @@ Partial Public Class FormMEMORIALGERAL
         If NCDG = 12 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000000")
         ' This forces a comma decimal mark whatever the current culture; "45.00" becomes "45,00".
         SEGUNDOSLO = Replace(SEGUNDOSLO, ".", ",")
+        If Val(SEGUNDOSLO) >= 60 Then
+            SEGUNDOSLO = Replace(SEGUNDOSLO, "6", "0", 1, 1)
+            MINUTOSLO = CStr(Val(MINUTOSLO) + 1)
+            If MINUTOSLO = "60" Then
+                MINUTOSLO = "0"
+                GRAUSLO = CStr(Val(GRAUSLO) + 1)
+            End If
+        End If
 
         ' The W suffix and leading minus are fixed, so this text assumes a point west of
         ' Greenwich. The numeric Longitude keeps its own sign.
@@ -275,6 +283,14 @@ Partial Public Class FormMEMORIALGERAL
         If NCDG = 11 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000000")
         If NCDG = 12 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000000")
         SEGUNDOSLA = Replace(SEGUNDOSLA, ".", ",")
+        If Val(SEGUNDOSLA) >= 60 Then
+            SEGUNDOSLA = Replace(SEGUNDOSLA, "6", "0", 1, 1)
+            MINUTOSLA = CStr(Val(MINUTOSLA) + 1)
+            If MINUTOSLA = "60" Then
+                MINUTOSLA = "0"
+                GRAUSLA = CStr(Val(GRAUSLA) + 1)
+            End If
+        End If
 
         _latitude = GRAUSLA & "°" & MINUTOSLA & "'" & SEGUNDOSLA & """ " & ComboBox3.Text
 
@@ -289,11 +305,11 @@ Partial Public Class FormMEMORIALGERAL
 
     End Sub
     ''' <summary>
-    ''' Returns half of log((1/value + 1) / (1/value - 1)). For a nonzero value between -1 and 1
-    ''' this equals the inverse hyperbolic tangent.
+    ''' Returns half of log((1 + value) / (1 - value)), the inverse hyperbolic tangent of a value
+    ''' between -1 and 1.
     ''' </summary>
     Public Function ATanH(ByVal value As Double) As Double
-        Return Math.Log((1 / value + 1) / (1 / value - 1)) / 2
+        Return Math.Log((1 + value) / (1 - value)) / 2
     End Function
     ''' <summary>
     ''' Series conversion that always treats the point as southern and takes the central meridian
