@@ -236,12 +236,12 @@ Partial Public Class FormMEMORIALGERAL
             K1G = Int(LON)
         End If
         K2 = (LON - K1G) * 100
-        If Int(K2) < 0 Then
+        If Int(K2) < 0 AndAlso Int(K2) <> K2 Then
             K3 = Int(K2 + 1) / 60
             K4 = K1G + K3 + (K2 - (1 + Int(K2))) * 100 / 3600
         Else
             K3 = Int(K2) / 60
-            K4 = K1G + K3 + (Int(K2) - K2) * 100 / 3600
+            K4 = K1G + K3 + (K2 - Int(K2)) * 100 / 3600
         End If
 
         CC = 0.234375 * EX4 + 0.41015625 * EX6 + 0.538330078125 * EX8 + 0.63446044921875 * EX10
@@ -255,12 +255,12 @@ Partial Public Class FormMEMORIALGERAL
             FI0G = Int(LAT)
         End If
         FI1 = (LAT - FI0G) * 100
-        If Int(FI1) < 0 Then
+        If Int(FI1) < 0 AndAlso Int(FI1) <> FI1 Then
             FI2 = Int(FI1 + 1) / 60
             FI = FI0G + FI2 + (FI1 - (1 + Int(FI1))) * 100 / 3600
         Else
             FI2 = Int(FI1) / 60
-            FI = FI0G + FI2 + (Int(FI1) - FI1) * 100 / 3600
+            FI = FI0G + FI2 + (FI1 - Int(FI1)) * 100 / 3600
         End If
 
         Dim C4C, C5C, CONV, CONVA, CONVG, CONVM0, CONVM, CONVS, CONVS1, CONV7, FIB0G, FIB1, FIB2, FIB, DY1, DY2, DY3, DX1, DX2, DY4, DX3, DYT, DXT, VLOC01G As Double
@@ -271,12 +271,12 @@ Partial Public Class FormMEMORIALGERAL
         End If
         Dim VLOC0440G As Double = (LON - VLOC01G) * 100
         Dim kk1G, kk2G As Double
-        If Int(VLOC0440G) < 0 Then
+        If Int(VLOC0440G) < 0 AndAlso Int(VLOC0440G) <> VLOC0440G Then
             kk1G = Int(VLOC0440G + 1) / 60
             kk2G = VLOC01G + kk1G + (VLOC0440G - (1 + Int(VLOC0440G))) * 100 / 3600
         Else
             kk1G = Int(VLOC0440G) / 60
-            kk2G = VLOC01G + kk1G + (Int(VLOC0440G) - VLOC0440G) * 100 / 3600
+            kk2G = VLOC01G + kk1G + (VLOC0440G - Int(VLOC0440G)) * 100 / 3600
         End If
 
         Dim NRAIO As Double = RA / Math.Sqrt(1 - E1Q * Math.Sin(FI * Pi / 180) ^ 2)
@@ -293,16 +293,16 @@ Partial Public Class FormMEMORIALGERAL
             FIB0G = Int(LAT)
         End If
         FIB1 = (LAT - FIB0G) * 100
-        If Int(FIB1) < 0 Then
+        If Int(FIB1) < 0 AndAlso Int(FIB1) <> FIB1 Then
             FIB2 = Int(FIB1 + 1) / 60
             FIB = FIB0G + FIB2 + (FIB1 - (1 + Int(FIB1))) * 100 / 3600
         Else
             FIB2 = Int(FIB1) / 60
-            FIB = FIB0G + FIB2 + (Int(FIB1) - FIB1) * 100 / 3600
+            FIB = FIB0G + FIB2 + (FIB1 - Int(FIB1)) * 100 / 3600
         End If
 
         DY3 = 5.5245825495862E-22 * NRAIO * Math.Sin(RADIANOS(FI * Math.Sign(FI))) * Math.Cos(RADIANOS(FI * Math.Sign(FI))) ^ 3 / 24 * (5 - Math.Tan(RADIANOS(FI * Math.Sign(FI))) ^ 2 + 9 * E2Q * Math.Cos(RADIANOS(FI * Math.Sign(FI))) ^ 2 + 4 * E2Q ^ 2 * Math.Cos(RADIANOS(FI * Math.Sign(FI))) ^ 4) * 0.9996 * 1.0E+16 * ((K4 - XM0) * 3600 * 0.0001 * Math.Sign((K4 - XM0) * 3600 * 0.0001)) ^ 4
-        DY4 = 1.29852166793243E-32 * NRAIO * (Math.Sin(RADIANOS(FIB * Math.Sign(FIB))) * (Math.Cos(RADIANOS(FIB * Math.Sign(FIB))) ^ 5 / 720) * (61 - 58 * Math.Tan(RADIANOS(FIB * Math.Sign(FIB))) ^ 2 + Math.Tan(RADIANOS(FIB * Math.Sign(FIB))) ^ 4 + 270 * E2Q * Math.Cos(FIB * Math.Sign(FIB)) ^ 2 - 330 * E2Q * Math.Sin(FIB * Math.Sign(FIB)) ^ 2) * 0.9996 * 1.0E+24) * (0.0001 * (XM0 * Math.Sign(XM0) - kk2G * Math.Sign(kk2G)) * 3600 * Math.Sign(0.0001 * (kk2G * Math.Sign(XM0) - XM0 * Math.Sign(kk2G)) * 3600)) ^ 6
+        DY4 = 1.29852166793243E-32 * NRAIO * (Math.Sin(RADIANOS(FIB * Math.Sign(FIB))) * (Math.Cos(RADIANOS(FIB * Math.Sign(FIB))) ^ 5 / 720) * (61 - 58 * Math.Tan(RADIANOS(FIB * Math.Sign(FIB))) ^ 2 + Math.Tan(RADIANOS(FIB * Math.Sign(FIB))) ^ 4 + 270 * E2Q * Math.Cos(RADIANOS(FIB * Math.Sign(FIB))) ^ 2 - 330 * E2Q * Math.Sin(RADIANOS(FIB * Math.Sign(FIB))) ^ 2) * 0.9996 * 1.0E+24) * (0.0001 * (XM0 * Math.Sign(XM0) - kk2G * Math.Sign(kk2G)) * 3600 * Math.Sign(0.0001 * (kk2G * Math.Sign(XM0) - XM0 * Math.Sign(kk2G)) * 3600)) ^ 6
         DYT = DY1 + DY2 + DY3 + DY4
         ' First guess, in radians, for the latitude whose meridian arc matches DYT. DER and the Q
         ' and R series refine it, and FIF = FI1R + DFI.
