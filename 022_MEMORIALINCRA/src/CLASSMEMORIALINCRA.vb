@@ -226,12 +226,13 @@ Public Class ClassMEMORIALINCRA
         Dim oServiceManager As Object
         Dim oDesktop As Object
         Dim oDoc As Object
-        ' COM is late-bound and nothing here is in a Try, so a missing LibreOffice or a bad file
+        ' COM is late-bound and nothing here is caught, so a missing LibreOffice or a bad file
         ' raises into CAD.
         oServiceManager = CreateObject("com.sun.star.ServiceManager")
         oDesktop = oServiceManager.createInstance("com.sun.star.frame.Desktop")
         oDoc = oDesktop.loadComponentFromURL("file:///" & Replace(arquivo, "\", "/"), "_blank", 0, args3)
         FileOpen(1, arquivoi, OpenMode.Input)
+        Try
         Dim linha As String
         linha = LineInput(1)
         Dim partes() As String
@@ -273,7 +274,9 @@ Public Class ClassMEMORIALINCRA
             sheet.getCellByPosition(11, pr).SetString(partes(11))
             pr = pr + 1
         End While
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
         ' Saves over the loaded file; the document is left open.
         oDoc.store()
         XRETCOD = 1  'RETORNO CORRETO
