@@ -66,9 +66,10 @@ Public Class FormPARCELAINCRA
         ' The runas verb asks for elevation through the shell. If the user refuses, Process.Start
         ' throws.
         PH.Verb = "runas"
-        Dim PROC As Process = Process.Start(PH)
-        ' Blocks the UI thread until the tool exits, so the dialog does not respond meanwhile.
-        PROC.WaitForExit()
+        Using PROC As Process = Process.Start(PH)
+            ' Blocks the UI thread until the tool exits, so the dialog does not respond meanwhile.
+            PROC.WaitForExit()
+        End Using
         Dim XARQCSV As String = XDRV & "INCRA\" & XCODIGOI & ".csv"
 
         If My.Computer.FileSystem.FileExists(XARQCSV) Then

@@ -18,8 +18,9 @@ Public Class FormPARCELASIGEFCSV
             startInfo.FileName = XFLAQ1
             startInfo.Arguments = XCODIGO
             startInfo.Verb = "runas"
-            Dim myProcess As Process = Process.Start(startInfo)
-            myProcess.WaitForExit()
+            Using myProcess As Process = Process.Start(startInfo)
+                myProcess.WaitForExit()
+            End Using
             Dim XFLAQ2 As String = XDRV & "SIGEF\" & XCODIGO & "-informa.csv"
             Dim XFLAQ3 As String = XDRV & "SIGEF\" & XCODIGO & "-vertices.csv"
             Dim XFLAQ4 As String = XDRV & "SIGEF\" & XCODIGO & "-limites.csv"
