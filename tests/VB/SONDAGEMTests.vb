@@ -7,8 +7,8 @@ Public Class SONDAGEMTests
 
     ' The caller's hand-off before the command: USERS2 the reference file, USERS4 the exchange file
     ' (line 1 the name, line 2 the action digit and the report path).
-    Private Sub Run(act As Action(Of FormSONDAGEM), Optional nome As String = "EMPRESA")
-        IO.File.WriteAllLines(Pasta & "/troca.dat", {nome, "0" & Pasta & "/rel.txt"})
+    Private Sub Run(act As Action(Of FormSONDAGEM), Optional nome As String = "EMPRESA", Optional relatorio As String = "/rel.txt")
+        IO.File.WriteAllLines(Pasta & "/troca.dat", {nome, "0" & If(relatorio = "", "", Pasta & relatorio)})
         If Not IO.File.Exists(Pasta & "/ref.txt") Then IO.File.WriteAllText(Pasta & "/ref.txt", "")
         Teigha.ApplicationServices.Core.Application.SetSystemVariable("USERS2", Pasta & "/ref.txt")
         Teigha.ApplicationServices.Core.Application.SetSystemVariable("USERS4", Pasta & "/troca.dat")
@@ -19,13 +19,14 @@ Public Class SONDAGEMTests
         Return IO.File.ReadAllLines(Pasta & "/troca.dat")(1)
     End Function
 
-    ' Clicks b, answering each message box or file dialog it opens (Yes, OK, Open).
-    Private Shared Sub Click(b As Button)
+    ' Clicks b, answering each message box or file dialog it opens (by default Yes, OK, Open).
+    Private Shared Sub Click(b As Button, ParamArray answers As String())
+        If answers.Length = 0 Then answers = {"Yes", "OK", "Open"}
         Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler t.Tick,
             Sub()
                 For Each f In Application.OpenForms.OfType(Of Form).Where(Function(x) TypeOf x IsNot FormSONDAGEM).ToArray()
-                    f.Controls.OfType(Of Button).FirstOrDefault(Function(x) {"Yes", "OK", "Open"}.Contains(x.Text))?.PerformClick()
+                    f.Controls.OfType(Of Button).FirstOrDefault(Function(x) answers.Contains(x.Text))?.PerformClick()
                 Next
             End Sub
         t.Start()
@@ -172,6 +173,26 @@ Public Class SONDAGEMTests
     Public Sub Video_and_exit_hand_their_action_code(button As String, code As String)
         Run(Sub(f) CType(f.Controls.Find(button, True)(0), Button).PerformClick())
         Assert.Equal(code & Pasta & "/rel.txt", Troca())
+    End Sub
+
+    <Fact>
+    Public Sub Draw_stays_open_when_its_save_is_cancelled()
+        Run(Sub(f)
+                Preenche(f)
+                Click(f.CMDDESENHAR, "Yes", "Cancel", "OK")
+                Assert.True(f.Visible)
+            End Sub, relatorio:="")
+        Assert.Equal("0", Troca())
+    End Sub
+
+    <Fact>
+    Public Sub A_one_digit_drawing_number_is_padded()
+        Run(Sub(f)
+                f.TXTDENU.Focus()
+                f.TXTDENU.Text = "5"
+                f.TXTDEST.Focus()
+                Assert.Equal("05", f.TXTDENU.Text)
+            End Sub)
     End Sub
 
     <Fact>
