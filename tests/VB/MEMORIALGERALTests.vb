@@ -99,6 +99,18 @@ Public Class MEMORIALGERALTests
     End Sub
 
     <Fact>
+    Public Sub Text_typed_into_the_type_and_situation_pickers_changes_nothing()
+        Seed()
+        Run(Sub(f)
+                f.LBPONTOS.SelectedIndex = 2
+                f.ComboBox1.Text = "X"
+                f.ComboBox2.Text = "X"
+                Assert.Equal("M-03", f.TXTPONTO.Text)
+                Assert.Equal("", f.TXTSITUACAO.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Saved_memorial_opens_again_with_the_same_fields()
         Dim mem = IO.Path.Combine(Scratch(), "A.MEM")
         IO.File.WriteAllText(mem, "")

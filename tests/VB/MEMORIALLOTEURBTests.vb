@@ -87,6 +87,27 @@ Public Class MEMORIALLOTEURBTests
     End Sub
 
     <Fact>
+    Public Sub Text_typed_into_the_pickers_changes_nothing()
+        Prepare()
+        Open(Sub(f)
+                 f.LBPONTOS.SelectedIndex = 1
+                 f.ComboBox1.Text = "X"
+                 f.ComboBox2.Text = "X"
+                 f.ComboBox33.Text = "X"
+                 Assert.Equal("P1", f.TXTPONTO.Text)
+                 Assert.Equal("", f.TXTSITUACAO.Text & f.TXTCONFRONTANTE.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Cancelled_save_writes_no_file()
+        Dim file = IO.Path.Combine(Scratch(), "L2.MEM")
+        Prepare("VSXMEARQ", file)
+        Open(Sub(f) Press(f.CMDSALVARDADOS, "Cancel"))
+        Assert.False(IO.File.Exists(file))
+    End Sub
+
+    <Fact>
     Public Sub Save_then_open_brings_the_data_back()
         Dim file = IO.Path.Combine(Scratch(), "L1.MEM")
         Prepare("VSXMEARQ", file, "VSXIMOVEL", "LOTE 1")
