@@ -83,6 +83,10 @@ Public Class MEMORIALINCRALispTests
                 wb.Workbook.Sheets.Append(New Sheet With {.Id = wb.GetIdOfPart(ws), .SheetId = CUInt(i), .Name = "S" & i})
             Next
         End Using
+        ' A short data line fails the call but leaves file number 1 closed for the next one.
+        IO.File.WriteAllLines(xdrv & "d.txt", {"FL1;NM:Sitio;MUN:Itu;COD:123;ARE:4,5", "P1;a"})
+        IO.File.Copy(xlsx, xdrv & "m0.xlsx")
+        Assert.ThrowsAny(Of Exception)(Sub() Run(AddressOf cm.FCODSVB, xdrv & "m0.xlsx", xdrv & "d.txt"))
         IO.File.WriteAllLines(xdrv & "d.txt", {"FL1;NM:Sitio;MUN:Itu;COD:123;ARE:4,5", "P1;a;b;c;d;e;f;g;h;i;j;LAST"})
         Assert.Equal(1S, Run(AddressOf cm.FCODSVB, xlsx, xdrv & "d.txt")(0))
         Using d = SpreadsheetDocument.Open(xlsx, False)

@@ -349,6 +349,7 @@ Public Class MEMORIALINCRATests
                                      C(Of ListBox)(bd, "LBXIM").SelectedItem = name & "B"
                                      C(Of Button)(bd, "BTNEXCLUIR").PerformClick()
                                      Assert.False(Listed(bd, name & "B"))
+                                     Assert.False(C(Of Button)(bd, "BTNEXCLUIR").Enabled Or C(Of Button)(bd, "BTNEDITAR").Enabled)
                                  End Sub))
     End Sub
 
