@@ -244,6 +244,13 @@ Public Class MEMORIALINCRATests
     End Sub
 
     <Fact>
+    Public Sub Seconds_that_round_to_60_carry_into_the_minutes()
+        Seed("X200", String.Join(";", {"1", "INCRM0001", "100", "", "", "", "336625.13", "7400218.87", "", "Conf 0"}.Concat(Enumerable.Repeat("1", 22))) & ";*")
+        Run(Sub(f) f.CMDQUADROANALITICO.PerformClick())
+        Assert.Equal("23°30'00,000"" S", Field(0, 11))
+    End Sub
+
+    <Fact>
     Public Sub Analytic_tables_store_local_plane_values()
         Seed("X19", 0)
         Run(Sub(f) f.CMDQUADROANALITICO.PerformClick())
