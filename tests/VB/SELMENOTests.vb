@@ -102,6 +102,21 @@ Public Class SELMENOTests
     End Sub
 
     <Fact>
+    Public Sub FormGERINS_removes_the_row_picked_with_the_keys()
+        WithDialog(Of SELMENO.FormGERINS)(Sub() L(AddressOf S.VALNEROFTPGERINS, "T123456A", "BR"),
+            Sub(f)
+                Dim lst = CType(C(f, "LSTLISTAINS"), ListBox)
+                lst.Items.AddRange({"T123456A * ana * PC1", "T123456A * ana * PC2"})
+                lst.SelectedIndex = 0
+                GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lst, {EventArgs.Empty})
+                lst.SelectedIndex = 1
+                C(f, "BTREMOVE").Enabled = True
+                CType(C(f, "BTREMOVE"), Button).PerformClick()
+            End Sub)
+        Assert.Equal("PC2", VCNAME)
+    End Sub
+
+    <Fact>
     Public Sub TESTEAPI_shows_the_server_reply()
         Answering(AddressOf S.NewCmdATESTEAPI)
         Assert.Equal({"{}"}, Messages)
