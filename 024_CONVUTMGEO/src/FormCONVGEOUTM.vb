@@ -817,6 +817,14 @@ Partial Public Class FormCONVGEOUTM
         XGMSG = Abs(Fix(XGMS))
         XGMSM = Abs(Fix((XGMS - Fix(XGMS)) * 60))
         XGMSS = Format(Abs(((XGMS - Fix(XGMS)) * 60 - Fix((XGMS - Fix(XGMS)) * 60)) * 60), "00.000")
+        If Val(XGMSS) >= 60 Then
+            XGMSS = Replace(XGMSS, "6", "0", 1, 1)
+            XGMSM = CStr(Val(XGMSM) + 1)
+            If XGMSM = "60" Then
+                XGMSM = "0"
+                XGMSG = CStr(Val(XGMSG) + 1)
+            End If
+        End If
         VVCM = SINALCM & XGMSG & "°" & XGMSM & "'" & XGMSS & """ "
         RTCONV.Text = RTCONV.Text & "--------------------" & vbCrLf
         RTCONV.Text = RTCONV.Text & "Convergência Meridiana = " & VVCM & vbCrLf
