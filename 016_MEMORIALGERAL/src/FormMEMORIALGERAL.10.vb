@@ -248,14 +248,7 @@ Partial Public Class FormMEMORIALGERAL
         If NCDG = 12 Then SEGUNDOSLO = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000000")
         ' This forces a comma decimal mark whatever the current culture; "45.00" becomes "45,00".
         SEGUNDOSLO = Replace(SEGUNDOSLO, ".", ",")
-        If Val(SEGUNDOSLO) >= 60 Then
-            SEGUNDOSLO = Replace(SEGUNDOSLO, "6", "0", 1, 1)
-            MINUTOSLO = CStr(Val(MINUTOSLO) + 1)
-            If MINUTOSLO = "60" Then
-                MINUTOSLO = "0"
-                GRAUSLO = CStr(Val(GRAUSLO) + 1)
-            End If
-        End If
+        CarrySeconds(GRAUSLO, MINUTOSLO, SEGUNDOSLO)
 
         ' The W suffix and leading minus are fixed, so this text assumes a point west of
         ' Greenwich. The numeric Longitude keeps its own sign.
@@ -283,14 +276,7 @@ Partial Public Class FormMEMORIALGERAL
         If NCDG = 11 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.00000000000")
         If NCDG = 12 Then SEGUNDOSLA = Format(Math.Abs(((VALOR - Fix(VALOR)) * 60 - Fix((VALOR - Fix(VALOR)) * 60)) * 60), "00.000000000000")
         SEGUNDOSLA = Replace(SEGUNDOSLA, ".", ",")
-        If Val(SEGUNDOSLA) >= 60 Then
-            SEGUNDOSLA = Replace(SEGUNDOSLA, "6", "0", 1, 1)
-            MINUTOSLA = CStr(Val(MINUTOSLA) + 1)
-            If MINUTOSLA = "60" Then
-                MINUTOSLA = "0"
-                GRAUSLA = CStr(Val(GRAUSLA) + 1)
-            End If
-        End If
+        CarrySeconds(GRAUSLA, MINUTOSLA, SEGUNDOSLA)
 
         _latitude = GRAUSLA & "°" & MINUTOSLA & "'" & SEGUNDOSLA & """ " & ComboBox3.Text
 
@@ -311,6 +297,19 @@ Partial Public Class FormMEMORIALGERAL
     Public Function ATanH(ByVal value As Double) As Double
         Return Math.Log((1 + value) / (1 - value)) / 2
     End Function
+    ''' <summary>
+    ''' Seconds that rounded up to 60 become 0 and carry one minute; 60 minutes carry one degree.
+    ''' </summary>
+    Private Sub CarrySeconds(ByRef degrees As String, ByRef minutes As String, ByRef seconds As String)
+        If Val(seconds) >= 60 Then
+            seconds = Replace(seconds, "6", "0", 1, 1)
+            minutes = CStr(Val(minutes) + 1)
+            If minutes = "60" Then
+                minutes = "0"
+                degrees = CStr(Val(degrees) + 1)
+            End If
+        End If
+    End Sub
     ''' <summary>
     ''' Series conversion that always treats the point as southern and takes the central meridian
     ''' from CentralMeridian.

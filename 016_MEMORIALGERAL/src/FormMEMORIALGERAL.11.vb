@@ -96,14 +96,7 @@ Partial Public Class FormMEMORIALGERAL
         VSGRAU = CStr(Math.Abs(Fix(VZ)))
         VSMIN = CStr(Math.Abs(Fix((VZ - Fix(VZ)) * 60)))
         VSSEG = Format(Math.Abs(((VZ - Fix(VZ)) * 60 - Fix((VZ - Fix(VZ)) * 60)) * 60), "00.000")
-        If Val(VSSEG) >= 60 Then
-            VSSEG = Replace(VSSEG, "6", "0", 1, 1)
-            VSMIN = CStr(Val(VSMIN) + 1)
-            If VSMIN = "60" Then
-                VSMIN = "0"
-                VSGRAU = CStr(Val(VSGRAU) + 1)
-            End If
-        End If
+        CarrySeconds(VSGRAU, VSMIN, VSSEG)
         ' For -0.598° this gives -0°35'52.800" with a trailing space; minutes are not zero-padded
         ' here.
         VCM = ASENOUTM & VSGRAU & "°" & VSMIN & "'" & VSSEG & """" & " "

@@ -234,14 +234,7 @@ Partial Public Class FormMEMORIALINCRA
         ' Format follows the current culture, and this Replace makes the seconds use a comma
         ' either way.
         VLO2 = Replace(VLO2, ".", ",")
-        If Val(VLO2) >= 60 Then
-            VLO2 = Replace(VLO2, "6", "0", 1, 1)
-            VLO1 = Format(Val(VLO1) + 1, "00")
-            If VLO1 = "60" Then
-                VLO1 = "00"
-                VLO0 = Val(VLO0) + 1
-            End If
-        End If
+        CarrySeconds(VLO0, VLO1, VLO2)
         ' The W label and the minus sign in VLODEC are fixed text; only the magnitude of
         ' LongitudeCM reaches the digits.
         VLO = VLO0 & "°" & VLO1 & "'" & VLO2 & Chr(34) & " W"
@@ -269,14 +262,7 @@ Partial Public Class FormMEMORIALINCRA
         If NCDG = 12 Then VLA2 = Format(Math.Abs((((VCOORD - Fix(VCOORD)) * 60) - Fix(((VCOORD - Fix(VCOORD)) * 60))) * 60), "00.000000000000")
 
         VLA2 = Replace(VLA2, ".", ",")
-        If Val(VLA2) >= 60 Then
-            VLA2 = Replace(VLA2, "6", "0", 1, 1)
-            VLA1 = Format(Val(VLA1) + 1, "00")
-            If VLA1 = "60" Then
-                VLA1 = "00"
-                VLA0 = Val(VLA0) + 1
-            End If
-        End If
+        CarrySeconds(VLA0, VLA1, VLA2)
         ' The hemisphere label is the ComboBox3 text exactly as selected.
         VLA = VLA0 & "°" & VLA1 & "'" & VLA2 & Chr(34) & " " & ComboBox3.Text
 
@@ -296,5 +282,19 @@ Partial Public Class FormMEMORIALINCRA
     Function ATanH(ByVal value As Double) As Double
         Return (Log((1 + value) / (1 - value))) / 2
     End Function
+
+    ''' <summary>
+    ''' Seconds that rounded up to 60 become 0 and carry one minute; 60 minutes carry one degree.
+    ''' </summary>
+    Private Sub CarrySeconds(ByRef degrees As String, ByRef minutes As String, ByRef seconds As String)
+        If Val(seconds) >= 60 Then
+            seconds = Replace(seconds, "6", "0", 1, 1)
+            minutes = Format(Val(minutes) + 1, "00")
+            If minutes = "60" Then
+                minutes = "00"
+                degrees = Val(degrees) + 1
+            End If
+        End If
+    End Sub
 
 End Class
