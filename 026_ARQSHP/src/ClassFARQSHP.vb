@@ -35,6 +35,7 @@ Public Class ClassFARQSHP
         Dim VCX As String
         Dim VCY As String
         Dim VCZ As String
+        Dim RET As String = "OK"
 
         ' The first Lisp argument carries the shapefile path.
         Pln = CType(If(auxa Is Nothing, (New TypedValue), auxa), TypedValue).Value
@@ -102,6 +103,8 @@ Public Class ClassFARQSHP
                 shape.MoveNext()
             Next
         Catch ex As Exception
+            RET = "ERRO"
+            ed.WriteMessage(vbCrLf + "* ERRO;" + ex.Message)
         End Try
 
         ' The Catch lets these run after any failure inside the Try, so the listing file is still
@@ -109,7 +112,7 @@ Public Class ClassFARQSHP
         shape.Dispose()
         FileClose(1)
 
-        Return "OK"
+        Return RET
 
     End Function
 
@@ -130,6 +133,7 @@ Public Class ClassFARQSHP
         ' The new shapefile is written beside the text file under the same base name.
         oSarq_imp = Mid(Pln, 1, Len(Pln) - 4) + ".SHP"
         FileOpen(3, Pln, OpenMode.Input)
+        Try
         linha = LineInput(3)
         ' The first line holds one marker character and then the type name, e.g. "*shpPolygon"
         ' gives "shpPolygon"; Option Compare Text makes the match case-insensitive.
@@ -146,6 +150,7 @@ Public Class ClassFARQSHP
                 shapedest.OpenShape(oSarq_imp, ArcShapeFileDLL.ShapeFiles.eNew.neNew, ArcShapeFileDLL.ShapeFiles.eShapeType.shpPoint)
             Case Else
                 MsgBox("ERRO")
+                Return "ERRO"
         End Select
 
         Dim cam As ArcShapeFileDLL.ShapeField
@@ -177,7 +182,9 @@ Public Class ClassFARQSHP
         shapedest.CreateShape()
         shapedest = Nothing
 
-        FileClose(3)
+        Finally
+            FileClose(3)
+        End Try
 
         MsgBox(oSarq_imp & vbCrLf & vbCrLf & "CRIADO COM SUCESSO!", vbOKOnly)
 
@@ -202,6 +209,7 @@ Public Class ClassFARQSHP
         Dim shape As New ArcShapeFileDLL.ShapeFiles
 
         FileOpen(3, Pln, OpenMode.Input)
+        Try
         linha = LineInput(3)
         shapeTypeName = Mid(linha, 2)
 
@@ -220,6 +228,7 @@ Public Class ClassFARQSHP
                 shape.OpenShape(oSarq_imp, ArcShapeFileDLL.ShapeFiles.eNew.neNew, ArcShapeFileDLL.ShapeFiles.eShapeType.shpPointZ)
             Case Else
                 MsgBox("ERRO")
+                Return "ERRO"
         End Select
 
         Dim cam As ArcShapeFileDLL.ShapeField
@@ -259,7 +268,9 @@ Public Class ClassFARQSHP
 
         shape = Nothing
 
-        FileClose(3)
+        Finally
+            FileClose(3)
+        End Try
 
         MsgBox(oSarq_imp & vbCrLf & vbCrLf & "CRIADO COM SUCESSO!", vbOKOnly)
 

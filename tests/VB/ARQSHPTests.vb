@@ -7,11 +7,12 @@ Public Class ARQSHPTests
 
     Private ReadOnly shp As New ClassFARQSHP()
     Private ReadOnly dir As String = Scratch()
+    Private Returned As Object()
 
     ' Runs a function on a text file of the given lines (fixed columns: name 1-10, X 11-30, Y 31-50, Z 51-70).
     Private Function Export(f As Func(Of ResultBuffer, String), ParamArray lines() As String) As String
         File.WriteAllLines(Path.Combine(dir, "a.txt"), lines)
-        Answering(Sub() Lisp(Of ResultBuffer, TypedValue)(f, Path.Combine(dir, "a.txt")))
+        Answering(Sub() Returned = Lisp(Of ResultBuffer, TypedValue)(f, Path.Combine(dir, "a.txt")))
         Return Path.Combine(dir, "a.shp")
     End Function
 
@@ -44,6 +45,24 @@ Public Class ARQSHPTests
         Dim shpFile = Export(AddressOf shp.FSHPEXP, "*shpPolygon", Row("A", "0", "0"), Row("B", "10", "0"), Row("C", "10", "10"), Row("D", "0", "10"))
         Assert.Equal({"* SHAPE TIPO;shpPolygon", "* REGISTROS;1", "*** 00001;0;0;0;01", "*** 00002;0;10;0;01",
                       "*** 00003;10;10;0;01", "*** 00004;10;0;0;01", "*** 00005;0;0;0;01"}, Import(shpFile))
+    End Sub
+
+    <Fact>
+    Public Sub FSHPIMP_reports_a_shapefile_it_cannot_read()
+        Assert.Equal({"ERRO"}, Lisp(Of ResultBuffer, TypedValue)(AddressOf shp.FSHPIMP, Path.Combine(dir, "none.shp")))
+    End Sub
+
+    ' An unknown type or a block without its closing "**" fails the call, and the text file is closed for the next one.
+    <Fact>
+    Public Sub A_failed_export_leaves_the_next_one_working()
+        Export(AddressOf shp.FSHPEXP, "*shpMultiPatch", Row("A", "0", "0"))
+        Assert.Equal({"ERRO"}, Returned)
+        Assert.Equal({"ERRO"}, Messages)
+        Export(AddressOf shp.FSHPEXPX, "*shpCircle", Row("A", "0", "0"), "**")
+        Assert.Equal({"ERRO"}, Returned)
+        Assert.ThrowsAny(Of Exception)(Sub() Export(AddressOf shp.FSHPEXPX, "*shpPoint", Row("P1", "1", "2")))
+        Dim shpFile = Export(AddressOf shp.FSHPEXPX, "*shpPoint", Row("P1", "1", "2"), "**")
+        Assert.Equal({"*** 00001;1;2;0;01"}, Import(shpFile).Skip(2))
     End Sub
 
 End Class
