@@ -151,6 +151,12 @@ Partial Friend Class FormSONDAGEM
     End Sub
     Private Sub CMDOKM_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CMDOKM.Click
         FLAGINS = True
+        ' The indexes are read from the boxes themselves. A box left empty, as the add and delete
+        ' below leave them (index -1), counts as its first item, NENHUM.
+        ILM1 = Math.Max(ComboBox1.SelectedIndex, 0)
+        ILM2 = Math.Max(ComboBox2.SelectedIndex, 0)
+        ILM3 = Math.Max(ComboBox3.SelectedIndex, 0)
+        ILM4 = Math.Max(ComboBox4.SelectedIndex, 0)
         If (NM > 0) Then
             For I = 1 To NM
                 ' Matching is on the exact depth text. It works because TXTPROF1S is reformatted
@@ -240,10 +246,10 @@ Partial Friend Class FormSONDAGEM
         TXTPROF1S.Focus()
         TXTPROF1S.Text = ""
         TXTPROF2S.Text = ""
-        ComboBox1.Text = ""
-        ComboBox2.Text = ""
-        ComboBox3.Text = ""
-        ComboBox4.Text = ""
+        ComboBox1.SelectedIndex = -1
+        ComboBox2.SelectedIndex = -1
+        ComboBox3.SelectedIndex = -1
+        ComboBox4.SelectedIndex = -1
         TXTTEXTO1.Text = ""
         TXTTEXTO2.Text = ""
         TXTTEXTO3.Text = ""
@@ -278,10 +284,10 @@ Partial Friend Class FormSONDAGEM
         TXTPROF1S.Focus()
         TXTPROF1S.Text = ""
         TXTPROF2S.Text = ""
-        ComboBox1.Text = ""
-        ComboBox2.Text = ""
-        ComboBox3.Text = ""
-        ComboBox4.Text = ""
+        ComboBox1.SelectedIndex = -1
+        ComboBox2.SelectedIndex = -1
+        ComboBox3.SelectedIndex = -1
+        ComboBox4.SelectedIndex = -1
         TXTTEXTO1.Text = ""
         TXTTEXTO2.Text = ""
         TXTTEXTO3.Text = ""

@@ -130,12 +130,13 @@ Public Class SONDAGEMTests
         Run(Sub(f)
                 f.CMDFR3.PerformClick()
                 f.TXTPROF1S.Text = "00.00" : f.TXTPROF2S.Text = "01.50"
-                f.ComboBox1.SelectedIndex = 5 : f.ComboBox2.SelectedIndex = 2
+                f.ComboBox1.SelectedIndex = 5 : f.ComboBox2.SelectedIndex = 2 : f.ComboBox3.SelectedIndex = 3 : f.ComboBox4.SelectedIndex = 4
                 f.CMDOKM.PerformClick()
                 f.TXTPROF1S.Text = "01.50" : f.TXTPROF2S.Text = "02.00"
                 f.ComboBox1.Focus() : f.ComboBox1.SelectedIndex = 5
                 f.CMDOKM.Focus() : f.CMDOKM.PerformClick()
-                Assert.Equal({"SILTE", "NENHUM"}, f.LBMATERIAL.Items(1).ToString().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(2).Take(2))
+                ' The boxes the add emptied count as NENHUM, not as the first layer's picks.
+                Assert.Equal({"SILTE", "NENHUM", "NENHUM", "NENHUM"}, f.LBMATERIAL.Items(1).ToString().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(2).Take(4))
             End Sub)
     End Sub
 
