@@ -131,9 +131,7 @@ Partial Public Class FormMEMORIALGERAL
 		OpenFileDialog1.FileName = NOMEARQ
 		OpenFileDialog1.DefaultExt = "MEM"
 		OpenFileDialog1.Filter = "Arquivo de Memorial (*.MEM) |*.MEM"
-		' The dialog result is ignored. On cancel FileName keeps the preset NOMEARQ, so that file
-		' is reloaded if it exists.
-		OpenFileDialog1.ShowDialog()
+		If OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 		NOMEARQ = OpenFileDialog1.FileName
 		Me.Text = NOMEARQ
 		MemorialFileName = NOMEARQ
@@ -153,8 +151,7 @@ Partial Public Class FormMEMORIALGERAL
 		SaveFileDialog1.Title = "Selecione Arquivo de Memorial..."
 		SaveFileDialog1.Filter = "Arquivo de Memorial (*.MEM) |*.MEM"
 		SaveFileDialog1.FileName = NOMEARQ
-		' On cancel the data is saved to the preset NOMEARQ.
-		SaveFileDialog1.ShowDialog()
+		If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 		NOMEARQ = SaveFileDialog1.FileName
 		Me.Text = NOMEARQ
 		MemorialFileName = NOMEARQ

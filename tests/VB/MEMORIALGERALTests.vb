@@ -27,15 +27,17 @@ Public Class MEMORIALGERALTests
         End Using
     End Function
 
-    ' Runs the command and acts on the form; message boxes and file dialogs it opens are closed (cancelled).
+    ' Runs the command and acts on the form; a file dialog it opens is answered with Save or Open (with
+    ' Cancel when cancel is set), and message boxes are closed.
     ' The form is disposed after, so that its finalizer does not meet the dialogs it owned.
-    Private Shared Sub Run(act As Action(Of FormMEMORIALGERAL))
+    Private Shared Sub Run(act As Action(Of FormMEMORIALGERAL), Optional cancel As Boolean = False)
         Dim shown As FormMEMORIALGERAL = Nothing
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick,
             Sub()
                 For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) TypeOf x IsNot FormMEMORIALGERAL).ToList()
-                    f.Close()
+                    Dim ok = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) Not cancel AndAlso (b.Text = "Save" OrElse b.Text = "Open"))
+                    If ok IsNot Nothing Then ok.PerformClick() Else f.Close()
                 Next
             End Sub
         t.Start()
@@ -129,6 +131,21 @@ Public Class MEMORIALGERALTests
                 Click(f, "CMDSAIR")
             End Sub)
         Assert.Equal("12.5", Reg("VSXCOMP1"))
+    End Sub
+
+    <Fact>
+    Public Sub Cancelled_save_and_open_leave_the_file_and_the_fields()
+        Dim mem = IO.Path.Combine(Scratch(), "A.MEM")
+        IO.File.WriteAllText(mem, "")
+        Seed("VSXMEARQ", mem, "VSXIMOVEL", "Sitio")
+        Run(Sub(f) Click(f, "CMDSALVARDADOS"))
+        IO.File.WriteAllText(mem, IO.File.ReadAllText(mem).Replace("02-Sitio", "02-Outro"))
+        Run(Sub(f)
+                Click(f, "CMDSALVARDADOS")
+                Assert.Contains("02-Outro", IO.File.ReadAllText(mem))
+                Click(f, "CMDABRIRDADOS")
+                Assert.Equal("Sitio", f.TXT02.Text)
+            End Sub, cancel:=True)
     End Sub
 
     <Fact>
