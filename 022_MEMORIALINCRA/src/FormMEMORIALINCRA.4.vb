@@ -108,7 +108,7 @@ Partial Public Class FormMEMORIALINCRA
         SaveFileDialog1.Filter = "Arquivo de Memorial (*.MEM) |*.MEM"
         SaveFileDialog1.FileName = XARQM
         ' The dialog starts on the current memorial file, so saving again offers the same path.
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         XARQM = SaveFileDialog1.FileName
         Me.Text = "MEMORIAL INCRA * " & XARQM
         GRAVAR_DADOSX()
@@ -192,7 +192,8 @@ Partial Public Class FormMEMORIALINCRA
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         Dim L As String
         Dim II As Integer
-        If TXTPONTO.Text <> "" Then
+        ' Clearing the list (LBPONTOS_SelectedIndexChanged) leaves no type selected, index -1.
+        If TXTPONTO.Text <> "" AndAlso ComboBox1.SelectedIndex > -1 Then
             II = ComboBox1.SelectedIndex
             If II > 4 Then
                 MsgBox(II)

@@ -61,7 +61,7 @@ Public Class MEMORIALINCRATests
         CType(f.Controls.Find(name, True)(0), Button).PerformClick()
     End Sub
 
-    ' Answers the file dialog the next click opens with path.
+    ' Answers the file dialog the next click opens with path (cancels it for Nothing).
     Private Shared Sub PickFile(f As Form, dialog As String, path As String)
         Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Dim d = CType(f.GetType().GetProperty(dialog, flags).GetValue(f), FileDialog)
@@ -72,6 +72,7 @@ Public Class MEMORIALINCRATests
                 Dim form = CType(GetType(FileDialog).GetField("form", flags).GetValue(d), Form)
                 If form Is Nothing OrElse Not form.Visible Then Return
                 t.Dispose()
+                If path Is Nothing Then form.Close() : Return
                 CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(d), ComboBox).Text = path
                 CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(d), Button).PerformClick()
             End Sub
@@ -154,6 +155,18 @@ Public Class MEMORIALINCRATests
                 Assert.Contains("Conf 2", CStr(f.LBPONTOS.Items(2)))
             End Sub)
         Assert.StartsWith("00**INCRA", IO.File.ReadAllText(file))
+    End Sub
+
+    <Fact>
+    Public Sub Cancelled_save_writes_nothing()
+        Dim file = IO.Path.Combine(Scratch(), "lote.MEM")
+        IO.File.WriteAllText(file, "x")
+        Seed("VXARQM", file)
+        Run(Sub(f)
+                PickFile(f, "SaveFileDialog1", Nothing)
+                f.CMDSALVARDADOS.PerformClick()
+            End Sub)
+        Assert.Equal("x", IO.File.ReadAllText(file))
     End Sub
 
     <Theory>
