@@ -63,13 +63,19 @@ Public Class FormPARCELAINCRA
         PH.Arguments = XCODIGOI
         PH.CreateNoWindow = False
         PH.WindowStyle = (ProcessWindowStyle.Hidden)
-        ' The runas verb asks for elevation through the shell. If the user refuses, Process.Start
-        ' throws.
+        ' The runas verb asks for elevation through the shell. If the user refuses, or the tool is
+        ' missing, Process.Start throws; the error is shown and the state of the typed code stays.
         PH.Verb = "runas"
+        Try
         Using PROC As Process = Process.Start(PH)
             ' Blocks the UI thread until the tool exits, so the dialog does not respond meanwhile.
             PROC.WaitForExit()
         End Using
+        Catch ex As System.ComponentModel.Win32Exception
+            SUBVERIBTTXTCODIGO()
+            MsgBox(ex.Message, vbCritical)
+            Exit Sub
+        End Try
         Dim XARQCSV As String = XDRV & "INCRA\" & XCODIGOI & ".csv"
 
         If My.Computer.FileSystem.FileExists(XARQCSV) Then

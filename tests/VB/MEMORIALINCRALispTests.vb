@@ -127,6 +127,17 @@ Public Class MEMORIALINCRALispTests
     End Sub
 
     <Fact>
+    Public Sub FCPARCELAINCRA_CONSULTAR_without_the_tool_shows_the_error_and_finds_nothing()
+        Dim r = Dialog(Of FormPARCELAINCRA)(AddressOf cm.FCPARCELAINCRA, Sub(f)
+                                                                            f.Controls.Find("TXTCODIGO", True)(0).Text = "300400500600-44"
+                                                                            Answering(Sub() Click(f, "BTCONSULTAR"))
+                                                                            Click(f, "BTIMPORTAR")
+                                                                        End Sub, xdrv)
+        Assert.Equal({0, "300400500600-44"}, r)
+        Assert.Equal(1, Messages.Count)
+    End Sub
+
+    <Fact>
     Public Sub FCPARCELAINCRA_IMPORTAR_opens_for_a_pasted_code_with_its_csv()
         IO.Directory.CreateDirectory(xdrv & "INCRA")
         IO.File.WriteAllText(xdrv & "INCRA/500600700800-22.csv", "x")
