@@ -88,9 +88,11 @@ Public Class ClassMEMORIALINCRA
                     Dim wcsv As String
                     wcsv = ""
                     For Each celula As Xml.XmlNode In celulas
-                        ' Cells are written unquoted. A comma inside a cell therefore becomes an
-                        ' extra column in the CSV.
-                        wcsv = wcsv & celula.InnerText & ","
+                        ' A cell holding a comma or a quote is written in quotes, its own quotes
+                        ' doubled, so that it stays one column; other cells are written as they are.
+                        Dim texto As String = celula.InnerText
+                        If texto.Contains(",") Or texto.Contains("""") Then texto = """" & texto.Replace("""", """""") & """"
+                        wcsv = wcsv & texto & ","
                     Next
                     ' TrimEnd removes every trailing comma, not just the last. For example, cells
                     ' "A", "", "" give "A,,," and then "A", so trailing empty cells disappear from

@@ -51,9 +51,9 @@ Public Class MEMORIALINCRALispTests
     <Fact>
     Public Sub FCMEMOXML_writes_the_rows_as_csv()
         IO.File.WriteAllText(xdrv & "p.xml", "<Workbook xmlns='urn:schemas-microsoft-com:office:spreadsheet'><A/><B/><C/><D/>" &
-            "<Worksheet><Table><Column/><Row><Cell>V1</Cell><Cell>7400000.5</Cell><Cell/></Row><Row><Cell>V2</Cell></Row></Table></Worksheet></Workbook>")
+            "<Worksheet><Table><Column/><Row><Cell>V1</Cell><Cell>7400000.5</Cell><Cell/></Row><Row><Cell>V2</Cell><Cell>Rio, ""Verde""</Cell></Row></Table></Worksheet></Workbook>")
         Assert.Equal(1S, Run(AddressOf cm.FCMEMOMOXML, xdrv & "p.xml")(0))
-        Assert.Equal({"V1,7400000.5", "V2"}, IO.File.ReadAllLines(xdrv & "p.csv"))
+        Assert.Equal({"V1,7400000.5", "V2,""Rio, """"Verde"""""""}, IO.File.ReadAllLines(xdrv & "p.csv"))
     End Sub
 
     <Fact>
