@@ -123,9 +123,8 @@ Partial Public Class FormMEMORIALGERAL
         VSY1 = Val(_utmY)
 
         Dim XM01 As Double = Val(CentralMeridian) * (-1)
-        ' UTM false northing of the southern hemisphere. It is always subtracted, so every
-        ' northing is taken as southern.
-        Dim YM01 As Double = 10000000
+        ' UTM false northing, subtracted only in the southern hemisphere (ComboBox3 set to "S").
+        Dim YM01 As Double = If(ComboBox3.Text = "S", 10000000, 0)
         '----------------------------------------------------------------------------------------------------------------
         Dim ZONA0 As Double = 500000
         Dim KE As Double = 0.9996
@@ -352,13 +351,15 @@ Partial Public Class FormMEMORIALGERAL
         CONVM = Int(CONVM0)
         CONVS = Math.Abs(Int(CONVM0) - CONVM0) * 60
         CONVS1 = CONVS / 10000
-        ' Packs the angle as degrees.minutes with seconds in the next four digits, always negated.
-        ' For 0.598° this is -(0.35 + 0 + 0.00528) = -0.35528.
-        CONV7 = -(CONVM / 100 + CONVG + CONVS1)
+        ' Packs the angle as degrees.minutes with seconds in the next four digits. CONV is a
+        ' magnitude, so the sign is that of (longitude - central meridian) * latitude: negative
+        ' east of the meridian in the south. For 0.598° there this is -(0.35 + 0 + 0.00528) =
+        ' -0.35528.
+        CONV7 = (CONVM / 100 + CONVG + CONVS1) * Math.Sign((K4 - XM0) * FI)
         CONVF = CONV7
 
-        VCM = Format(CONVF, "#00.000000")
-        ' Mid relies on the "-DD.MM…" layout of the format above: characters 1 to 3 hold the sign
+        VCM = Format(CONVF, "+#00.000000;-#00.000000")
+        ' Mid relies on the "±DD.MM…" layout of the format above: characters 1 to 3 hold the sign
         ' and two degree digits, and 5 to 6 the minutes. So -0.35528 gives -00°35'52.80" with a
         ' trailing space.
         VCM = Mid(VCM, 1, 3) & "°" & Mid(VCM, 5, 2) & "'" & Format(CONVS1 * 10000, "00.00") & """" & " "
