@@ -105,7 +105,8 @@ Public Class FormSOLICITA
     Private Sub SUBENVIAEMAIL()
         Dim VEMAILSAI As String = "contato@produto1.example"
         Dim SMTP_AUTHENTICATION_EMAIL As String = VEMAILSAI
-        Dim SMTP_AUTHENTICATION_PASSWORD As String = "SENHA_SMTP_AQUI"
+        ' The mail account's password comes from the settings (SMTPSENHA), not from the code.
+        Dim SMTP_AUTHENTICATION_PASSWORD As String = My.Settings.SMTPSENHA
         Dim SMTP_SENDER_PUBLIC_NAME As String = "VALNERO-TOPOCAD2000"
         Dim SMTP_SERVER_ADDRESS As String = "smtps.uhserver.com"
         Dim SMTP_SERVER_PORT As String = 587

@@ -31,6 +31,15 @@ Namespace My
                 Return CType(Me("URLCHAVES"), String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("SENHA_SMTP_AQUI")>
+        Public ReadOnly Property SMTPSENHA() As String
+            Get
+                Return CType(Me("SMTPSENHA"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
